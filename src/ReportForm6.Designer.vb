@@ -1,0 +1,69 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial NotInheritable Class ReportForm6
+    Inherits System.Windows.Forms.Form
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla mediante l'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ReportForm6))
+        Me.BindingSource = New System.Windows.Forms.BindingSource(Me.components)
+        Me.ReportSource = New ReportDataSet()
+        Me.ReportViewer = New Microsoft.Reporting.WinForms.ReportViewer()
+        CType(Me.BindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ReportSource, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'BindingSource
+        '
+        Me.BindingSource.DataMember = StringDecoder.Decode(-413594223)
+        Me.BindingSource.DataSource = Me.ReportSource
+        '
+        'ReportSource
+        '
+        Me.ReportSource.DataSetName = StringDecoder.Decode(-413584586)
+        Me.ReportSource.SchemaSerializationMode = System.Data.SchemaSerializationMode.IncludeSchema
+        '
+        'ReportViewer
+        '
+        Me.ReportViewer.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ReportViewer.Location = New System.Drawing.Point(0, 0)
+        Me.ReportViewer.Name = StringDecoder.Decode(-413660371)
+        Me.ReportViewer.Size = New System.Drawing.Size(1237, 873)
+        Me.ReportViewer.TabIndex = 0
+        '
+        'ReportForm6
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1237, 873)
+        Me.Controls.Add(Me.ReportViewer)
+        Me.Icon = CType(resources.GetObject(StringDecoder.Decode(-413578270)), System.Drawing.Icon)
+        Me.Name = StringDecoder.Decode(-413655087)
+        Me.Text = StringDecoder.Decode(-413655094)
+        CType(Me.BindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ReportSource, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents BindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents ReportSource As ReportDataSet
+    Friend WithEvents ReportViewer As Microsoft.Reporting.WinForms.ReportViewer
+End Class
