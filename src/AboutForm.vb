@@ -49,7 +49,7 @@ Public NotInheritable Class AboutForm
 
     End Sub
 
-    Private Sub AboutForm_Closing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AboutForm_Closing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing
 
 
     End Sub

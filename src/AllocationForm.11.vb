@@ -1,7 +1,7 @@
 Partial Public NotInheritable Class AllocationForm
     Inherits Form
 
-    Private Sub SaveAndRefresh(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveAndRefresh(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem1.Click
         ' The signed flag is set before saving, and the changed flag only after the rows are
         ' rebuilt.
         AppContext.Current.Computo.IsMeasureSigned = True
@@ -18,7 +18,7 @@ Partial Public NotInheritable Class AllocationForm
 
 #Region "Eventi sulla formula"
 
-    Private Sub ToggleEnabledByText(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleEnabledByText(ByVal sender As Object, ByVal e As EventArgs) Handles TextBoxLocalita.TextChanged
         ' Controllo se mi conviene abilitare l'addizione
         If TxtRisultato.Text <> StringDecoder.Decode(-413571326) Then
 
@@ -30,7 +30,7 @@ Partial Public NotInheritable Class AllocationForm
 
     End Sub
 
-    Private Sub ShowNewEntryPanel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowNewEntryPanel(ByVal sender As Object, ByVal e As EventArgs) Handles dataFineTextBox.Click
         ' Mostro il groupbox della funzione
         GpBoxFormula.Visible = True
 
@@ -53,7 +53,7 @@ Partial Public NotInheritable Class AllocationForm
         TxtFormula.Focus()
     End Sub
 
-    Private Sub ShowEditPanel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowEditPanel(ByVal sender As Object, ByVal e As EventArgs) Handles InserimentoAlLabel.Click
         ' Carico il dizionario
         _cache = ActivationState.GetRowDates()
 
@@ -85,7 +85,7 @@ Partial Public NotInheritable Class AllocationForm
         TxtBoxNumero.Focus()
     End Sub
 
-    Private Sub EvaluateOnKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub EvaluateOnKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles OrdineTextBox.KeyPress
         If Not IsNumeric(sender) Then
             sender = 0
         End If
@@ -105,7 +105,7 @@ Partial Public NotInheritable Class AllocationForm
         End Try
     End Sub
 
-    Private Sub RecalculateOnClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RecalculateOnClick(ByVal sender As Object, ByVal e As EventArgs) Handles OrdineTextBox.SelectedIndexChanged
         If Not IsNumeric(sender) Then
             sender = 0
         End If
@@ -118,7 +118,7 @@ Partial Public NotInheritable Class AllocationForm
         End Try
     End Sub
 
-    Private Sub RecalculateOnTextChanged2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RecalculateOnTextChanged2(ByVal sender As Object, ByVal e As EventArgs) Handles SottoContoTextBox.TextChanged, ContoBilancio.TextChanged, TextBoxSottoConto.TextChanged
         If Not IsNumeric(sender) Then
             sender = 0
         End If
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class AllocationForm
         End Try
     End Sub
 
-    Private Sub DrawItemText(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
+    Private Sub DrawItemText(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles OrdineTextBox.DrawItem
         If (e.Index >= 0) Then
 
             ' Draw the text for each string.
@@ -144,7 +144,7 @@ Partial Public NotInheritable Class AllocationForm
 
     End Sub
 
-    Private Sub RecalculateOnLeave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RecalculateOnLeave(ByVal sender As Object, ByVal e As EventArgs) Handles SottoContoTextBox.Leave, ContoBilancio.Leave, TextBoxSottoConto.Leave
         If Not IsNumeric(sender) Then
             sender = 0
         End If
@@ -157,7 +157,7 @@ Partial Public NotInheritable Class AllocationForm
         End Try
     End Sub
 
-    Private Sub UpdateConfirmState(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateConfirmState(ByVal sender As Object, ByVal e As EventArgs) Handles DescrizioneBilancio.TextChanged
         ' Controllo se conviene abilitare il tasto +
         If ExpressionField.Text <> StringDecoder.Decode(-413571326) Then
 
@@ -178,7 +178,7 @@ Partial Public NotInheritable Class AllocationForm
     ''' <summary>
     ''' Comando che scrive l'oggetto misurato con le funzioni da noi inserite
     ''' </summary>
-    Private Sub CommitEntry(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CommitEntry(ByVal sender As Object, ByVal e As EventArgs) Handles idEstrattoContoTextBox.Click
 
         ' Nascondo il pannello informativo
         GpBoxFormula.Visible = False
@@ -283,7 +283,7 @@ Partial Public NotInheritable Class AllocationForm
 
 #End Region
 
-    Private Sub LaunchIfNotRunning(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LaunchIfNotRunning(ByVal sender As Object, ByVal e As EventArgs) Handles idTipoProprietaTextBox.Click
         Try
             ' The program is started only when no process with that name is running. Any failure
             ' is swallowed.
@@ -296,7 +296,7 @@ Partial Public NotInheritable Class AllocationForm
 
     ''' <summary>
     ''' Replaces this code's rows in ColumnTable with the valid grid rows. Old rows are removed only
-    ''' when the table's last row carries TxtCodice. In that case everything from the first row with
+    ''' when the table's last row carries the SAL number (Button7). In that case everything from the first row with
     ''' that code to the end is deleted, so a code's rows are expected to sit together at the tail.
     ''' </summary>
     Public Function SaveGridRows() As Object
@@ -310,9 +310,9 @@ Partial Public NotInheritable Class AllocationForm
         totale = GridEditorForm.ColumnTable.Rows.Count
 
         If totale > 0 Then
-            If GridEditorForm.ColumnTable.Rows(totale - 1)(StringDecoder.Decode(-413593639)) = TxtCodice.Text Then
+            If GridEditorForm.ColumnTable.Rows(totale - 1)(StringDecoder.Decode(-413593639)) = Button7.Text Then
                 For j = 0 To GridEditorForm.ColumnTable.Rows.Count
-                    If GridEditorForm.ColumnTable.Rows(j)(StringDecoder.Decode(-413593639)) = TxtCodice.Text Then
+                    If GridEditorForm.ColumnTable.Rows(j)(StringDecoder.Decode(-413593639)) = Button7.Text Then
                         inizio = j
                         Exit For
                     End If
@@ -339,7 +339,7 @@ Partial Public NotInheritable Class AllocationForm
         For r = 1 To DgvRighe.Rows.Count - 1
             If DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413594229)).Value.ToString() = StringDecoder.Decode(-413575833) AndAlso DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value IsNot Nothing AndAlso DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value.ToString() <> String.Empty AndAlso DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value > 0 Then
                 GridEditorForm.ColumnTable.Rows.Add()
-                GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413593639)) = TxtCodice.Text
+                GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413593639)) = Button7.Text
                 GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413593620)) = CDate(TxtData.Text)
                 GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413583929)) = DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413583929)).Value
                 GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413583926)) = DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413583926)).Value
@@ -388,26 +388,24 @@ Partial Public NotInheritable Class AllocationForm
                     ' non-numeric values.
                     If IsNumeric(DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value) And DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value <> 100 Or DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value Is Nothing Then
                         If quartoValore.Contains(StringDecoder.Decode(-413571897)) Then
-                            ' These writes go to MainTable at index riga, not to ColumnTable, so
-                            ' MainTable needs at least riga + 1 rows. The marker is stripped and
-                            ' the text trimmed before CDbl.
-                            GridEditorForm.MainTable.Rows(riga)(StringDecoder.Decode(-413584124)) = CDbl(Trim(Replace(quartoValore, StringDecoder.Decode(-413571897), String.Empty, 1, -1, CompareMethod.Binary)))
+                            ' The marker is stripped and the text trimmed before CDbl.
+                            GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584124)) = CDbl(Trim(Replace(quartoValore, StringDecoder.Decode(-413571897), String.Empty, 1, -1, CompareMethod.Binary)))
                         Else
-                            GridEditorForm.MainTable.Rows(riga)(StringDecoder.Decode(-413584124)) = CDbl(quartoValore)
+                            GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584124)) = CDbl(quartoValore)
                         End If
 
                         If DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value.ToString().Contains(StringDecoder.Decode(-413571897)) Then
-                            GridEditorForm.MainTable.Rows(riga)(StringDecoder.Decode(-413584056)) = CDbl(Trim(Replace(CStr(DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value), StringDecoder.Decode(-413571897), String.Empty, 1, -1, CompareMethod.Binary)))
+                            GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584056)) = CDbl(Trim(Replace(CStr(DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value), StringDecoder.Decode(-413571897), String.Empty, 1, -1, CompareMethod.Binary)))
                         Else
-                            GridEditorForm.MainTable.Rows(riga)(StringDecoder.Decode(-413584056)) = CDbl(DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value)
+                            GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584056)) = CDbl(DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value)
                         End If
                     Else
-                        GridEditorForm.MainTable.Rows(riga)(StringDecoder.Decode(-413584124)) = quartoValore
-                        GridEditorForm.MainTable.Rows(riga)(StringDecoder.Decode(-413584056)) = DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value
+                        GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584124)) = quartoValore
+                        GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584056)) = DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value
                     End If
                 Else
-                    GridEditorForm.MainTable.Rows(riga)(StringDecoder.Decode(-413584124)) = quartoValore
-                    GridEditorForm.MainTable.Rows(riga)(StringDecoder.Decode(-413584056)) = DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value
+                    GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584124)) = quartoValore
+                    GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584056)) = DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413584056)).Value
                 End If
 
                 riga = riga + 1

@@ -178,7 +178,7 @@ Partial Public NotInheritable Class AllocationForm
 
     End Sub
 
-    Private Sub UpdateToolItems(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub UpdateToolItems(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         ' The format items are enabled only when the grid has more than one row.
         If DataGridView1.Rows.Count > 1 Then
             For i = 0 To FormatoFile.Items.Count - 1
@@ -192,7 +192,7 @@ Partial Public NotInheritable Class AllocationForm
     End Sub
 
 
-    Private Sub HandleGridKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleGridKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataEstrattiConto.KeyDown
         ' Selecting the whole row ensures the SelectedRows test below sees the current cell's row.
         If DataGridView1.CurrentCell Is Nothing = False Then
             DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Selected = True

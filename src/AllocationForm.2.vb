@@ -13,7 +13,8 @@ Partial Public NotInheritable Class AllocationForm
             DgvTariffa.Left = 10
             dgvElencoprezzi.Visible = False
             DgvTariffa.Enabled = True
-            Dim rowIndex, lastRow, totalQuantity As Integer
+            Dim rowIndex, lastRow As Integer
+            Dim totalQuantity As Double
             Dim sourceRow As Object
             Dim progressive As Integer = 0
             totalQuantity = 0
@@ -108,8 +109,8 @@ Partial Public NotInheritable Class AllocationForm
                     progressive = CInt(GridEditorForm.MainTable.Rows(rowCount - 1)(StringDecoder.Decode(-413593639)) + 1)
                 End If
                 txtTariffa.Text = CStr(progressive)
-                In_Data.Value = AppContext.Istanziato.ArticoliForm.DtpData.Value
-                For Each sourceRow In AppContext.Istanziato.ArticoliForm.DgvArticoli.Rows
+                In_Data.Value = AppContext.Istanziato.ArticoliForm.DatePicker.Value
+                For Each sourceRow In AppContext.Istanziato.ArticoliForm.EntryGrid.Rows
                     ' Only source rows that pass this two-part test get a chapter row and a
                     ' summary row. The same test is repeated when missing chapters are added near
                     ' the end, so the two must change together or chapters will be added twice or
@@ -161,11 +162,8 @@ Partial Public NotInheritable Class AllocationForm
                         If GridEditorForm.MainTable.Rows.Count <> 0 Then
                             For Each totalRow As Object In GridEditorForm.MainTable.Rows
                                 If DgvTariffa.Rows(rowIndex).Cells(StringDecoder.Decode(-413583929)).Value.ToString() <> String.Empty AndAlso DgvTariffa.Rows(rowIndex).Cells(StringDecoder.Decode(-413583929)).Value = totalRow(StringDecoder.Decode(-413583929)) Then
-                                    ' totalQuantity is an Integer, so CInt rounds the running sum
-                                    ' at every step, half to even. Adding 2.5 to 0 gives 2, and
-                                    ' adding 1.5 to that gives 4. Fractional quantities are not
-                                    ' carried exactly.
-                                    totalQuantity = CInt(CDbl(totalRow(StringDecoder.Decode(-413584056))) + totalQuantity)
+                                    ' The running sum keeps fractional quantities.
+                                    totalQuantity = CDbl(totalRow(StringDecoder.Decode(-413584056))) + totalQuantity
                                 End If
                             Next
                         End If
@@ -272,7 +270,7 @@ Partial Public NotInheritable Class AllocationForm
                                     ' rows after them, so a matching ChangeTable row overwrites
                                     ' what the list supplied. Within each source the last matching
                                     ' row wins.
-                                    For Each mainItemRow In AppContext.Istanziato.ElencoForm.DgvElenco.Rows
+                                    For Each mainItemRow In AppContext.Istanziato.ElencoForm.PriceGrid.Rows
                                         ' price and factor are not reset for each chapter. When
                                         ' neither the list nor the change table has a matching
                                         ' row, this chapter keeps the price and factor left over
@@ -358,7 +356,7 @@ Partial Public NotInheritable Class AllocationForm
                                             ' already added to addedQuantity, so each row is
                                             ' counted exactly once.
                                             If DgvTariffa.Rows(rowIndex).Cells(StringDecoder.Decode(-413583929)).Value.ToString() <> String.Empty AndAlso DgvTariffa.Rows(rowIndex).Cells(StringDecoder.Decode(-413583929)).Value = mainTotalRow(StringDecoder.Decode(-413583929)) AndAlso mainTotalRow(StringDecoder.Decode(-413593639)) <> progressive Then
-                                                totalQuantity = CInt(CDbl(mainTotalRow(StringDecoder.Decode(-413584056))) + totalQuantity)
+                                                totalQuantity = CDbl(mainTotalRow(StringDecoder.Decode(-413584056))) + totalQuantity
                                             End If
                                         Next
                                     End If
@@ -511,7 +509,7 @@ Partial Public NotInheritable Class AllocationForm
                                     ' In this branch the list rows set only the text fields. Price
                                     ' and factor are recomputed only from matching change-table
                                     ' rows.
-                                    For Each tempItemRow In AppContext.Istanziato.ElencoForm.DgvElenco.Rows
+                                    For Each tempItemRow In AppContext.Istanziato.ElencoForm.PriceGrid.Rows
                                         If CallByName(CallByName(tempItemRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413594229)), StringDecoder.Decode(-413578911), CallType.Get) = StringDecoder.Decode(-413579115) AndAlso CallByName(CallByName(tempItemRow, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413575812)), StringDecoder.Decode(-413578911), CallType.Get) = tempRow(StringDecoder.Decode(-413583929)) Then
                                             DgvTariffa.Rows(rowIndex).Cells(StringDecoder.Decode(-413574715)).Value = CallByName(CallByName(tempItemRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574715)), StringDecoder.Decode(-413578911), CallType.Get)
                                             DgvTariffa.Rows(rowIndex).Cells(StringDecoder.Decode(-413594229)).Value = StringDecoder.Decode(-413579115)
@@ -575,9 +573,9 @@ Partial Public NotInheritable Class AllocationForm
                                                 ' added to the total instead of the -413584056
                                                 ' value.
                                                 If factor <> 100 Then
-                                                    totalQuantity = CInt(CDbl(tempTotalRow(StringDecoder.Decode(-413584124))) + totalQuantity)
+                                                    totalQuantity = CDbl(tempTotalRow(StringDecoder.Decode(-413584124))) + totalQuantity
                                                 Else
-                                                    totalQuantity = CInt(CDbl(tempTotalRow(StringDecoder.Decode(-413584056))) + totalQuantity)
+                                                    totalQuantity = CDbl(tempTotalRow(StringDecoder.Decode(-413584056))) + totalQuantity
                                                 End If
                                             End If
                                         Next
@@ -700,7 +698,7 @@ Partial Public NotInheritable Class AllocationForm
             ' ErrorCount = 1 is the only trigger for this pass. It is reset to 0 right after, so a
             ' later load does not append the same chapters again unless it is set again.
             If GridEditorForm.ErrorCount = 1 Then
-                For Each checkRow In AppContext.Istanziato.ArticoliForm.DgvArticoli.Rows
+                For Each checkRow In AppContext.Istanziato.ArticoliForm.EntryGrid.Rows
                     ' This is the same row test as at the top of the method. Articles that pass it
                     ' but have no chapter in the grid yet are appended after everything built
                     ' above.
@@ -747,9 +745,9 @@ Partial Public NotInheritable Class AllocationForm
                                         ' left behind, because the factor for this row is only
                                         ' read further down.
                                         If factor = CDbl(StringDecoder.Decode(-413539851)) Then
-                                            totalQuantity = CInt(CDbl(checkTotalRow(StringDecoder.Decode(-413584124))) + totalQuantity)
+                                            totalQuantity = CDbl(checkTotalRow(StringDecoder.Decode(-413584124))) + totalQuantity
                                         Else
-                                            totalQuantity = CInt(CDbl(checkTotalRow(StringDecoder.Decode(-413584056))) + totalQuantity)
+                                            totalQuantity = CDbl(checkTotalRow(StringDecoder.Decode(-413584056))) + totalQuantity
                                         End If
                                     End If
                                 Next

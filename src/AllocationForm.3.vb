@@ -1,7 +1,7 @@
 Partial Public NotInheritable Class AllocationForm
     Inherits Form
 
-    Private Sub CellContentClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub CellContentClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataEstrattiConto.CellContentClick
         If e.RowIndex >= 1 Then
             If dgvAnalisi.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413574906)).Selected() Then
                 ' Clicking a check box only changes the editing value. Committing here pushes the
@@ -40,7 +40,7 @@ Partial Public NotInheritable Class AllocationForm
         Return GetType(Strings).InvokeMember(StringDecoder.Decode(-413576178), Reflection.BindingFlags.InvokeMethod Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static, Nothing, Nothing, New Object() {value})
     End Function
 
-    Private Sub FormatAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+    Private Sub FormatAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataEstrattiConto.RowsAdded
 
         ' Row 0 is never formatted here. Only the row at e.RowIndex is handled.
         If e.RowIndex > 0 Then
@@ -178,14 +178,14 @@ Partial Public NotInheritable Class AllocationForm
         End If
     End Sub
 
-    Private Sub PasteDroppedText(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PasteDroppedText(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataEstrattiConto.DragDrop
         Dim droppedText As String = e.Data.GetData(GetType(System.String))
         ' The text goes into the current cell, not the cell under the pointer.
         dgvAnalisi.CurrentCell.Value = droppedText
 
     End Sub
 
-    Private Sub AllowTextDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub AllowTextDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataEstrattiConto.DragEnter
 
         ' Only string data is accepted. With None set, the drop is refused and DragDrop is not
         ' raised.

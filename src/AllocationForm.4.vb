@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Public NotInheritable Class AllocationForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnRowSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnRowSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataEstrattiConto.SelectionChanged
         ' Row 0 is never loaded. This also keeps the upward walk from going below index 0.
         If DataGridView1.SelectedCells(0).RowIndex > 0 Then
             If DataGridView1.Rows(DataGridView1.SelectedCells(0).RowIndex).Cells(StringDecoder.Decode(-413583877)).Value <> String.Empty Then
@@ -33,7 +33,7 @@ Partial Public NotInheritable Class AllocationForm
             txtPrezzoAZM.Text = DataGridView1.Rows(DataGridView1.SelectedCells(0).RowIndex).Cells(StringDecoder.Decode(-413574662)).Value
             txtNote.Text = DataGridView1.Rows(DataGridView1.SelectedCells(0).RowIndex).Cells(StringDecoder.Decode(-413579106)).Value
             txtQuantita.Text = DataGridView1.Rows(DataGridView1.SelectedCells(0).RowIndex).Cells(StringDecoder.Decode(-413584025)).Value
-            txtCategoria.Text = DataGridView1.Rows(DataGridView1.SelectedCells(0).RowIndex).Cells(StringDecoder.Decode(-413594357)).Value
+            TextBox1.Text = DataGridView1.Rows(DataGridView1.SelectedCells(0).RowIndex).Cells(StringDecoder.Decode(-413594357)).Value
 
         End If
 
@@ -94,7 +94,7 @@ Partial Public NotInheritable Class AllocationForm
             Dim ugR As String = DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574906)).Value.ToString
             Dim uiR As String = DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574662)).Value
 
-            ' Category comes from CachedText, not from txtCategoria.
+            ' Category comes from CachedText, not from the top strip's TextBox1.
             Dim categoriaR As String = CachedText
 
             Dim ugIdR As String = DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413594464)).Value

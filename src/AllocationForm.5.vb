@@ -75,9 +75,6 @@ Partial Public NotInheritable Class AllocationForm
             ' rowIndex - 1 is the row just above the new one, so at least one row must be above
             ' the selection.
             datPrimaNotaVoci.Rows(rowIndex).Cells("ValoreDare").Value = datPrimaNotaVoci.Rows(rowIndex - 1).Cells("percA").Value
-            ' This replaces the "Conti" set above, so the new row ends up with the selected row's
-            ' Tabella.
-            datPrimaNotaVoci.Rows(rowIndex).Cells("Tabella").Value = tabella
             datPrimaNotaVoci.Rows(rowIndex).Cells("ValoreAvere").Value = valoreDare
 
             datPrimaNotaVoci.Rows(rowIndex).Cells("Aliquota_Iva").Value = contoAvereDareRicavo
@@ -142,7 +139,7 @@ Partial Public NotInheritable Class AllocationForm
             ErrorLogger.LogError(sb, True)
         End Try
     End Sub
-    Private Sub HandleSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If _isAddMode Then
             SaveRow2()
         Else
@@ -154,18 +151,18 @@ Partial Public NotInheritable Class AllocationForm
     End Sub
 
 
-    Private Sub HighlightField(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HighlightField(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox5.Enter, TextBox4.Enter
         sender.BackColor = Color.Yellow
     End Sub
 
 
-    Private Sub FocusNextOnEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FocusNextOnEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
         If e.KeyCode = Keys.Enter Then
             txc_ccg_conto_dare_cliente.Focus()
         End If
     End Sub
 
-    Private Sub OnFieldLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFieldLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox5.Leave, TextBox3.Leave, TextBox4.Leave
         sender.BackColor = Color.White
         ' Non-numeric input is cleared so CalculateTaxableAmount sees an empty field.
         If Not IsNumeric(sender.Text) Then
@@ -186,18 +183,18 @@ Partial Public NotInheritable Class AllocationForm
         End If
     End Sub
 
-    Private Sub HideEditorAndEnableGrid(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HideEditorAndEnableGrid(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         panRichiestaConferma.Visible = False
         datPrimaNotaVoci.Enabled = True
     End Sub
 
 
-    Private Sub HighlightInput(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HighlightInput(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox6.Enter
         sender.BackColor = Color.Yellow
     End Sub
 
 
-    Private Sub FocusNextFieldOnEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FocusNextFieldOnEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox6.KeyDown
         If e.KeyCode = Keys.Enter Then
             txc_ccg_conto_dare_iva.Focus()
         End If
@@ -207,7 +204,7 @@ Partial Public NotInheritable Class AllocationForm
     ''' Unlike OnFieldLeave, this sets the percentage value only when txt_percentuale_da_assegnare
     ''' is numeric.
     ''' </summary>
-    Private Sub RecalculateTotal(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RecalculateTotal(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox6.Leave
         If Not IsNumeric(sender.Text) Then
             sender.Text = String.Empty
         End If
@@ -222,10 +219,10 @@ Partial Public NotInheritable Class AllocationForm
         End If
         sender.BackColor = Color.White
     End Sub
-    Private Sub HighlightValue(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HighlightValue(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox3.Enter
         sender.BackColor = Color.Yellow
     End Sub
-    Private Sub FocusSubmitOnEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FocusSubmitOnEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox3.KeyDown
         If e.KeyCode = Keys.Enter Then
             txc_ccg_conto_avere_cliente.Focus()
         End If

@@ -8,11 +8,11 @@ Imports System.Xml
 Partial Public Class AllocationForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub OnGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataEstrattiConto.CellClick
         ' Every click marks the project as modified. With AutoSave on, the grid rows are saved and
         ' the compounds updated before the click is handled.
-        MainForm.IsModified = True
-        If MainForm.AutoSave Then
+        MainForm2.IsModified = True
+        If MainForm2.AutoSave Then
             SaveGridRows()
             ActivationState.UpdateCompounds()
         End If
@@ -130,7 +130,7 @@ Partial Public Class AllocationForm
                     ' The flags are set before this form closes, and ItemsForm is shown only after
                     ' that.
                     GridEditorForm.ErrorCount = 1
-                    MainForm.EditMode = 0
+                    MainForm2.EditMode = 0
                     Me.Close()
                     ItemsForm.Show()
                     ItemsForm.Activate()
@@ -323,7 +323,7 @@ Partial Public Class AllocationForm
 
     End Sub
 
-    Private Sub SelectRowOnMouse(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub SelectRowOnMouse(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataEstrattiConto.CellMouseClick
         ' A mouse click selects the whole row, except on row 0.
         If e.RowIndex >= 1 Then
             DataGridView1.Rows(e.RowIndex).Selected = True
@@ -335,44 +335,44 @@ Partial Public Class AllocationForm
 
     End Sub
 
-    Private Sub HighlightOnEnterA(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HighlightOnEnterA(ByVal sender As Object, ByVal e As System.EventArgs) Handles DescrizioneCespite.Enter
         sender.backcolor = Color.Yellow
     End Sub
 
-    Private Sub FocusGridOnReturn(ByVal sender As Object, ByVal e As Windows.Forms.KeyEventArgs)
+    Private Sub FocusGridOnReturn(ByVal sender As Object, ByVal e As Windows.Forms.KeyEventArgs) Handles DescrizioneCespite.KeyDown
         If e.KeyCode = Keys.Enter And DataGridView1.CurrentCell IsNot Nothing Then
             DataGridView1.Focus()
         End If
     End Sub
 
-    Private Sub HighlightOnEnterB(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HighlightOnEnterB(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.Enter
         sender.backcolor = Color.Yellow
     End Sub
 
-    Private Sub FocusGridOnReturnB(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FocusGridOnReturnB(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox2.KeyDown
         If e.KeyCode = Keys.Enter And DataGridView1.CurrentCell IsNot Nothing Then
             DataGridView1.Focus()
         End If
     End Sub
 
-    Private Sub HighlightOnEnterC(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HighlightOnEnterC(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.Enter
         sender.backcolor = Color.Yellow
     End Sub
 
-    Private Sub FocusGridOnReturnC(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FocusGridOnReturnC(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
         If e.KeyCode = Keys.Enter And DataGridView1.CurrentCell IsNot Nothing Then
             DataGridView1.Focus()
         End If
     End Sub
 
-    Private Sub RefreshOnCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshOnCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataEstrattiConto.CurrentCellChanged
         If DataGridView1.CurrentCell IsNot Nothing Then
 
             mDrawCellControls()
         End If
     End Sub
 
-    Private Sub SaveCellAndSetTooltip(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub SaveCellAndSetTooltip(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataEstrattiConto.CellEnter
 
         ' For sudesc on ANALISI rows, the current text is kept in _savedCellText and a tooltip is
         ' set.
@@ -383,7 +383,7 @@ Partial Public Class AllocationForm
         End If
     End Sub
 
-    Private Sub SyncControlsEnabled(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SyncControlsEnabled(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataEstrattiConto.EnabledChanged
         ' All action buttons follow the grid's Enabled state, so they are off while the ESC5 panel
         ' has the grid disabled.
         BtAggiungi.Enabled = DataGridView1.Enabled
@@ -394,7 +394,7 @@ Partial Public Class AllocationForm
         BtChiudi.Enabled = DataGridView1.Enabled
     End Sub
 
-    Private Sub PaintBorder(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub PaintBorder(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelSearch.Paint
 
 
         ' The border uses the current _borderColor and _borderWidth over ESC5's full size.
@@ -409,12 +409,12 @@ Partial Public Class AllocationForm
 
     End Sub
 
-    Private Sub HighlightOnEnterD(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HighlightOnEnterD(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label3.Enter
         sender.backcolor = Color.Yellow
 
     End Sub
 
-    Private Sub EnableButtonOnReturn(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub EnableButtonOnReturn(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Label3.KeyDown
         ' Enter enables and focuses confirmation whenever the formula text is not empty.
         If e.KeyCode = Keys.Enter And TxtFormula.Text <> "" Then
             BtConferma.Enabled = True
@@ -422,7 +422,7 @@ Partial Public Class AllocationForm
         End If
     End Sub
 
-    Private Sub RecalculateOnTextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RecalculateOnTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label3.TextChanged
         sender.backcolor = Color.White
         ' An uppercase X is read as multiplication, so "2X3" is evaluated as "2*3" = 6. A
         ' lowercase x is not replaced.
@@ -457,7 +457,7 @@ Partial Public Class AllocationForm
         End If
     End Sub
 
-    Private Sub ToggleButtonOnText(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToggleButtonOnText(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label3.TextChanged
 
 
         ' The confirm button follows only whether the formula text is empty.
@@ -482,7 +482,7 @@ Partial Public Class AllocationForm
 
     End Sub
 
-    Private Sub ResetBackgroundA(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetBackgroundA(ByVal sender As Object, ByVal e As System.EventArgs) Handles DescrizioneCespite.Leave
         sender.backcolor = Color.White
     End Sub
 
@@ -490,11 +490,11 @@ Partial Public Class AllocationForm
 
     End Sub
 
-    Private Sub ResetBackgroundB(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetBackgroundB(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox2.Leave
         sender.backcolor = Color.White
     End Sub
 
-    Private Sub ResetBackgroundC(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetBackgroundC(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.Leave
         sender.backcolor = Color.White
     End Sub
 
@@ -510,11 +510,11 @@ Partial Public Class AllocationForm
 
     End Sub
 
-    Private Sub ResetBackgroundE(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetBackgroundE(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox7.Leave
         sender.backcolor = Color.White
     End Sub
 
-    Private Sub HighlightOnEnterE(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HighlightOnEnterE(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox7.Enter
         sender.backcolor = Color.Yellow
     End Sub
 

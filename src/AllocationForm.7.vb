@@ -1,7 +1,7 @@
 Partial Public NotInheritable Class AllocationForm
     Inherits Form
 
-    Private Sub RecalculateRowTotals_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RecalculateRowTotals_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem2.Click
         Dim insertIndex, sourceIndex, changeIndex As Integer
         Dim factorA As String
         Dim foundIndex As Integer

@@ -13,7 +13,7 @@ Partial Public NotInheritable Class AllocationForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ConfirmButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ConfirmButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
         Try
             If AppContext.Forms.MainForm2.RefreshRequested Then
                 ExportRows()
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class AllocationForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleRefreshClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
         Try
             ExportRows()
             If GridEditorForm.MainTable.Rows.Count > 0 Then
@@ -97,7 +97,7 @@ Partial Public NotInheritable Class AllocationForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub AllocatePercentages(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AllocatePercentages(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem.Click
         Dim riga As Object
         Dim currentRow As Integer
         Dim somma As Double
@@ -241,7 +241,7 @@ Partial Public NotInheritable Class AllocationForm
     End Sub
 
 
-    Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Closing runs FormClosing first, which may prompt to export. The two lines after it still
         ' restore the caller when LoadedFlag makes FormClosing skip its work.
         Me.Close()

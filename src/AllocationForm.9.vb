@@ -1,7 +1,7 @@
 Partial Public NotInheritable Class AllocationForm
     Inherits Form
 
-    Private Sub ValidateEntryDate(sender As Object, e As EventArgs)
+    Private Sub ValidateEntryDate(sender As Object, e As EventArgs) Handles InserimentoDal.ValueChanged
 
         If Not _isLoading Then
             AppContext.Istanza.config.ForzaRicalcolo = True

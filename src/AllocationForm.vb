@@ -25,127 +25,126 @@ Partial Public NotInheritable Class AllocationForm
     Private _components As System.ComponentModel.IContainer
 
     ''' <summary>
-    ''' These fields are declared without WithEvents, so a Handles clause cannot bind to them. Event
-    ''' handlers for these controls must be attached with AddHandler, or the field declarations
-    ''' changed.
+    ''' The designer's controls, declared WithEvents under the designer's names, so Handles clauses
+    ''' can bind to them.
     ''' </summary>
-    Private _dataGrid As System.Windows.Forms.DataGridView
-    Private _nameLabel As System.Windows.Forms.Label
-    Private _nameTextBox As System.Windows.Forms.TextBox
-    Private _codeTextBox As System.Windows.Forms.TextBox
-    Private _codeLabel As System.Windows.Forms.Label
-    Private _dateTextBox As System.Windows.Forms.TextBox
-    Private _dateLabel As System.Windows.Forms.Label
-    Private _amountTextBox As System.Windows.Forms.TextBox
-    Private _amountLabel As System.Windows.Forms.Label
-    Private _noteTextBox As System.Windows.Forms.TextBox
-    Private _noteLabel As System.Windows.Forms.Label
-    Private _phoneTextBox As System.Windows.Forms.TextBox
-    Private _phoneLabel As System.Windows.Forms.Label
-    Private _searchButton As System.Windows.Forms.Button
-    Private _searchTextBox As System.Windows.Forms.TextBox
-    Private _searchLabel As System.Windows.Forms.Label
-    Private _statusLabel As System.Windows.Forms.Label
-    Private _datePicker As System.Windows.Forms.DateTimePicker
-    Private _gridContextMenu As System.Windows.Forms.ContextMenuStrip
-    Private _copyMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Private _clearButton As System.Windows.Forms.Button
-    Private _deleteMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Private _toolTip As System.Windows.Forms.ToolTip
-    Private _hintLabel As System.Windows.Forms.Label
-    Private _exportMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Private _topPanel As System.Windows.Forms.Panel
-    Private _bottomPanel As System.Windows.Forms.Panel
-    Private _formLayout As System.Windows.Forms.TableLayoutPanel
-    Private _addressLabel As System.Windows.Forms.Label
-    Private _addressTextBox As System.Windows.Forms.TextBox
-    Private _cityLabel As System.Windows.Forms.Label
-    Private _stateLabel As System.Windows.Forms.Label
-    Private _zipLabel As System.Windows.Forms.Label
-    Private _countryLabel As System.Windows.Forms.Label
-    Private _cityTextBox As System.Windows.Forms.TextBox
-    Private _stateTextBox As System.Windows.Forms.TextBox
-    Private _countryComboBox As System.Windows.Forms.ComboBox
-    Private _detailsLayout As System.Windows.Forms.TableLayoutPanel
-    Private _firstNameLabel As System.Windows.Forms.Label
-    Private _lastNameLabel As System.Windows.Forms.Label
-    Private _emailLabel As System.Windows.Forms.Label
-    Private _firstNameTextBox As System.Windows.Forms.TextBox
-    Private _lastNameTextBox As System.Windows.Forms.TextBox
-    Private _emailTextBox As System.Windows.Forms.TextBox
-    Private _websiteLabel As System.Windows.Forms.Label
-    Private _notesLabel As System.Windows.Forms.Label
-    Private _websiteTextBox As System.Windows.Forms.TextBox
-    Private _saveButton As System.Windows.Forms.Button
-    Private _cancelButton As System.Windows.Forms.Button
-    Private _refreshButton As System.Windows.Forms.Button
-    Private _printButton As System.Windows.Forms.Button
-    Private _taxLabel As System.Windows.Forms.Label
-    Private _taxTextBox As System.Windows.Forms.TextBox
-    Private _totalLabel As System.Windows.Forms.Label
-    Private _addButton As System.Windows.Forms.Button
-    Private _editButton As System.Windows.Forms.Button
-    Private _removeButton As System.Windows.Forms.Button
-    Private _closeButton As System.Windows.Forms.Button
-    Private _balanceLabel As System.Windows.Forms.Label
-    Private _discountLabel As System.Windows.Forms.Label
-    Private _shippingLabel As System.Windows.Forms.Label
-    Private _subtotalLabel As System.Windows.Forms.Label
-    Private _orderLabel As System.Windows.Forms.Label
-    Private _orderTextBox As System.Windows.Forms.TextBox
-    Private _quantityLabel As System.Windows.Forms.Label
-    Private _priceLabel As System.Windows.Forms.Label
-    Private _quantityTextBox As System.Windows.Forms.TextBox
-    Private _browseButton As System.Windows.Forms.Button
-    Private _previewButton As System.Windows.Forms.Button
-    Private _priceTextBox As System.Windows.Forms.TextBox
-    Private _discountTextBox As System.Windows.Forms.TextBox
-    Private _shippingTextBox As System.Windows.Forms.TextBox
-    Private _balanceTextBox As System.Windows.Forms.TextBox
-    Private _actionButton As System.Windows.Forms.Button
+    Friend WithEvents DataEstrattiConto As System.Windows.Forms.DataGridView
+    Friend WithEvents TXTOrdine As System.Windows.Forms.Label
+    Friend WithEvents DescrizioneConto As System.Windows.Forms.TextBox
+    Friend WithEvents DescrizioneSottoConto As System.Windows.Forms.TextBox
+    Friend WithEvents SottoContoCampo As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents DescrizioneCespite As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.TextBox
+    Friend WithEvents Button6 As System.Windows.Forms.Label
+    Friend WithEvents Button5 As System.Windows.Forms.Label
+    Friend WithEvents InserimentoDal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cespiteCommonToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelSearch As System.Windows.Forms.Panel
+    Friend WithEvents ButtonFilter As System.Windows.Forms.Panel
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents DescrizioneBilancio As System.Windows.Forms.Label
+    Friend WithEvents TextBoxSottoConto As System.Windows.Forms.TextBox
+    Friend WithEvents Ordine As System.Windows.Forms.Label
+    Friend WithEvents Conto As System.Windows.Forms.Label
+    Friend WithEvents Codice As System.Windows.Forms.Label
+    Friend WithEvents DescrizioneCauseScarico As System.Windows.Forms.Label
+    Friend WithEvents SottoContoTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ContoBilancio As System.Windows.Forms.TextBox
+    Friend WithEvents OrdineTextBox As System.Windows.Forms.ComboBox
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents CAP As System.Windows.Forms.Label
+    Friend WithEvents Indirizzo As System.Windows.Forms.Label
+    Friend WithEvents LocalitaLabel As System.Windows.Forms.Label
+    Friend WithEvents DescrizioneLocalita As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxCap As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxIndirizzo As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxLocalita As System.Windows.Forms.Label
+    Friend WithEvents ButtonNuovoEstrattoConto As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.TextBox
+    Friend WithEvents idEstrattoContoTextBox As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Button
+    Friend WithEvents InserimentoAlLabel As System.Windows.Forms.Button
+    Friend WithEvents dataFineTextBox As System.Windows.Forms.Button
+    Friend WithEvents InserimentoFinoTextBox As System.Windows.Forms.Label
+    Friend WithEvents DataLabel As System.Windows.Forms.TextBox
+    Friend WithEvents DataTextBox As System.Windows.Forms.Label
+    Friend WithEvents idTipoProprietaTextBox As System.Windows.Forms.Button
+    Friend WithEvents Label25 As System.Windows.Forms.Button
+    Friend WithEvents ButtonSearch As System.Windows.Forms.Button
+    Friend WithEvents DescrizioneLabel As System.Windows.Forms.Button
+    Friend WithEvents DescrizioneTextBox As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents DescrizioneCausaleTextBox As System.Windows.Forms.Label
+    Friend WithEvents ButtonCausaleFind As System.Windows.Forms.Label
+    Friend WithEvents idCausaleTextBox As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.TextBox
+    Friend WithEvents importoInizialeTextBox As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents Button3 As System.Windows.Forms.Button
     ''' <summary>
     ''' The grid columns are held in separate typed fields, so every column can be reached directly
     ''' by name, not only through the grid's column collection.
     ''' </summary>
-    Private _gridColumn01 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn02 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn03 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn04 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn05 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn06 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn07 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn08 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn09 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn20 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn21 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn22 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn23 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn24 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn25 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn26 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn27 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn28 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn29 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn30 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn31 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn32 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn33 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn34 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn35 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn36 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn37 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn38 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _gridColumn39 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idEstrattoConto As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dataFine As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dataOrdine As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Data As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idTipoProprieta As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents descrizione As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents sottoConto As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataInserimento As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idScorta As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idCausale As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents importoIniziale As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Importo As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents importoFinale As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idRifCassa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idRifBanca As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idRifFornitori As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idRifClienti As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idRifAmministratori As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idRifInquilini As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Storico As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Origine As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataModifica As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Completa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idFornitore As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idCliente As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idAmministratore As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idInquilino As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idCassa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idBanca As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idFattura As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idRata As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Note As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents RifFornitore As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents RifFornitoreFinale As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents NoteFornitore As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents RifCliente As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents RifClienteFinale As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents NoteCliente As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents idCollegato As System.Windows.Forms.DataGridViewTextBoxColumn
 
     ''' <summary>
     ''' This is a public field, so code outside the form can overwrite it with any Integer,
@@ -187,6 +186,7 @@ Partial Public NotInheritable Class AllocationForm
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        CompleteLayout()
     End Sub
 
 End Class

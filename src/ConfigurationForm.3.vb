@@ -343,7 +343,7 @@ Partial Public NotInheritable Class ConfigurationForm
         Ok.Visible = True
     End Sub
 
-    Private Sub OnSearchClick(ByVal Sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSearchClick(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         Ok.Visible = False
         ' This requires the tree to hold at least one root node; Nodes(0) throws on an empty tree.
         Ok.SelectedNode = Ok.Nodes(0)
@@ -386,7 +386,9 @@ Partial Public NotInheritable Class ConfigurationForm
 
     Private Sub BeginSearch()
         Dim nodes As TreeNodeCollection = Ok.Nodes
-        ' Examine and act on each node.
+        ' Examine and act on each node. The key of an earlier search's first match is dropped, so
+        ' a search that finds nothing says so.
+        _currentPath = Nothing
         _awaitingFirstMatch = True
         For Each node As TreeNode In nodes
             ' Recurse to handle child nodes.
@@ -464,7 +466,7 @@ Partial Public NotInheritable Class ConfigurationForm
         exml.DecryptDocument()
     End Sub
 
-    Private Sub OnCollapseAllClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCollapseAllClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DNo.Click
         'Disabilita il diseno per l'ottimizzazione del refresh
         Ok.Visible = False
         Ok.CollapseAll()
@@ -472,7 +474,7 @@ Partial Public NotInheritable Class ConfigurationForm
         Ok.Visible = True
     End Sub
 
-    Private Sub OnExpandAllClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnExpandAllClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _optionsButton.Click
         'Disabilita il diseno per l'ottimizzazione del refresh
         Ok.Visible = False
         Ok.ExpandAll()

@@ -98,7 +98,6 @@ Partial Public NotInheritable Class ConfigurationForm
                     idLavoro = lavoriIterator.Current.Value
 
                     If idLavoro = "CW.04.B30.000.003" Then
-                        Stop
                     End If
 
                     lavoriIterator.Current.MoveToNext()
@@ -537,10 +536,10 @@ Partial Public NotInheritable Class ConfigurationForm
         If files.Count > 0 Then
 
             ' The BindingSource exposes the dictionary as KeyValuePair items. The combo displays
-            ' the full path, and SelectedValue gives the file name without its extension.
+            ' the full path, and SelectedValue gives that path, which the node commands open.
             PriceListComboBox.DataSource = New BindingSource(files, Nothing)
             PriceListComboBox.DisplayMember = "Key"
-            PriceListComboBox.ValueMember = "Value"
+            PriceListComboBox.ValueMember = "Key"
 
         End If
     End Sub

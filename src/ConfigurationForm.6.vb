@@ -5,7 +5,7 @@ Partial Public NotInheritable Class ConfigurationForm
 
 #Region "Popola Capitoli"
 
-    Private Sub ResetComboColor(ByVal e As Object, ByVal s As System.EventArgs)
+    Private Sub ResetComboColor(ByVal e As Object, ByVal s As System.EventArgs) Handles ComboBox1.Enter
         Cmb_Strut.BackColor = Control.DefaultBackColor
     End Sub
 
@@ -17,7 +17,7 @@ Partial Public NotInheritable Class ConfigurationForm
         DecryptElements(False)
     End Sub
 
-    Private Sub HandleEnterKey(ByVal e As Object, ByVal s As KeyEventArgs) Handles Me.Activated
+    Private Sub HandleEnterKey(ByVal e As Object, ByVal s As KeyEventArgs) Handles _inputBox.KeyDown
         ' The search runs only on Enter (key 13) and only when more than one character is typed.
         If s.KeyValue = 13 Then
             If GetInputBox.Text.Length > 1 Then
@@ -26,7 +26,7 @@ Partial Public NotInheritable Class ConfigurationForm
         End If
     End Sub
 
-    Private Sub HighlightEmptyCombo(ByVal e As Object, ByVal s As System.EventArgs)
+    Private Sub HighlightEmptyCombo(ByVal e As Object, ByVal s As System.EventArgs) Handles ComboBox1.Leave
         ' This assumes the tree always has a first node. The reset path adds the "-" placeholder
         ' for that reason.
         If tvw_Capitoli.Nodes(0).Nodes.Count = 0 Then
@@ -36,7 +36,7 @@ Partial Public NotInheritable Class ConfigurationForm
 
 #End Region
 
-    Private Sub ResetOnComboChange(ByVal e As Object, ByVal s As EventArgs)
+    Private Sub ResetOnComboChange(ByVal e As Object, ByVal s As EventArgs) Handles ComboBox1.SelectionChangeCommitted
 
         txt_Ind_Intermedio.Text = String.Empty
         GetInputBox.Text = String.Empty
@@ -54,7 +54,7 @@ Partial Public NotInheritable Class ConfigurationForm
         End If
     End Sub
 
-    Private Sub UpdateSearchState(ByVal e As Object, ByVal s As EventArgs)
+    Private Sub UpdateSearchState(ByVal e As Object, ByVal s As EventArgs) Handles ComboBox2.SelectionChangeCommitted
 
         ' VB's And evaluates both sides. The tree reloads without a search only when both the
         ' project and the search text are empty.
@@ -83,7 +83,7 @@ Partial Public NotInheritable Class ConfigurationForm
     ''' Cliccando un nodo del tree view lo seleziono e la tabella capitoli
     ''' lo aggiorna automatico
     ''' </summary>
-    Private Sub ShowNodeDetails(ByVal e As Object, ByVal s As TreeViewEventArgs)
+    Private Sub ShowNodeDetails(ByVal e As Object, ByVal s As TreeViewEventArgs) Handles TreeViewSpecie.AfterSelect
         txt_Desc_Capitolo.Text = s.Node.Text
         btn_Modifica.Enabled = False
         btn_NewCap.Enabled = False
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class ConfigurationForm
 
     End Sub
 
-    Private Sub HandleNodeClick(ByVal e As Object, ByVal s As TreeNodeMouseClickEventArgs)
+    Private Sub HandleNodeClick(ByVal e As Object, ByVal s As TreeNodeMouseClickEventArgs) Handles TreeViewSpecie.NodeMouseClick
         ' Only nodes without tooltip text, which carry no item details, are expanded. Children are
         ' loaded only the first time, so a second click does not load them again.
         If s.Node.ToolTipText = String.Empty Then
@@ -214,7 +214,7 @@ Partial Public NotInheritable Class ConfigurationForm
 
     End Sub
 
-    Private Sub CommitNodeEdit(ByVal e As Object, ByVal s As EventArgs)
+    Private Sub CommitNodeEdit(ByVal e As Object, ByVal s As EventArgs) Handles Button13.Click
         tvw_Capitoli.SelectedNode.BackColor = Color.White
         tvw_Capitoli.Enabled = True
         btn_Modifica.Enabled = False
@@ -244,7 +244,7 @@ Partial Public NotInheritable Class ConfigurationForm
         DecryptElements(False)
     End Sub
 
-    Private Sub BeginNodeEdit(ByVal e As Object, ByVal s As EventArgs)
+    Private Sub BeginNodeEdit(ByVal e As Object, ByVal s As EventArgs) Handles TextBox4.Click
         ' The tree is disabled during editing so the selection cannot change. Commit and cancel
         ' both restore the colour and re-enable it.
         tvw_Capitoli.SelectedNode.BackColor = Color.Aqua
@@ -307,7 +307,7 @@ Partial Public NotInheritable Class ConfigurationForm
         End If
     End Sub
 
-    Private Sub CancelNodeEdit(ByVal e As Object, ByVal s As EventArgs)
+    Private Sub CancelNodeEdit(ByVal e As Object, ByVal s As EventArgs) Handles Button8.Click
         tvw_Capitoli.SelectedNode.BackColor = Color.White
         tvw_Capitoli.Enabled = True
         btn_Modifica.Enabled = False

@@ -4,7 +4,7 @@ Partial Public NotInheritable Class ConfigurationForm
 #Region "pulsanti Aggiungi Nodo, Modifica Nodo (attivazione), Cancella nodo, Esci"
 
     'aggiungi articolo
-    Private Sub OnAddNodeClick(e As System.Object, [as] As System.EventArgs)
+    Private Sub OnAddNodeClick(e As System.Object, [as] As System.EventArgs) Handles TextBox1.Click
 
         ' The while loops below keep trying codes until the store has none with that code for the
         ' selected entity. A node must be selected, or SelectedNode.Level throws.
@@ -94,7 +94,7 @@ Partial Public NotInheritable Class ConfigurationForm
             ' The new entry goes under the selected node's parent, so it becomes a sibling. This
             ' needs Level of at least 1.
             Dim tmpNode As TreeNode = Me.TreeView1.SelectedNode.Parent.Nodes.Add(codart, descrart)
-            tmpNode.ToolTipText = "U.M. : " & prezzoe & " Prezzo : " & unive
+            tmpNode.ToolTipText = "U.M. : " & unive & " Prezzo : " & prezzoe
 
             ActivationState.SaveXmlEntry("00", String.Empty, txt_descr1.Text, txt_descr2.Text, codart, txt_descr3.Text, txt_unimis.Text, txt_prezzoe.Text, Me.com_ent.SelectedValue.ToString)
 
@@ -143,7 +143,7 @@ Partial Public NotInheritable Class ConfigurationForm
         End If
     End Sub
 
-    Private Sub OnSaveNodeClick(e As System.Object, [as] As System.EventArgs)
+    Private Sub OnSaveNodeClick(e As System.Object, [as] As System.EventArgs) Handles Button12.Click
         Me.TreeView1.SelectedNode.BackColor = Color.White
 
         Me.TreeView1.Enabled = True

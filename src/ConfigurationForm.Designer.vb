@@ -9,7 +9,7 @@ Partial Public NotInheritable Class ConfigurationForm
     'Può essere modificata in Progettazione Windows Form.  
     'Non modificarla nell'editor del codice.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponent() Handles Me.Activated
+    Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
         Dim TreeNode3 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("mat/edili")
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ConfigurationForm))

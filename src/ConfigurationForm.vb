@@ -7,46 +7,46 @@ Partial Public NotInheritable Class ConfigurationForm
 
     'Richiesto da Progettazione Windows Form
 
-    Dim _secondaryButton As Button
-    Dim _firstLabel As Label
-    Dim _secondLabel As Label
-    Dim _optionCheckBox As CheckBox
-    Dim _navigationTree As TreeView
-    Dim _actionButton As Button
-    Dim _selectorComboBox As ComboBox
-    Dim _browseButton As Button
-    Dim _selectorLabel As Label
-    Dim _secondComboBox As ComboBox
-    Dim _thirdLabel As Label
-    Dim _fourthLabel As Label
-    Dim _toolTip As System.Windows.Forms.ToolTip
-    Dim _fieldTextBox1 As System.Windows.Forms.TextBox
-    Dim _fieldTextBox2 As System.Windows.Forms.TextBox
-    Dim _fieldTextBox3 As System.Windows.Forms.TextBox
-    Dim _fieldTextBox4 As System.Windows.Forms.TextBox
-    Dim _fieldTextBox5 As System.Windows.Forms.TextBox
-    Dim _fieldTextBox6 As System.Windows.Forms.TextBox
-    Dim _fieldTextBox7 As System.Windows.Forms.TextBox
-    Dim _commandButton1 As System.Windows.Forms.Button
-    Dim _commandButton2 As System.Windows.Forms.Button
-    Dim _commandButton3 As System.Windows.Forms.Button
-    Dim _valueTextBox1 As System.Windows.Forms.TextBox
-    Dim _valueTextBox2 As System.Windows.Forms.TextBox
-    Dim _valueLabel1 As System.Windows.Forms.Label
-    Dim _valueLabel2 As System.Windows.Forms.Label
-    Dim _valueLabel3 As System.Windows.Forms.Label
-    Dim _valueLabel4 As System.Windows.Forms.Label
-    Dim _valueLabel5 As System.Windows.Forms.Label
-    Dim _valueLabel6 As System.Windows.Forms.Label
-    Dim _valueLabel7 As System.Windows.Forms.Label
-    Dim _valueLabel8 As System.Windows.Forms.Label
-    Dim _valueLabel9 As System.Windows.Forms.Label
-    Dim _valueLabel10 As System.Windows.Forms.Label
-    Dim _confirmButton As System.Windows.Forms.Button
-    Dim _cancelButton As System.Windows.Forms.Button
-    Dim _detailPanel As System.Windows.Forms.Panel
-    Dim _searchTextBox As System.Windows.Forms.TextBox
-    Dim _searchButton As System.Windows.Forms.Button
+    Friend WithEvents DNo As Button
+    Friend WithEvents linguaaggio As Label
+    Friend WithEvents lingua As Label
+    Friend WithEvents CheckBox1 As CheckBox
+    Friend WithEvents TreeViewSpecie As TreeView
+    Friend WithEvents Button1 As Button
+    Friend WithEvents ComboBox1 As ComboBox
+    Friend WithEvents Button3 As Button
+    Friend WithEvents Label2 As Label
+    Friend WithEvents ComboBox2 As ComboBox
+    Friend WithEvents Button2 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents ToolTipEUR As System.Windows.Forms.ToolTip
+    Friend WithEvents n130 As System.Windows.Forms.TextBox
+    Friend WithEvents Button4 As System.Windows.Forms.TextBox
+    Friend WithEvents Button5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents Button6 As System.Windows.Forms.TextBox
+    Friend WithEvents Button7 As System.Windows.Forms.TextBox
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents TextBox1 As System.Windows.Forms.Button
+    Friend WithEvents TextBox4 As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Button9 As System.Windows.Forms.Label
+    Friend WithEvents Button10 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents TextBox16 As System.Windows.Forms.TextBox
+    Friend WithEvents Button11 As System.Windows.Forms.Button
 
     Private _resultTree As New TreeView
     ''' <summary>

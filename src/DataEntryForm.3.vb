@@ -1,16 +1,14 @@
 Partial Public NotInheritable Class DataEntryForm
     Inherits Form
 
-    Private _mouseDownY As Integer
-
-    Private Sub HandleCellDragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub HandleCellDragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DgElencoPrezzi.DragDrop
         Dim sFmt As String
         sFmt = e.Data.GetData(GetType(String))
         ' The dropped text goes into whichever cell is current, not the cell under the pointer.
         PriceGrid.CurrentCell.Value = sFmt
     End Sub
 
-    Private Sub HandleCellDragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub HandleCellDragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DgElencoPrezzi.DragEnter
         ' Only text may be dropped, and only as a copy; any other data shows the no-drop cursor.
         If e.Data.GetDataPresent(GetType(String)) Then
             e.Effect = System.Windows.Forms.DragDropEffects.Copy
@@ -20,7 +18,7 @@ Partial Public NotInheritable Class DataEntryForm
 
     End Sub
 
-    Private Sub HandleSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleSelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgElencoPrezzi.SelectionChanged
         Dim tr As Integer
         Dim rws As Integer
         If PriceGrid.SelectedCells.Count > 0 Then
@@ -132,7 +130,7 @@ Partial Public NotInheritable Class DataEntryForm
     End Sub
 
     Private Sub HandleKeyDown(ByVal sender As Object, _
-   ByVal e As KeyEventArgs)
+   ByVal e As KeyEventArgs) Handles txtcodart.KeyDown, txtDescrizioneEstesa.KeyDown, txtunmisdes.KeyDown, txtpercentdiscount.KeyDown, txtdescrizione.KeyDown, txtcodvocecap.KeyDown
         If e.KeyCode = Keys.Enter And PriceGrid.CurrentCell IsNot Nothing Then
             PriceGrid.Focus()
         End If
@@ -145,10 +143,12 @@ Partial Public NotInheritable Class DataEntryForm
         End If
     End Sub
 
-    Private Sub HandleGridLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleGridLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles DgElencoPrezzi.Leave
         ' RecalculateAll reads CurrentCell.RowIndex, so it must not run without a current cell.
         If Not PriceGrid.CurrentCell Is Nothing Then
             Call RecalculateAll()
+            ' The group's header then gets the group's sums, and the total box the overall total.
+            RecalculateGroup(PriceGrid.CurrentCell.RowIndex)
         End If
     End Sub
 
@@ -231,11 +231,11 @@ Partial Public NotInheritable Class DataEntryForm
         ' Column 7 and column 9 totals are summed from the rows after tr up to the next "S" row.
         For rws = tr + 1 To PriceGrid.Rows.Count - 1
             If PriceGrid.Rows(rws).Cells(2).Value = "S" Then Exit For
-            If UCase(PriceGrid.Rows(rws).Cells(2).Value) = "S" Then
+            If UCase(PriceGrid.Rows(rws).Cells(2).Value) <> "S" Then
                 If PriceGrid.Rows(rws).Cells(7).Value <> String.Empty Then
                     var_sma_1 += PriceGrid.Rows(rws).Cells(7).Value
                 End If
-                If PriceGrid.Rows(rws).Cells(9).Value Then
+                If IsNumeric(PriceGrid.Rows(rws).Cells(9).Value) Then
                     var_sma_2 += PriceGrid.Rows(rws).Cells(9).Value
                 End If
             End If
@@ -246,11 +246,11 @@ Partial Public NotInheritable Class DataEntryForm
                 rw = rws
                 Exit For
             End If
-            If UCase(PriceGrid.Rows(rws).Cells(2).Value) = "S" Then
+            If UCase(PriceGrid.Rows(rws).Cells(2).Value) <> "S" Then
                 If PriceGrid.Rows(rws).Cells(7).Value <> String.Empty Then
                     var_sma_1 += PriceGrid.Rows(rws).Cells(7).Value
                 End If
-                If PriceGrid.Rows(rws).Cells(9).Value Then
+                If IsNumeric(PriceGrid.Rows(rws).Cells(9).Value) Then
                     var_sma_2 += PriceGrid.Rows(rws).Cells(9).Value
                 End If
             End If

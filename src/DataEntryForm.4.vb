@@ -182,7 +182,7 @@ Partial Public Class DataEntryForm
         Next
 
     End Sub
-    Private Sub HandleCellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
+    Private Sub HandleCellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles DgElencoPrezzi.CellPainting
         ' Header cells have index -1, and this test also leaves out the first row and the first
         ' column.
         If e.ColumnIndex >= 1 And e.RowIndex >= 1 Then
@@ -191,10 +191,10 @@ Partial Public Class DataEntryForm
                     e.AdvancedBorderStyle.Right = DataGridViewAdvancedCellBorderStyle.None
                 End If
             Else
-                If LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = "Pbp" Or LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = "Ft1" Then
+                If LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = "pbp" Or LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = "ft1" Then
                     e.AdvancedBorderStyle.Right = DataGridViewAdvancedCellBorderStyle.None
                 End If
-                If LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = "Nic" Or LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = StringDecoder.Decode(-413561704) Then
+                If LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = "nic" Or LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = StringDecoder.Decode(-413561704) Then
                     ' These are the heading colours for the row. The red numart and white codart
                     ' cells below override them only when numart is not empty.
                     e.CellStyle.BackColor = Color.FromArgb(86, 126, 182)
@@ -241,7 +241,7 @@ Partial Public Class DataEntryForm
                 End If
 
             End If
-            If Not LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = "Art" Then
+            If Not LCase(prz.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = "art" Then
                 If LCase(prz.Columns(e.ColumnIndex).Name) = "codart" Then
                     ' The codart text is hidden by drawing it in the background colour, both when
                     ' selected and when not.

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class DataEntryForm
 
 #Region "Private Methods"
 
-  Private Sub ValidateCellValue(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+  Private Sub ValidateCellValue(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgElencoPrezzi.CellEndEdit
     '' controlli che modificano i campi impostati sulla Materia
     If (e.RowIndex >= 1) And (e.ColumnIndex >= 1) Then
 
@@ -141,7 +141,7 @@ Partial Public NotInheritable Class DataEntryForm
     encXml.DecryptDocument()
   End Sub
 
-  Private Sub CommitCurrentCell(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub CommitCurrentCell(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDescrizioneEstesa.Leave
     If dgvElencoPrezzi.CurrentCell IsNot Nothing Then
       UpdateGroupLabel()
     End If
@@ -163,7 +163,7 @@ Partial Public NotInheritable Class DataEntryForm
     End If
   End Sub
 
-  Private Sub RefreshRowOnChange(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub RefreshRowOnChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtunmisdes.Leave
     If dgvElencoPrezzi.CurrentCell IsNot Nothing Then
       PropagateTextToRows()
     End If
@@ -175,7 +175,7 @@ Partial Public NotInheritable Class DataEntryForm
     End If
   End Sub
 
-  Private Sub MoveRowUpOnChange(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub MoveRowUpOnChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtpercentdiscount.Leave, txtdescrizione.Leave
     If dgvElencoPrezzi.CurrentCell IsNot Nothing Then
       RecalculateRowPercentages()
     End If
@@ -390,7 +390,7 @@ Partial Public NotInheritable Class DataEntryForm
 
 #End Region
 
-  Private Sub RefreshRowOrder(sender As Object, e As EventArgs)
+  Private Sub RefreshRowOrder(sender As Object, e As EventArgs) Handles txtcodvocecap.Leave
     If dgvElencoPrezzi.CurrentCell IsNot Nothing Then
       ApplyLabelToRows()
       RecalculateRowPercentages()

@@ -8,57 +8,57 @@ Partial Public NotInheritable Class DataEntryForm
     Private _components As System.ComponentModel.IContainer
 
     ''' <summary>
-    ''' These control fields are declared without WithEvents, so a Handles clause cannot bind to
-    ''' them; handlers must be attached with AddHandler.
+    ''' The designer's controls, under the designer's names. They are declared WithEvents, so the
+    ''' pieces join their handlers with Handles clauses.
     ''' </summary>
-    Private _dataGrid As System.Windows.Forms.DataGridView
-    Private _idBox As System.Windows.Forms.TextBox
-    Private _nameBox As System.Windows.Forms.TextBox
-    Private _addressBox As System.Windows.Forms.TextBox
-    Private _phoneBox As System.Windows.Forms.TextBox
-    Private _emailBox As System.Windows.Forms.TextBox
-    Private _idLabel As System.Windows.Forms.Label
-    Private _nameLabel As System.Windows.Forms.Label
-    Private _addressLabel As System.Windows.Forms.Label
-    Private _phoneLabel As System.Windows.Forms.Label
-    Private _emailLabel As System.Windows.Forms.Label
-    Private _dateLabel As System.Windows.Forms.Label
-    Private _dateBox As System.Windows.Forms.TextBox
-    Private _notesLabel As System.Windows.Forms.Label
-    Private _statusLabel As System.Windows.Forms.Label
-    Private _totalLabel As System.Windows.Forms.Label
-    Private _totalBox As System.Windows.Forms.TextBox
-    Private _summaryLabel As System.Windows.Forms.Label
-    Private _submitButton As System.Windows.Forms.Button
-    Private _resultLabel As System.Windows.Forms.Label
-    Private _dataColumn01 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn02 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn03 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn04 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn05 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn06 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn07 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn08 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn09 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn20 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn21 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn22 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn23 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn24 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn25 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn26 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn27 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Private _dataColumn28 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DgElencoPrezzi As System.Windows.Forms.DataGridView
+    Friend WithEvents txtcodart As System.Windows.Forms.TextBox
+    Friend WithEvents txtDescrizioneEstesa As System.Windows.Forms.TextBox
+    Friend WithEvents txtunmisdes As System.Windows.Forms.TextBox
+    Friend WithEvents txtpercentdiscount As System.Windows.Forms.TextBox
+    Friend WithEvents txtdescrizione As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtcodvocecap As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtPrezzoTotale As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents btnsave As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Campo_CODART As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_SUBCODART As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_TIPART As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_ORDDRFRISORSA As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_TIPOLOGIA As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_CODVOCECAP As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_VOCECAP_SUPER As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_CODTARIFFARIO As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_DESCRIZIONE As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_DESCRIZIONEESTESA As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_TICOP As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_UNMISDES As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents campo_co As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_QUANTITA As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_PREZZOBASE As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_PREZZOUNITARIO As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_NOTE As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_FLAG_PR_CM As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_VALORE_QUANTITA As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_PREZZO_TOTALE As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents campo_importo_manodopera As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_FORMULA_TECNICHE As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_MISURE As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_IMPORTI_SICUREZZA As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_DESCR_RIS As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_AUX_1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_AUX_2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Campo_AUX_3 As System.Windows.Forms.DataGridViewTextBoxColumn
 
     ''' <summary>
     ''' Starts at 0, which is also the first valid grid row index, so it cannot mark "no row

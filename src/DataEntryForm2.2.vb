@@ -21,9 +21,9 @@ Partial Public NotInheritable Class DataEntryForm2
 
         If GridEditorForm.MainTable.Rows.Count = 0 Then
             MsgBox("Nessuna Elemento Inserito ", MsgBoxStyle.OkOnly, "")
-            ' Close does not leave this method. Execution continues after the If block into the
-            ' field and formatting steps, using whatever the boxes and amount fields already hold.
+            ' Close does not leave this method, so Exit Sub does, as in the "Hai Finito" branch.
             Me.Close()
+            Exit Sub
         Else
 
             ' With no archived statement, the stage index defaults to 1.

@@ -8,7 +8,7 @@ Partial Public NotInheritable Class DataEntryForm2
     ''' refreshes the total. For example, an amount of 200 at 15 gives 30, and with the other lines
     ''' at 0, 0 and 12 the total is 42.
     ''' </summary>
-    Private Sub CalculateFirstRow(ByVal e As Object, ByVal [as] As EventArgs)
+    Private Sub CalculateFirstRow(ByVal e As Object, ByVal [as] As EventArgs) Handles EighthTextBox.Leave
         ' Empty cost boxes are set to 0 first so the CDbl calls in the total never receive an
         ' empty string, which would throw.
         If Me.GetTwelfthTextBox().Text = String.Empty Then
@@ -55,7 +55,7 @@ Partial Public NotInheritable Class DataEntryForm2
     ''' <summary>
     ''' Same steps as the first line, but it reads the ninth box and writes the second cost line.
     ''' </summary>
-    Private Sub CalculateSecondRow(ByVal e As Object, ByVal [as] As EventArgs)
+    Private Sub CalculateSecondRow(ByVal e As Object, ByVal [as] As EventArgs) Handles NinthTextBox.Leave
         If Me.GetTwelfthTextBox().Text = String.Empty Then
             Me.GetTwelfthTextBox().Text = 0D
         End If
@@ -93,7 +93,7 @@ Partial Public NotInheritable Class DataEntryForm2
     ''' <summary>
     ''' Same steps as the first line, but it reads the tenth box and writes the third cost line.
     ''' </summary>
-    Private Sub CalculateThirdRow(ByVal e As Object, ByVal [as] As EventArgs)
+    Private Sub CalculateThirdRow(ByVal e As Object, ByVal [as] As EventArgs) Handles TenthTextBox.Leave
         If Me.GetTwelfthTextBox().Text = String.Empty Then
             Me.GetTwelfthTextBox().Text = 0D
         End If
@@ -137,7 +137,7 @@ Partial Public NotInheritable Class DataEntryForm2
     ''' Same steps as the first line, but it reads the eleventh box and writes the fourth cost line,
     ''' held in the VAT box.
     ''' </summary>
-    Private Sub CalculateFourthRow(ByVal e As Object, ByVal [as] As EventArgs)
+    Private Sub CalculateFourthRow(ByVal e As Object, ByVal [as] As EventArgs) Handles EleventhTextBox.Leave
         If Me.GetTwelfthTextBox().Text = String.Empty Then
             Me.GetTwelfthTextBox().Text = 0D
         End If
@@ -173,7 +173,7 @@ Partial Public NotInheritable Class DataEntryForm2
         ActivationState.WriteLogEntry(String.Format(StringDecoder.Decode(-413565788), Me.GetEleventhTextBox().Text.ToString))
     End Sub
 
-    Private Sub FormatTotalOnLeave(ByVal e As Object, ByVal [as] As EventArgs)
+    Private Sub FormatTotalOnLeave(ByVal e As Object, ByVal [as] As EventArgs) Handles EighteenthTextBox.Leave
         ' If the text cannot be formatted as currency, the empty Catch leaves it unchanged.
         Try
             Me.GetEighteenthTextBox().Text = FormatCurrency(Me.GetEighteenthTextBox().Text)
@@ -183,7 +183,7 @@ Partial Public NotInheritable Class DataEntryForm2
 
 #End Region
 
-    Private Sub RemoveSelectedRowAndClose(ByVal e As Object, ByVal [as] As EventArgs)
+    Private Sub RemoveSelectedRowAndClose(ByVal e As Object, ByVal [as] As EventArgs) Handles CancelButton.Click
         ' Only the last summary row is checked, and an empty table skips removal.
         Dim riga_riep As Integer = GridEditorForm.ArchiveTable.Rows.Count
 
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class DataEntryForm2
         Me.Close()
     End Sub
 
-    Private Sub CalculateAndShowMain(ByVal e As Object, ByVal [as] As EventArgs)
+    Private Sub CalculateAndShowMain(ByVal e As Object, ByVal [as] As EventArgs) Handles SubmitButton.Click
         ' The row is saved before the main form is shown, so that form sees the new entry.
         SaveEntryRow()
         AppContext.GetForms().GetMainForm().Show()

@@ -3,7 +3,7 @@ Partial Public NotInheritable Class DataEntryForm2
 
 #Region " Eventi Controlli "
 
-   Private Sub btnSalva_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub btnSalva_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThirdButton.Click
 
       ' The current entry is saved first so the exported table includes it.
       Me.SaveEntryRow()

@@ -1,7 +1,7 @@
 Partial Public NotInheritable Class DataEntryForm2
     Inherits System.Windows.Forms.Form
 
-    Private Sub RecalculateDifference(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RecalculateDifference(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SixthTextBox.Leave
         
         ' Both fields must hold text CDbl can convert. Empty or non-numeric input throws here,
         ' because this handler has no Try.
@@ -21,7 +21,7 @@ Partial Public NotInheritable Class DataEntryForm2
         
     End Sub
 
-    Private Sub FormatAmountFields(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FormatAmountFields(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SeventeenthTextBox.Leave
 
         ' A conversion failure is swallowed, leaving any field not yet reached unchanged.
         Try

@@ -52,7 +52,7 @@ Public NotInheritable Class DataReportForm
 
 
                 'se è una riga di analisi
-                If UCase(row.Cells("IMPORTO_RIGA").Value) = "#AnalisiNsp" Then
+                If UCase(row.Cells("IMPORTO_RIGA").Value) = "#ANALISINSP" Then
 
                     codice = row.Cells("CODICE").Value
                     descrizione = row.Cells("DESCRIZIONE").Value
@@ -67,7 +67,7 @@ Public NotInheritable Class DataReportForm
 
 
                 'se e' una riga di dettaglio
-                If UCase(row.Cells("IMPORTO_RIGA").Value) = "AnalisiNsp" Then
+                If UCase(row.Cells("IMPORTO_RIGA").Value) = "ANALISINSP" Then
 
                     'aggiungo i codici perche il doppio clic li rimuove
                     nuovaRiga("CODICE") = codice
@@ -89,7 +89,7 @@ Public NotInheritable Class DataReportForm
                 End If
 
                 'se è una riga avanzamento
-                If UCase(row.Cells("IMPORTO_RIGA").Value) = "Prev" Then
+                If UCase(row.Cells("IMPORTO_RIGA").Value) = "PREV" Then
                     ' This is a positional add, so the two values fill the first two columns.
                     ' NR_RIGA takes its default, which was fixed at 1 when the column was created,
                     ' not the current RowIndex.
@@ -97,7 +97,7 @@ Public NotInheritable Class DataReportForm
                 End If
 
                 'controllo se la riga richiede il numero
-                If UCase(row.Cells("IMPORTO_RIGA").Value) = "NR_Riga" Then
+                If UCase(row.Cells("IMPORTO_RIGA").Value) = "NR_RIGA" Then
                     'incremento il nr riga con codice
                     RowIndex = RowIndex + 1
 

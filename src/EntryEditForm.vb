@@ -10,6 +10,7 @@ Partial Public NotInheritable Class EntryEditForm
 
     Sub New()
         InitializeComponent()
+        AddPrintOptions()
     End Sub
 
     Private Sub EntryEditForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load

@@ -11,6 +11,7 @@ Public NotInheritable Class EntryForm
 
 
         InitializeComponent()
+        AddDataColumns()
     End Sub
 
     Public ActiveRow As Integer
@@ -31,7 +32,7 @@ Public NotInheritable Class EntryForm
         Try
             ' The editor form stays disabled while this dialog is open. It is re-enabled only when
             ' the user confirms the close in FormClosing.
-            AppContext.Forms.EditorForm.Enabled = 0
+            AppContext.Forms.PriceListForm.Enabled = 0
             CountBox.BackColor = Color.White
             Dim riga As Integer
             Dim codice As Integer
@@ -85,12 +86,12 @@ Public NotInheritable Class EntryForm
 
             Dim riga1 As Integer = 1
             Dim loop1, loop2 As Integer
-            Dim righe As Integer = AppContext.Forms.EditorForm.DataGrid.Rows.Count - 1
+            Dim righe As Integer = AppContext.Forms.PriceListForm.PriceGrid.Rows.Count - 1
             Dim conta As Integer = 0
             ' This count only feeds the progress text "c1 of conta". It does not limit the loop
             ' below.
-            For loop1 = 0 To AppContext.Forms.EditorForm.DataGrid.RowCount() - 1
-                If AppContext.Forms.EditorForm.DataGrid.Rows(loop1).Cells(StringDecoder.Decode(-413594229)).Value = StringDecoder.Decode(-413579115) Then
+            For loop1 = 0 To AppContext.Forms.PriceListForm.PriceGrid.RowCount() - 1
+                If AppContext.Forms.PriceListForm.PriceGrid.Rows(loop1).Cells(StringDecoder.Decode(-413594229)).Value = StringDecoder.Decode(-413579115) Then
                     conta = conta + 1
                 End If
             Next
@@ -102,14 +103,14 @@ Public NotInheritable Class EntryForm
             AppContext.Forms.WaitForm.StatusLabel.Refresh()
             ' Rows with any of the four excluded status values are skipped. Every other row adds
             ' one grid row at riga1, and riga1 then advances, so grid rows keep the source order.
-            For Each row In AppContext.Forms.EditorForm.DataGrid.Rows
+            For Each row In AppContext.Forms.PriceListForm.PriceGrid.Rows
                 If row.Cells(StringDecoder.Decode(-413594229)).Value <> StringDecoder.Decode(-413575750) Then
                     If row.Cells(StringDecoder.Decode(-413594229)).Value <> StringDecoder.Decode(-413575853) Then
                         If row.Cells(StringDecoder.Decode(-413594229)).Value <> StringDecoder.Decode(-413575869) Then
                             If row.Cells(StringDecoder.Decode(-413594229)).Value <> StringDecoder.Decode(-413560918) Then
                                 ' RowsAdded runs inside this Add, before the cells below are
                                 ' filled. It therefore sees the new row only as Add left it.
-                                EntryGrid.Rows.Add(AppContext.Forms.EditorForm.DataGrid.Rows)
+                                EntryGrid.Rows.Add(AppContext.Forms.PriceListForm.PriceGrid.Rows)
                                 ' A row with the counted status keeps its own id in the Id column
                                 ' and is remembered in riga. A row with the other listed status
                                 ' gets riga as its Id and its own id in Key, which ties it to the
@@ -245,7 +246,7 @@ Public NotInheritable Class EntryForm
                         If sRow(StringDecoder.Decode(-413594229)) <> StringDecoder.Decode(-413575853) Then
                             If sRow(StringDecoder.Decode(-413594229)) <> StringDecoder.Decode(-413575869) Then
                                 If sRow(StringDecoder.Decode(-413594229)) <> StringDecoder.Decode(-413560918) Then
-                                    EntryGrid.Rows.Add(AppContext.Forms.EditorForm.DataGrid.Rows)
+                                    EntryGrid.Rows.Add(AppContext.Forms.PriceListForm.PriceGrid.Rows)
                                     If sRow(StringDecoder.Decode(-413594229)) = StringDecoder.Decode(-413579115) Then
                                         c2 = c2 + 1
                                         AppContext.Forms.WaitForm.StatusLabel.Text = StringDecoder.Decode(-413658694) & c2.ToString & StringDecoder.Decode(-413542606) & dtrows1.ToString
@@ -644,15 +645,14 @@ Public NotInheritable Class EntryForm
             MsgBox(StringDecoder.Decode(-413658832))
             eseguire = False
         End If
-        ' Builds a map from date to statement number out of MainTable. An entry is added only when
-        ' the number differs from the previous row's. deleteGroup starts at 0, so the first row is
-        ' added unless its number is 0. Two different numbers on the same date make Add throw,
-        ' because the key already exists.
+        ' Builds a map from date to statement number out of MainTable. An entry is written only
+        ' when the number differs from the previous row's. deleteGroup starts at 0, so the first
+        ' row is written unless its number is 0. A date met again keeps the later number.
         Dim deleteGroup As Integer
         If GridEditorForm.MainTable.Rows.Count > 0 Then
             For Each dgr In GridEditorForm.MainTable.Rows
                 If dgr(StringDecoder.Decode(-413593639)) <> deleteGroup Then
-                    daSalvare.Add(dgr(StringDecoder.Decode(-413593620)).ToString, CInt(dgr(StringDecoder.Decode(-413593639))))
+                    daSalvare(dgr(StringDecoder.Decode(-413593620)).ToString) = CInt(dgr(StringDecoder.Decode(-413593639)))
                     deleteGroup = CInt(dgr(StringDecoder.Decode(-413593639)))
                 End If
             Next
@@ -709,7 +709,7 @@ Public NotInheritable Class EntryForm
     Private Sub EntryForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If bTextWraped2 = False Then
             If MsgBox(StringDecoder.Decode(-413659003), MsgBoxStyle.OkCancel, StringDecoder.Decode(-413658918)) = MsgBoxResult.Ok Then
-                AppContext.Forms.EditorForm.Enabled = True
+                AppContext.Forms.PriceListForm.Enabled = True
                 AppContext.Forms.MainWindow.OpenedState = 0
                 MainForm2.StatusText = StringDecoder.Decode(-413568259)
                 ActivationState.ApplyActivationState(MainForm2.StatusText)

@@ -14,7 +14,7 @@ Partial Public Class ExportForm
     End Sub
 
 
-    Private Sub OnCellPaintingBorders(e As Object, [as] As DataGridViewCellPaintingEventArgs)
+    Private Sub OnCellPaintingBorders(e As Object, [as] As DataGridViewCellPaintingEventArgs) Handles ResultsGrid.CellPainting
         If [as].RowIndex = 0 Then
             ' Row 0 cells in these columns drop side borders so adjacent header cells read as one.
             If [as].ColumnIndex = 7 Or [as].ColumnIndex = 8 Or [as].ColumnIndex = 10 Or [as].ColumnIndex = 16 Or [as].ColumnIndex = 30 Or [as].ColumnIndex = 33 Or [as].ColumnIndex = 36 Then
@@ -29,7 +29,7 @@ Partial Public Class ExportForm
     End Sub
 
 
-    Private Sub OnExportClick(e As Object, [as] As EventArgs)
+    Private Sub OnExportClick(e As Object, [as] As EventArgs) Handles SubmitButton.Click
         ' Rows 0 and 1 are skipped; row 0 is the header row whose borders are merged.
         For x = 2 To ResultsGrid.Rows.Count - 1
             ' A row is copied only when its marker cell matches and its numeric cell is above

@@ -7,7 +7,7 @@ Partial Public NotInheritable Class ExportForm
     ''' step before it wrote, so the order matters. The Object arithmetic below needs Option Strict
     ''' Off.
     ''' </summary>
-    Private Sub RecalculateTotals(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub RecalculateTotals(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ResultsGrid.CellEndEdit
         ' This runs for every edited column, before the header check. A factor cell holding the
         ' matched value is replaced with 1, so the products below use 1 in its place.
         If GetResultsGrid().Rows(e.RowIndex).Cells(StringDecoder.Decode(-413584025)).Value = StringDecoder.Decode(-413576004) Then GetResultsGrid().Rows(e.RowIndex).Cells(StringDecoder.Decode(-413584025)).Value = 1

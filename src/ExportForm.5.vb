@@ -1,7 +1,7 @@
 Partial Class ExportForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub FillDetailsFromSelectedRow(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FillDetailsFromSelectedRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResultsGrid.SelectionChanged
 
         ' Only rows with index above 2 fill the detail fields. For other rows the fields keep
         ' their text, but the formatting below still runs on it.
@@ -70,7 +70,7 @@ Partial Class ExportForm
 
     End Sub
 
-    Private Sub ValidateDateAgainstLastRow(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ValidateDateAgainstLastRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles DatePicker.ValueChanged
 
         ' An empty MainTable skips the check. Both dates are parsed with CDate under the current
         ' culture.

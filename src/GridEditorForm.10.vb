@@ -7,12 +7,12 @@ Imports System.Security.Cryptography
 Partial Public NotInheritable Class GridEditorForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub HandleCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Box2.CellClick
 
 
         ' With autosave on, this runs on every click before any check, so even ignored clicks
         ' write a backup.
-        If AppContext.Forms.MainForm.AutoSaveEnabled = True Then
+        If AppContext.Forms.MainForm2.AutoSaveEnabled = True Then
             ActivationState.SaveBackup()
         End If
 
@@ -243,10 +243,10 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub HandleFirstEditorLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFirstEditorLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoDescrizione.Leave
         If DAPAAna.CurrentCell IsNot Nothing Or DAPAAna.SelectedRows.Count > 0 Then
             If Me.GroupNameTextBox.Text <> SourcePath Then
-                AppContext.Forms.MainForm.HasUnsavedChanges = True
+                AppContext.Forms.MainForm2.HasUnsavedChanges = True
                 ValidateGroupName()
             End If
         End If
@@ -256,85 +256,85 @@ Partial Public NotInheritable Class GridEditorForm
     ''' HandleFirstEditorValidate compares against this snapshot; only a differing text marks
     ''' unsaved changes.
     ''' </summary>
-    Private Sub CaptureFirstEditorText(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CaptureFirstEditorText(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoCapitolo.Enter
         ReportDate = Me.DAPA_MOD_01.Text
 
     End Sub
 
-    Private Sub HighlightFirstEditor(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HighlightFirstEditor(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoCapitolo.Enter
         ' sender is late-bound; it must expose BackColor or this throws at run time.
         sender.BackColor = Color.Yellow
     End Sub
 
-    Private Sub HandleFirstEditorKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleFirstEditorKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CampoCapitolo.KeyDown
         ' Enter moves focus back to the grid, taking it off the editor.
         If e.KeyCode = Windows.Forms.Keys.Enter And DAPAAna.CurrentCell IsNot Nothing Then
             Me.DAPAAna.Focus()
         End If
     End Sub
 
-    Private Sub HandleFirstEditorValidate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFirstEditorValidate(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoCapitolo.Validated
 
         If DAPAAna.CurrentCell IsNot Nothing Then
             If Me.DAPA_MOD_01.Text <> ReportDate Then
-                AppContext.Forms.MainForm.HasUnsavedChanges = True
+                AppContext.Forms.MainForm2.HasUnsavedChanges = True
                 ApplyCurrentCode()
             End If
         End If
 
     End Sub
 
-    Private Sub CaptureSecondEditorText(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CaptureSecondEditorText(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoProgetto.Enter
         ReportFooter = Me.DART_MOD_01.Text
 
     End Sub
 
-    Private Sub HighlightSecondEditor(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HighlightSecondEditor(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoProgetto.Enter
         sender.BackColor = Color.Yellow
     End Sub
 
-    Private Sub HandleSecondEditorKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleSecondEditorKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CampoProgetto.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Enter And DAPAAna.CurrentCell IsNot Nothing Then
             Me.DAPAAna.Focus()
         End If
     End Sub
 
-    Private Sub HandleSecondEditorValidate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleSecondEditorValidate(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoProgetto.Validated
 
         If DAPAAna.CurrentCell IsNot Nothing Then
             If Me.DART_MOD_01.Text <> ReportFooter Then
-                AppContext.Forms.MainForm.HasUnsavedChanges = True
+                AppContext.Forms.MainForm2.HasUnsavedChanges = True
                 ApplyGroupLabel()
             End If
         End If
     End Sub
 
-    Private Sub CaptureThirdEditorText(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CaptureThirdEditorText(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoNome.Enter
         ExportPath = Me.WEB_MOD_01.Text
 
     End Sub
 
-    Private Sub HighlightThirdEditor(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HighlightThirdEditor(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoNome.Enter
         sender.BackColor = Color.Yellow
     End Sub
 
-    Private Sub HandleThirdEditorKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleThirdEditorKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CampoNome.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Enter And DAPAAna.CurrentCell IsNot Nothing Then
             Me.DAPAAna.Focus()
         End If
     End Sub
 
-    Private Sub HandleThirdEditorValidate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleThirdEditorValidate(ByVal sender As Object, ByVal e As System.EventArgs) Handles CampoNome.Validated
 
         If DAPAAna.CurrentCell IsNot Nothing Then
             If Me.WEB_MOD_01.Text <> ExportPath Then
-                AppContext.Forms.MainForm.HasUnsavedChanges = True
+                AppContext.Forms.MainForm2.HasUnsavedChanges = True
                 RecalculateRows2()
             End If
         End If
     End Sub
 
-    Private Sub ApplyLookupSelection(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyLookupSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboTuffo.Click
 
         Me.LookupList.Visible = False
 
@@ -365,28 +365,28 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub HandleLookupKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleLookupKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboTuffo.KeyDown
         If e.KeyValue = Keys.Escape Then
             Me.LookupList.Visible = False
         End If
     End Sub
 
-    Private Sub HandleSaveClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Thingy8.Click
         Try
 
-            If AppContext.Forms.MainForm.AutoSaveEnabled = True Then
+            If AppContext.Forms.MainForm2.AutoSaveEnabled = True Then
                 ActivationState.SaveBackup()
             End If
 
             ' Unsaved changes are flagged before the delete check, even when the delete is
             ' refused.
-            AppContext.Forms.MainForm.HasUnsavedChanges = True
+            AppContext.Forms.MainForm2.HasUnsavedChanges = True
             MsgBox(ActivationState.GetGridSummary(Me.DAPAAna).ToString)
 
             ' Deletion happens only with no filter active or when the status text equals that
             ' value.
             If IsFilterActive = False Or MainForm2.StatusText = StringDecoder.Decode(-413563526) Then
-                AppContext.Forms.MainForm.DeleteSelectedRow()
+                AppContext.Forms.MainForm2.DeleteSelectedRow()
             Else
                 MsgBox(StringDecoder.Decode(-413563756), MsgBoxStyle.OkOnly, StringDecoder.Decode(-413574431))
             End If
@@ -407,10 +407,10 @@ Partial Public NotInheritable Class GridEditorForm
         Try
             If Me.DAPAAna.SelectedRows.Count > 0 Then
 
-                If AppContext.Forms.MainForm.AutoSaveEnabled = True Then
+                If AppContext.Forms.MainForm2.AutoSaveEnabled = True Then
                     ActivationState.SaveBackup()
                 End If
-                AppContext.Forms.MainForm.HasUnsavedChanges = True
+                AppContext.Forms.MainForm2.HasUnsavedChanges = True
 
                 If LCase(Me.DAPAAna.SelectedRows(0).Cells(StringDecoder.Decode(-413594229)).Value) = StringDecoder.Decode(-413575833) Then
 

@@ -124,7 +124,7 @@ Partial Public NotInheritable Class GridEditorForm
         End Try
     End Sub
 
-    Private Sub OnCellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub OnCellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Box2.CellEnter
 
         If LCase(DataGridView1.Columns(e.ColumnIndex).Name) = StringDecoder.Decode(-413594343) And LCase(DataGridView1.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = StringDecoder.Decode(-413579115) Then
 
@@ -134,7 +134,7 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnParentEnabledChanged(sender As Object, e As EventArgs)
+    Private Sub OnParentEnabledChanged(sender As Object, e As EventArgs) Handles Box2.EnabledChanged
 
         ToolStripButton18.Enabled = DataGridView1.Enabled
         ToolStripButton19.Enabled = DataGridView1.Enabled
@@ -163,13 +163,13 @@ Partial Public NotInheritable Class GridEditorForm
         End If
     End Sub
 
-    Private Sub OnPaintBorder(sender As Object, e As PaintEventArgs)
+    Private Sub OnPaintBorder(sender As Object, e As PaintEventArgs) Handles BorderPanel.Paint
 
         e.Graphics.DrawRectangle(New Pen(BorderColor, BorderWidth), 0, 0, BorderPanel.Width, BorderPanel.Height)
 
     End Sub
 
-    Private Sub OnRowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs)
+    Private Sub OnRowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles Box2.RowsRemoved
 
         ' Subtotals are refreshed only when the removed index is above 0.
         If e.RowIndex > 0 Then
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnCellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub OnCellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles Box2.CellContentClick
 
         If LCase(DataGridView1.Columns(e.ColumnIndex).Name) = StringDecoder.Decode(-413575011) Then
 
@@ -222,11 +222,11 @@ Partial Public NotInheritable Class GridEditorForm
 
 #Region "verifica codice"
 
-    Private Sub OnFocusHighlight(sender As Object, e As EventArgs)
+    Private Sub OnFocusHighlight(sender As Object, e As EventArgs) Handles FirstEditorBox.Enter
         sender.BackColor = Color.Yellow
     End Sub
 
-    Private Sub OnInputKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub OnInputKeyDown(sender As Object, e As KeyEventArgs) Handles FirstEditorBox.KeyDown
 
         If e.KeyCode = Keys.Enter And Not TextBox1.Text = String.Empty Then
 
@@ -237,7 +237,7 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnExpressionTextChanged(sender As Object, e As EventArgs)
+    Private Sub OnExpressionTextChanged(sender As Object, e As EventArgs) Handles FirstEditorBox.TextChanged
         sender.BackColor = Color.White
 
         'scrive numero
@@ -287,7 +287,7 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub UpdateButtonState(sender As Object, e As EventArgs)
+    Private Sub UpdateButtonState(sender As Object, e As EventArgs) Handles FirstEditorBox.TextChanged
 
         If Not TextBox1.Text = String.Empty Then
 
@@ -301,7 +301,7 @@ Partial Public NotInheritable Class GridEditorForm
     End Sub
 
 
-    Private Sub OnEditorLeave(sender As Object, e As EventArgs)
+    Private Sub OnEditorLeave(sender As Object, e As EventArgs) Handles CampoCapitolo.Leave
         sender.BackColor = Color.White
 
     End Sub
@@ -310,18 +310,18 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnFieldLeave(sender As Object, e As EventArgs)
+    Private Sub OnFieldLeave(sender As Object, e As EventArgs) Handles CampoProgetto.Leave
         sender.BackColor = Color.White
 
     End Sub
 
 
-    Private Sub OnPanelLeave(sender As Object, e As EventArgs)
+    Private Sub OnPanelLeave(sender As Object, e As EventArgs) Handles CampoDescrizione.Leave
         sender.BackColor = Color.White
 
     End Sub
 
-    Private Sub OnLabelLeave(sender As Object, e As EventArgs)
+    Private Sub OnLabelLeave(sender As Object, e As EventArgs) Handles CampoImmagine.Leave
         sender.BackColor = Color.White
 
     End Sub
@@ -330,22 +330,22 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnGridLeave(sender As Object, e As EventArgs)
+    Private Sub OnGridLeave(sender As Object, e As EventArgs) Handles CampoNome.Leave
         sender.BackColor = Color.White
 
     End Sub
 
-    Private Sub CaptureText(sender As Object, e As EventArgs)
+    Private Sub CaptureText(sender As Object, e As EventArgs) Handles CampoCodiceBreve.Enter
 
         BackupPath = ToolStripButton62.Text
 
     End Sub
 
-    Private Sub OnEditorEnter(sender As Object, e As EventArgs)
+    Private Sub OnEditorEnter(sender As Object, e As EventArgs) Handles CampoCodiceBreve.Enter
         sender.BackColor = Color.Yellow
     End Sub
 
-    Private Sub OnGridKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub OnGridKeyDown(sender As Object, e As KeyEventArgs) Handles CampoCodiceBreve.KeyDown
 
         If e.KeyCode = Keys.Enter And Not DataGridView1.CurrentCell Is Nothing Then
 
@@ -355,7 +355,7 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnNoteLeave(sender As Object, e As EventArgs)
+    Private Sub OnNoteLeave(sender As Object, e As EventArgs) Handles CampoCodiceBreve.Leave
         sender.BackColor = Color.White
 
     End Sub
@@ -368,7 +368,7 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnCellLeaveSave(Sender As Object, e As EventArgs)
+    Private Sub OnCellLeaveSave(Sender As Object, e As EventArgs) Handles CampoCodiceBreve.Leave
 
 
         If Not DataGridView1.CurrentCell Is Nothing Then
@@ -445,22 +445,22 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnContextMenuOpening(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnContextMenuOpening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles IconeProgramma.Opening
 
         ' Menu items are enabled only when the grid has more than one row.
         If DataGridView1.Rows.Count > 1 Then
 
-            For i As Integer = 0 To ToolStripMenuItem1.Items.Count - 1
+            For i As Integer = 0 To IconeProgramma.Items.Count - 1
 
-                ToolStripMenuItem1.Items(i).Enabled = True
+                IconeProgramma.Items(i).Enabled = True
 
             Next
 
         Else
 
-            For i As Integer = 0 To ToolStripMenuItem1.Items.Count - 1
+            For i As Integer = 0 To IconeProgramma.Items.Count - 1
 
-                ToolStripMenuItem1.Items(i).Enabled = False
+                IconeProgramma.Items(i).Enabled = False
 
             Next
 

@@ -40,7 +40,7 @@ Partial Public NotInheritable Class GridEditorForm
     ''' 
     ''' Bottone sopra
     ''' </summary>
-    Private Sub OnAddRowClick(sender As Object, e As EventArgs)
+    Private Sub OnAddRowClick(sender As Object, e As EventArgs) Handles Incolla.Click
         Try
             If AppContext.Forms.MainForm2.AutoSaveEnabled Then
                 ActivationState.PrendiID()
@@ -281,7 +281,7 @@ Partial Public NotInheritable Class GridEditorForm
     ''' <summary>
     ''' Responsabile evento sizechanged Form1
     ''' </summary>
-    Private Sub OnResizeLayout(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub OnResizeLayout(sender As Object, e As EventArgs)
 
         PbLoading.Visible = False
         ' The grid keeps 70 pixels of horizontal margin.
@@ -491,7 +491,7 @@ Partial Public NotInheritable Class GridEditorForm
     ''' 
     ''' Per disegnare la combobox
     ''' </summary>
-    Private Sub DrawRowNumber(sender As Object, e As DrawItemEventArgs)
+    Private Sub DrawRowNumber(sender As Object, e As DrawItemEventArgs) Handles DegreeLavoro.DrawItem
         ' The draw event can arrive with index -1 when there is no item to draw, so nothing is
         ' drawn then.
         If e.Index >= 0 Then

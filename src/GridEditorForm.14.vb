@@ -3,8 +3,8 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Public NotInheritable Class GridEditorForm
     Inherits Form
 
-    Private Sub ToggleSearchButton(sender As Object, e As EventArgs)
-        If TextColumn22.Text <> StringDecoder.Decode(-413571326) Then
+    Private Sub ToggleSearchButton(sender As Object, e As EventArgs) Handles SearchTextBox.TextChanged
+        If SearchTextBox.Text <> StringDecoder.Decode(-413571326) Then
             SearchButton.Enabled = True
         Else
             SearchButton.Enabled = False
@@ -29,7 +29,7 @@ Partial Public NotInheritable Class GridEditorForm
         ' Replace strips every occurrence of the code from the display text, not only a leading
         ' one.
         description = LTrim(Replace(CStr(CallByName(ItemsListBox.SelectedItem, StringDecoder.Decode(-413578911), CallType.Get)), code, ""))
-        AppContext.Forms.MainForm.HasChanges = True
+        AppContext.Forms.MainForm2.HasChanges = True
         ItemsGrid.CurrentRow.Cells(StringDecoder.Decode(-413594132)).Value = code
         ItemsGrid.CurrentRow.Cells(StringDecoder.Decode(-413594615)).Value = description
         ItemsGrid.CurrentRow.Cells(StringDecoder.Decode(-413594588)).Value = secondPart
@@ -46,7 +46,7 @@ Partial Public NotInheritable Class GridEditorForm
         End If
     End Sub
 
-    Private Sub GridKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub GridKeyDown(sender As Object, e As KeyEventArgs) Handles Box2.KeyDown
         If ItemsGrid.CurrentCell IsNot Nothing Then
             ' This selects the current cell's row, so the SelectedRows check below sees the row
             ' the user is on.
@@ -76,16 +76,16 @@ Partial Public NotInheritable Class GridEditorForm
     Private Sub OnPanelPaint2(sender As Object, e As PaintEventArgs)
     End Sub
 
-    Private Sub RefreshRowGroups(sender As Object, e As EventArgs)
+    Private Sub RefreshRowGroups(sender As Object, e As EventArgs) Handles MoveButton.Click
         Dim childIndex, number, pendingIndex As Integer
         Dim parentNumber As Integer
         Try
             ' HasChanges is set before either branch runs, so even a click that ends up moving
             ' nothing, such as one with no selected row, still marks the main form as changed.
-            If AppContext.Forms.MainForm.AutoReload Then
+            If AppContext.Forms.MainForm2.AutoReload Then
                 ActivationState.ReloadItems()
             End If
-            AppContext.Forms.MainForm.HasChanges = True
+            AppContext.Forms.MainForm2.HasChanges = True
             Dim restoredIndex, renumberIndex, firstChildIndex, nextNumber, removeIndex As Integer
             Dim groupRemoved As Boolean
             ' MoveButton's caption holds the cut/paste state. Only the caption side is lower-cased

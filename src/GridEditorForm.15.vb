@@ -4,7 +4,7 @@ Partial Public NotInheritable Class GridEditorForm
     Private Sub HandleGridRowEvent(sender As Object, e As System.Windows.Forms.DataGridViewRowEventArgs)
     End Sub
 
-    Private Sub HandlePopupEvent(sender As Object, e As System.Windows.Forms.PopupEventArgs)
+    Private Sub HandlePopupEvent(sender As Object, e As System.Windows.Forms.PopupEventArgs) Handles UnoToolTip.Popup
     End Sub
 
 

@@ -109,7 +109,7 @@ Partial Public NotInheritable Class GridEditorForm
             ChangeTable.Clear()
             If ChangeTable.Columns.Count = 0 Then
                 For Each dtc In Me.DataGridView_Vis.Columns
-                    ChangeTable.Columns.Add(dtc.columnname)
+                    ChangeTable.Columns.Add(dtc.Name)
                 Next
             End If
             If ChangeTable.Rows.Count = 0 Then
@@ -323,7 +323,7 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub DataGridView_Vis_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView_Vis_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Box2.CellContentClick
 
         If Me.Controls.Find(StringDecoder.Decode(-413568078), True).Length > 0 Then
             Me.Controls.RemoveByKey(StringDecoder.Decode(-413568078))

@@ -120,9 +120,9 @@ Partial Public NotInheritable Class GridEditorForm
     End Sub
 
     ''' <summary>
-    ''' This also runs when the form loads, because it handles Load.
+    ''' Writes the detail fields back into the current row.
     ''' </summary>
-    Public Sub SaveCurrentRow() Handles MyBase.Load
+    Public Sub SaveCurrentRow()
 
 
         Try

@@ -98,14 +98,14 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnDragEnd(sender As Object, e As System.EventArgs)
+    Private Sub OnDragEnd(sender As Object, e As System.EventArgs) Handles Panel1.MouseUp
         If IsEditing Then
             IsEditing = False
             Me.Cursor = Cursors.Default
         End If
     End Sub
 
-    Private Sub OnDragStart(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnDragStart(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Stores where the mouse grabbed the label, so the drag keeps that offset instead of
             ' snapping the label's corner to the pointer.
@@ -116,7 +116,7 @@ Partial Public NotInheritable Class GridEditorForm
         End If
     End Sub
 
-    Private Sub OnDragMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnDragMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseMove
         If IsEditing Then
             lb_dragdrop.Left = MousePosition.X - EditRowIndex
             lb_dragdrop.Top = MousePosition.Y - PageNumber
@@ -136,7 +136,7 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnCellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub OnCellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles Box2.CellValueChanged
         Dim col_new As Object = (LCase(DGV.Columns(e.ColumnIndex).Name) = StringDecoder.Decode(-413594343))
         Dim zzz As Object = LCase(DGV.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value)
         ' col_new holds a Boolean in an Object, so And here is evaluated late-bound.
@@ -144,7 +144,7 @@ Partial Public NotInheritable Class GridEditorForm
             ClearGroupStatus()
         End If
         ' Any cell edit marks the data as changed, whether or not the group status was cleared.
-        AppContext.Forms.MainForm.DataChanged = True
+        AppContext.Forms.MainForm2.DataChanged = True
     End Sub
 
     Private Sub OnPanelPaint(sender As Object, e As PaintEventArgs)
@@ -154,40 +154,40 @@ Partial Public NotInheritable Class GridEditorForm
         lstWidget.Visible = False
     End Sub
 
-    Private Sub OnCodeEnter(sender As Object, e As EventArgs)
+    Private Sub OnCodeEnter(sender As Object, e As EventArgs) Handles CampoDescrizione.Enter
         SourcePath = txt_codice.Text
     End Sub
 
-    Private Sub HighlightCodeOnEnter(sender As Object, e As EventArgs)
+    Private Sub HighlightCodeOnEnter(sender As Object, e As EventArgs) Handles CampoDescrizione.Enter
         ' Sets the property by name late-bound, so one handler works for any control that exposes
         ' it.
         CallByName(sender, StringDecoder.Decode(-413561269), CallType.Let, Color.Yellow)
     End Sub
 
-    Private Sub OnCodeKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub OnCodeKeyDown(sender As Object, e As KeyEventArgs) Handles CampoDescrizione.KeyDown
         ' Enter moves focus to the grid only when the grid has a current cell.
         If e.KeyCode = Keys.Enter And DGV.CurrentCell IsNot Nothing Then DGV.Focus()
     End Sub
 
-    Private Sub OnAmountEnter(sender As Object, e As EventArgs)
+    Private Sub OnAmountEnter(sender As Object, e As EventArgs) Handles CampoImmagine.Enter
         TargetPath = txt_importo.Text
     End Sub
 
-    Private Sub HighlightAmountOnEnter(sender As Object, e As EventArgs)
+    Private Sub HighlightAmountOnEnter(sender As Object, e As EventArgs) Handles CampoImmagine.Enter
         CallByName(sender, StringDecoder.Decode(-413561269), CallType.Let, Color.Yellow)
     End Sub
 
-    Private Sub OnAmountKeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnAmountKeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles CampoImmagine.KeyDown
         If e.KeyCode = Keys.Enter And DGV.CurrentCell IsNot Nothing Then DGV.Focus()
     End Sub
 
-    Private Sub OnAmountLeave(sender As Object, e As EventArgs)
+    Private Sub OnAmountLeave(sender As Object, e As EventArgs) Handles CampoImmagine.Leave
         ' This guard is what satisfies RecalculateRows' need for a current cell.
         If Not DGV.CurrentCell Is Nothing Then
             ' Leaving the field without changing the text entered in OnAmountEnter skips the
             ' recalculation and does not mark the data as changed.
             If txt_importo.Text = TargetPath Then Exit Sub
-            AppContext.Forms.MainForm.DataChanged = True
+            AppContext.Forms.MainForm2.DataChanged = True
             RecalculateRows()
         End If
     End Sub

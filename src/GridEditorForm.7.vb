@@ -1,6 +1,9 @@
 Partial Public NotInheritable Class GridEditorForm
     Inherits Form
 
+    ' RecalculateFromRow repeats GridEditorForm.9 RecalculateRow step for step and has no caller;
+    ' the build keeps .9's copy.
+#If False Then
     ''' <summary>
     ''' Recomputes amounts around row e. It pushes the row's price to the rows of the same article
     ''' and its percentage to every visited row, then recomputes each "+" row's amount.
@@ -112,6 +115,7 @@ Partial Public NotInheritable Class GridEditorForm
         Next
 
     End Sub
+#End If
 
     ''' <summary>
     ''' Sums the "+" rows of the group that contains row e into the "=" row above it, then refreshes

@@ -240,8 +240,8 @@ Partial Public NotInheritable Class GridEditorForm
                 TxtArticoloAnalisi.Text = TxtArticoloAnalisi.Text & " "
             End If
 
-            ' Any answer to the prompt leaves StrMsgBox other than "NO". So on a duplicate, the
-            ' textbox is reset to the header's code and nothing is renamed.
+            ' On a duplicate the prompt asks whether to rename anyway: OK renames, Cancel resets the
+            ' textbox to the header's code.
             Dim StrMsgBox As String = "NO"
             Dim i As Integer
             For i = 0 To DataGridView1.Rows.Count - 1
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class GridEditorForm
                 End If
             Next
 
-            If StrMsgBox = "NO" Then
+            If StrMsgBox = "NO" Or StrMsgBox = CStr(MsgBoxResult.Ok) Then
 
                 ' Only codes with three or more parts reach the header. A two-part code stays,
                 ' padded, in the textbox only.

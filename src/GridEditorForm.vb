@@ -25,111 +25,132 @@ Partial Public NotInheritable Class GridEditorForm
     ''' These controls are declared without New, so each one holds Nothing until it is assigned.
     ''' Code that runs before that must not touch them.
     ''' </summary>
-    Private DataGrid As DataGridView
-    Private FirstInputBox As TextBox
-    Private SecondInputBox As TextBox
-    Private ThirdInputBox As TextBox
-    Private FourthInputBox As TextBox
-    Private FifthInputBox As TextBox
-    Private FirstLabel As Label
-    Private SecondLabel As Label
-    Private ThirdLabel As Label
-    Private FourthLabel As Label
-    Private FifthLabel As Label
-    Private SixthLabel As Label
-    Private SixthInputBox As TextBox
-    Private SeventhLabel As Label
-    Private EighthLabel As Label
-    Private NinthLabel As Label
-    Private UpperPanel As Panel
-    Private UpperInputBox As TextBox
-    Private UpperLabel As Label
-    Private UpperButton As Button
-    Private TenthLabel As Label
-    Private EleventhLabel As Label
-    Private TwelfthLabel As Label
-    Private ThirteenthLabel As Label
-    Private FourteenthLabel As Label
-    Private FifteenthLabel As Label
-    Private SecondButton As Button
-    Private SeventhInputBox As TextBox
-    Private EighthInputBox As TextBox
-    Private NinthInputBox As TextBox
-    Private TenthInputBox As TextBox
-    Private EleventhInputBox As TextBox
-    Private MiddlePanel As Panel
-    Private FirstRadio As RadioButton
-    Private SecondRadio As RadioButton
-    Private TwelfthInputBox As TextBox
-    Private ThirdButton As Button
-    Private ThirdRadio As RadioButton
-    Private FourthButton As Button
-    Private FifthButton As Button
-    Private SixthButton As Button
-    Private SeventhButton As Button
-    Private EighthButton As Button
-    Private LowerPanel As Panel
-    Private NinthButton As Button
-    Private TenthButton As Button
-    Private ThirteenthInputBox As TextBox
-    Private SixteenthLabel As Label
-    Private LayoutPanel As TableLayoutPanel
-    Private SeventeenthLabel As Label
-    Private EighteenthLabel As Label
-    Private NineteenthLabel As Label
-    Private FourteenthInputBox As TextBox
-    Private FifteenthInputBox As TextBox
-    Private SixteenthInputBox As TextBox
-    Private TwentiethLabel As Label
-    Private ItemList As ListBox
-    Private ItemContextMenu As ContextMenuStrip
-    Private ContextFirstItem As ToolStripMenuItem
-    Private ContextSecondItem As ToolStripMenuItem
-    Private ContextThirdItem As ToolStripMenuItem
-    Private SeventeenthInputBox As TextBox
-    Private TwentyFirstLabel As Label
-    Private TwentySecondLabel As Label
-    Private TwentyThirdLabel As Label
-    Private EighteenthInputBox As TextBox
-    Private EleventhButton As Button
-    Private TwelfthButton As Button
-    Private ContextFourthItem As ToolStripMenuItem
-    Private ContextFifthItem As ToolStripMenuItem
-    Private TwentyFourthLabel As Label
-    Private NineteenthInputBox As TextBox
-    Private DatePicker As DateTimePicker
-    Private ThirteenthButton As Button
-    Private FourteenthButton As Button
-    Private TwentyFifthLabel As Label
-    Private SecondLayoutPanel As TableLayoutPanel
-    Private TwentySixthLabel As Label
-    Private TwentySeventhLabel As Label
-    Private TwentyEighthLabel As Label
-    Private TwentiethInputBox As TextBox
-    Private TwentyFirstInputBox As TextBox
-    Private TwentyNinthLabel As Label
-    Private TwentySecondInputBox As TextBox
-    Private ThirtiethLabel As Label
-    Private FirstComboBox As ComboBox
-    Private SecondComboBox As ComboBox
-    Private ContextSixthItem As ToolStripMenuItem
-    Private ContextSeventhItem As ToolStripMenuItem
-    Private ContextEighthItem As ToolStripMenuItem
-    Private BottomPanel As Panel
-    Private FifteenthButton As Button
-    Private SixteenthButton As Button
-    Private HintTooltip As ToolTip
-    Private FirstPictureBox As PictureBox
-    Private SecondPictureBox As PictureBox
-    Private GridColumn1 As DataGridViewTextBoxColumn
-    Private GridColumn2 As DataGridViewTextBoxColumn
-    Private GridColumn3 As DataGridViewTextBoxColumn
-    Private GridColumn4 As DataGridViewTextBoxColumn
-    Private GridColumn5 As DataGridViewTextBoxColumn
-    Private GridColumn6 As DataGridViewTextBoxColumn
-    Private GridColumn7 As DataGridViewTextBoxColumn
-    Private GridColumn8 As DataGridViewTextBoxColumn
-
+    Friend WithEvents Box2 As DataGridView
+    Friend WithEvents CampoDescrizione As TextBox
+    Friend WithEvents CampoCodiceBreve As TextBox
+    Friend WithEvents CampoNome As TextBox
+    Friend WithEvents CampoImmagine As TextBox
+    Friend WithEvents CampoProgetto As TextBox
+    Friend WithEvents TrovaDescrizione As Label
+    Friend WithEvents Etichetta18 As Label
+    Friend WithEvents Etichetta17 As Label
+    Friend WithEvents Etichetta16 As Label
+    Friend WithEvents Etichetta15 As Label
+    Friend WithEvents Etichetta14 As Label
+    Friend WithEvents CampoCapitolo As TextBox
+    Friend WithEvents Etichetta13 As Label
+    Friend WithEvents Etichetta12 As Label
+    Friend WithEvents Etichetta26 As Label
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents BoxReferencePr As TextBox
+    Friend WithEvents Etichetta30 As Label
+    Friend WithEvents CopiaData As Button
+    Friend WithEvents Etichetta29 As Label
+    Friend WithEvents Etichetta28 As Label
+    Friend WithEvents Etichetta27 As Label
+    Friend WithEvents BoxTitoloPr As Label
+    Friend WithEvents Etichetta8 As Label
+    Friend WithEvents Etichetta7 As Label
+    Friend WithEvents AggiungiSott As Button
+    Friend WithEvents BoxDitta As TextBox
+    Friend WithEvents BoxRadice As TextBox
+    Friend WithEvents BoxDamaN As TextBox
+    Friend WithEvents BoxDamaP As TextBox
+    Friend WithEvents BoxDamaR As TextBox
+    Friend WithEvents PnlRiferimenti As Panel
+    Friend WithEvents Thingy5 As RadioButton
+    Friend WithEvents RadioButton1 As RadioButton
+    Friend WithEvents BoxDama As TextBox
+    Friend WithEvents Snap1_1 As Button
+    Friend WithEvents RatioThingy As RadioButton
+    Friend WithEvents Snap1_2 As Button
+    Friend WithEvents Etichetta5 As Button
+    Friend WithEvents Etichetta33 As Button
+    Friend WithEvents Etichetta3 As Button
+    Friend WithEvents Etichetta2 As Button
+    Friend WithEvents GruppoOpzioni As Panel
+    Friend WithEvents Thingy1 As Button
+    Friend WithEvents Thingy2 As Button
+    Friend WithEvents CampoImporto As TextBox
+    Friend WithEvents Etichetta4 As Label
+    Friend WithEvents GrpMisto As TableLayoutPanel
+    Friend WithEvents Etichetta36 As Label
+    Friend WithEvents EtichettaRiferimenti As Label
+    Friend WithEvents Etichetta9 As Label
+    Friend WithEvents DtmDataDef As TextBox
+    Friend WithEvents DataSnap As TextBox
+    Friend WithEvents Thingy3 As TextBox
+    Friend WithEvents Etichetta6 As Label
+    Friend WithEvents ComboTuffo As ListBox
+    Friend WithEvents IconeProgramma As ContextMenuStrip
+    Friend WithEvents ExportPDF As ToolStripMenuItem
+    Friend WithEvents ReportPDF As ToolStripMenuItem
+    Friend WithEvents ReportExcel As ToolStripMenuItem
+    Friend WithEvents Thingy4 As TextBox
+    Friend WithEvents Etichetta1 As Label
+    Friend WithEvents Etichetta41 As Label
+    Friend WithEvents Etichetta38 As Label
+    Friend WithEvents Thingy7 As TextBox
+    Friend WithEvents Thingy1_1 As Button
+    Friend WithEvents Thingy6 As Button
+    Friend WithEvents EsportResource As ToolStripMenuItem
+    Friend WithEvents StampaA3 As ToolStripMenuItem
+    Friend WithEvents Etichetta39 As Label
+    Friend WithEvents TipoStampa As TextBox
+    Friend WithEvents Tazzanera As DateTimePicker
+    Friend WithEvents Thingy8 As Button
+    Friend WithEvents PassThePoint As Button
+    Friend WithEvents Etichetta37 As Label
+    Friend WithEvents GrpDev As TableLayoutPanel
+    Friend WithEvents Etichetta32 As Label
+    Friend WithEvents Etichetta31 As Label
+    Friend WithEvents Etichetta3_1 As Label
+    Friend WithEvents ThingyMoon As TextBox
+    Friend WithEvents CasellaAggiorna As TextBox
+    Friend WithEvents Etichetta3_2 As Label
+    Friend WithEvents DataGridUpdateID As TextBox
+    Friend WithEvents Etichetta5_1 As Label
+    Friend WithEvents DegreeLavoro As ComboBox
+    Friend WithEvents SiblingBox1 As ComboBox
+    Friend WithEvents CronologiaModifiche As ToolStripMenuItem
+    Friend WithEvents StampaA4 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents DockSx As Panel
+    Friend WithEvents HideSelectionColumn As Button
+    Friend WithEvents SelectAllFromCurrentRoot As Button
+    Friend WithEvents UnoToolTip As ToolTip
+    Friend WithEvents PicturePercentHistoric As PictureBox
+    Friend WithEvents PictureFase As PictureBox
+    Friend WithEvents Codice As DataGridViewTextBoxColumn
+    Friend WithEvents Nome As DataGridViewTextBoxColumn
+    Friend WithEvents Immagine As DataGridViewTextBoxColumn
+    Friend WithEvents Capitolo As DataGridViewTextBoxColumn
+    Friend WithEvents Paragrafo As DataGridViewTextBoxColumn
+    Friend WithEvents UnitaMisura As DataGridViewTextBoxColumn
+    Friend WithEvents Indice As DataGridViewTextBoxColumn
+    Friend WithEvents ID As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn01 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn02 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn03 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn04 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn05 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn06 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn07 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn08 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn09 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn10 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn11 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn12 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn13 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn14 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn15 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn16 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn17 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn18 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn19 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn20 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn21 As DataGridViewTextBoxColumn
+    Friend WithEvents TextColumn22 As DataGridViewTextBoxColumn
 #Region "Declarations"
 
     ''' <summary>
@@ -209,6 +230,7 @@ Partial Public NotInheritable Class GridEditorForm
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        SetUpPieceControls()
     End Sub
 
 End Class

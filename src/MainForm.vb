@@ -175,17 +175,19 @@ Public NotInheritable Class MainForm
     End Sub
 
     Private Sub YesOption_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles YesOption.CheckedChanged
-        NoOption.Checked = False
+        ' Only the option being checked clears the other; clearing on the uncheck too would leave
+        ' both options empty.
+        If YesOption.Checked Then NoOption.Checked = False
     End Sub
 
     Private Sub NoOption_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles NoOption.CheckedChanged
-        YesOption.Checked = False
+        If NoOption.Checked Then YesOption.Checked = False
     End Sub
 
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         Try
-            ' The columns follow the element names written below, and the single row is what is
-            ' submitted after the file is saved.
+            ' The columns follow the element names written below (WWW is the submission's name for
+            ' ITSito), and the single row is what is submitted after the file is saved.
             Dim dtAziende As New DataTable("ITDatiAzienda")
             dtAziende.Columns.Add("ITRagioneSociale")
             dtAziende.Columns.Add("ITIndirizzo")
@@ -303,6 +305,8 @@ Public NotInheritable Class MainForm
 
                 'creazione nodo padre
                 writer.WriteStartElement("ITDatiAzienda")
+                ' The record sits in ITCurriculum, where the load looks for it.
+                writer.WriteStartElement("ITCurriculum")
 
                 'nodo figlio inserimento dati
                 Dim valRagioneSociale As Object = NormalizePath(IsBox.Text)
@@ -366,7 +370,7 @@ Public NotInheritable Class MainForm
                 writer.WriteString(valEMail) 'caricamento dati
                 writer.WriteEndElement() 'chiusura nodo dati
 
-                writer.WriteStartElement("WWW")
+                writer.WriteStartElement("ITSito")
                 writer.WriteString(valWww) 'caricamento dati
                 writer.WriteEndElement() 'chiusura nodo dati
 
@@ -414,6 +418,7 @@ Public NotInheritable Class MainForm
                 writer.WriteString(ChkPrezziario) 'caricamento dati
                 writer.WriteEndElement() 'chiusura nodo dati
 
+                writer.WriteEndElement() 'chiusura ITCurriculum
                 writer.WriteEndElement() 'chiusura nodo padre
 
                 'salvataggio documento e chiusura

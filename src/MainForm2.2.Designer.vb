@@ -1,6 +1,23 @@
 Partial Public NotInheritable Class MainForm2
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
+	Private components As System.ComponentModel.IContainer
+
+	Public Sub New()
+		MyBase.New()
+		InitializeComponent()
+	End Sub
+
+	Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+		Try
+			If disposing AndAlso components IsNot Nothing Then
+				components.Dispose()
+			End If
+		Finally
+			MyBase.Dispose(disposing)
+		End Try
+	End Sub
+
 	Friend WithEvents MenuItem01 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem02 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem03 As System.Windows.Forms.ToolStripMenuItem
@@ -8,7 +25,7 @@ Partial Public NotInheritable Class MainForm2
 	Friend WithEvents MenuItem04 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem05 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem06 As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents MenuItem07 As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents MenuItem79 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem08 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem09 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents Separator02 As System.Windows.Forms.ToolStripSeparator
@@ -23,7 +40,7 @@ Partial Public NotInheritable Class MainForm2
 	Friend WithEvents Separator03 As System.Windows.Forms.ToolStripSeparator
 	Friend WithEvents MenuItem10 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents Separator04 As System.Windows.Forms.ToolStripSeparator
-	Friend WithEvents MenuItem11 As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents MenuItem75 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents Separator05 As System.Windows.Forms.ToolStripSeparator
 	Friend WithEvents MenuItem12 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem13 As System.Windows.Forms.ToolStripMenuItem
@@ -37,10 +54,10 @@ Partial Public NotInheritable Class MainForm2
 	Friend WithEvents MenuItem19 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem20 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem21 As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents MenuItem22 As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents MenuItem76 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem23 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem24 As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents MenuItem25 As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents MenuItem77 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem26 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem27 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem28 As System.Windows.Forms.ToolStripMenuItem
@@ -50,13 +67,13 @@ Partial Public NotInheritable Class MainForm2
 	Friend WithEvents MenuItem32 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem33 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem34 As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents MenuItem35 As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents MenuItem78 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem36 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem37 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem38 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem39 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem40 As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents MenuItem41 As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents MenuItem80 As System.Windows.Forms.ToolStripMenuItem
 	Friend WithEvents MenuItem42 As System.Windows.Forms.ToolStripMenuItem
 #End Region
 End Class

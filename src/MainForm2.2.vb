@@ -6,7 +6,7 @@ Partial Public Class MainForm2
     Friend WithEvents newMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents openMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents saveMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents exitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FineToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
 
     ''' <summary>
     ''' HasUnsavedChanges and PartCount belong to each instance, while the Shared fields below are
@@ -20,11 +20,11 @@ Partial Public Class MainForm2
     ''' that.
     ''' </summary>
     Public Shared CurrentFilePath As String
-    Public Shared MainTable As DataTable
-    Public Shared DetailTable As DataTable
+    Public Shared MainTable As New DataTable
+    Public Shared DetailTable As New DataTable
     Private ChildWindowCount As Int32
 
-    Private Sub HandleNewClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleNewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click, Button02.Click
 
         If Application.OpenForms().OfType(Of GridEditorForm)().Any Then
             My.Forms.GridEditorForm.Close()
@@ -168,7 +168,7 @@ Partial Public Class MainForm2
 
     End Sub
 
-    Private Sub HandleOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click, Button03.Click
         Dim index As Int32
 
         Dim tempPrefix As String
@@ -359,7 +359,7 @@ Partial Public Class MainForm2
         End If
     End Sub
 
-    Private Sub HandleSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         Try
 
             Dim saveDialog As New SaveFileDialog
@@ -391,7 +391,7 @@ Partial Public Class MainForm2
         End Try
     End Sub
 
-    Private Sub HandleExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FineToolStripMenuItem1.Click
         'svuoto tutte le tabelle
 
         Try
@@ -430,25 +430,25 @@ Partial Public Class MainForm2
 
     End Sub
 
-    Private Sub HandleFirstPanelToggle(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFirstPanelToggle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
         ToolBar.Visible = MenuItem19.Checked
     End Sub
 
-    Private Sub HandleSecondPanelToggle(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleSecondPanelToggle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
         StatusBar.Visible = MenuItem20.Checked
     End Sub
 
 #Region "Finestre degli Applicativi"
 
-    Private Sub HandleCascadeClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleCascadeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem06.Click
         Me.LayoutMdi(System.Windows.Forms.MdiLayout.Cascade)
     End Sub
 
-    Private Sub HandleTileVerticalClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleTileVerticalClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem79.Click
         Me.LayoutMdi(System.Windows.Forms.MdiLayout.TileVertical)
     End Sub
 
-    Private Sub HandleTileHorizontalClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleTileHorizontalClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem08.Click
         Me.LayoutMdi(System.Windows.Forms.MdiLayout.TileHorizontal)
     End Sub
 
@@ -489,7 +489,7 @@ Partial Public Class MainForm2
 #End Region
 #Region "Messaggi all'Avvio ed al'Uscita dell'Utente"
 
-    Private Sub HandleFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HandleFormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim tempPrefix As String
         tempPrefix = "TEMP_"
         Dim index As Int32

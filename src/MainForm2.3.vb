@@ -12,14 +12,14 @@ Partial Public NotInheritable Class MainForm2
     Public TextFilePath As String
     Public AutoSaveEnabled As Boolean
     Public LabelsConfigPath As String
-    Public LabelTable As DataTable
+    Public LabelTable As New DataTable
 
     'Dichiarazione sottomaschere
     Public Shared StatusText As String
     Public Shared ItemsConfigPath As String
 
     'Dichiarazione DataTable
-    Public Shared OptionTable As DataTable
+    Public Shared OptionTable As New DataTable
 
     'Variabili connessione db
     Public Shared DialogCancelled As Boolean
@@ -46,7 +46,14 @@ Partial Public NotInheritable Class MainForm2
     ''' tables and contact labels. Any exception stops the remaining steps, shows one generic
     ''' message and logs both the message and the full trace.
     ''' </summary>
-    Private Sub HandleLoad(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub HandleLoad(ByVal sender As System.Object, ByVal e As EventArgs) Handles Me.Load
+        IsStartup = True
+
+        ' The licence check runs first, before anything that can throw.
+        StatusText = StringDecoder.Decode(-413558976)
+        ActivationState.ApplyActivationState(StatusText)
+        ' Application.Exit does not stop this method, so without a key the start ends here.
+        If LicenseKey = ErrorLogger.KeyNone Then Exit Sub
 
         ' The culture is set before anything else runs, so every later date and number conversion
         ' on this thread follows it.
@@ -74,9 +81,6 @@ Partial Public NotInheritable Class MainForm2
             ActivationState.WriteLogEntry(StringDecoder.Decode(-413545224) + LabelsConfigPath)
 
             DefaultTemplate = ConfigurationManager.AppSettings(StringDecoder.Decode(-413545450))
-            StatusText = StringDecoder.Decode(-413558976)
-
-            ActivationState.ApplyActivationState(StatusText)
 
             'Controllo configurazione DB
             If File.Exists(ConfigPath) Then
@@ -397,6 +401,7 @@ Partial Public NotInheritable Class MainForm2
             ActivationState.WriteLogEntry(ex.ToString)
 
         End Try
+        IsStartup = False
 
     End Sub
 
@@ -404,7 +409,7 @@ Partial Public NotInheritable Class MainForm2
         AppContext.Forms().SecondaryForm().Show()
     End Sub
 
-    Private Sub ShowReportView(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub ShowReportView(ByVal sender As System.Object, ByVal e As EventArgs) Handles MenuItem10.Click, Button01.Click
         Try
 
             ' The report view opens only while a GridEditorForm is open. Otherwise the user gets a
@@ -441,7 +446,7 @@ Partial Public NotInheritable Class MainForm2
         End Try
     End Sub
 
-    Private Sub SaveDocument(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub SaveDocument(ByVal sender As System.Object, ByVal e As EventArgs) Handles MenuItem16.Click, Button04.Click
         Try
             ' Saving needs an open editor with GridEditorForm.HasPendingChanges False. Since And
             ' is used, both sides are always evaluated.
@@ -617,7 +622,7 @@ Partial Public NotInheritable Class MainForm2
 
     End Sub
 
-    Private Sub RequestExit(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub RequestExit(ByVal sender As System.Object, ByVal e As EventArgs) Handles MenuItem42.Click
         ' The flag is set True before anything else, whatever happens next.
         HasUnsavedChanges = True
 

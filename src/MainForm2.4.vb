@@ -131,7 +131,7 @@ Partial Public NotInheritable Class MainForm2
         End Try
     End Sub
 
-    Private Sub EditSelectedRecord(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditSelectedRecord(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem67.Click
         Try
 
             If AutoSaveEnabled = True Then
@@ -155,7 +155,7 @@ Partial Public NotInheritable Class MainForm2
         End Try
     End Sub
 
-    Private Sub BrowseFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BrowseFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem68.Click
         Try
 
             If AutoSaveEnabled = True Then
@@ -192,7 +192,7 @@ Partial Public NotInheritable Class MainForm2
         End Try
     End Sub
 
-    Private Sub CreateNewChild(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CreateNewChild(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
         Try
             Dim finestraPrezz As New Form
             Dim finestraEpu As AllocationForm = AppContext.Forms.AllocationForm
@@ -205,8 +205,8 @@ Partial Public NotInheritable Class MainForm2
             finestraEpu.Show()
             OpenedState = 0
             finestraEpu.WindowState = FormWindowState.Maximized
-            ' For example, a form width of 1024 gives a button width of 984.
-            AppContext.Forms.SummaryForm.RestoreButton.Width = Me.Width - 40
+            ' For example, a form width of 1024 gives a grid width of 984.
+            finestraEpu.MainGrid.Width = Me.Width - 40
 
             StatusText = StringDecoder.Decode(-413545882)
 

@@ -85,7 +85,7 @@ Partial Public NotInheritable Class MainForm2
 
     End Sub
 
-    Private Sub SaveRecords(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveRecords(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem56.Click
 
         Dim numAerrore As Integer
         Dim serialeFrasi_OK As Boolean
@@ -293,7 +293,7 @@ Partial Public NotInheritable Class MainForm2
         End Try
     End Sub
 
-    Private Sub RefreshCache(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshCache(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem66.Click
 
         If AutoSaveEnabled = True Then
             ActivationState.ResetSessionTimer()

@@ -12,7 +12,7 @@ Partial Public NotInheritable Class MainForm2
     ''' Adds a row above the selected one and copies a chosen file into the app's attachment folder.
     ''' This happens only for rows whose marker column holds one of three values.
     ''' </summary>
-    Private Sub AttachFile(sender As System.Object, e As System.EventArgs)
+    Private Sub AttachFile(sender As System.Object, e As System.EventArgs) Handles mnCSAssociaNoRis.Click
 
         Try
             ' With no current cell (an empty grid or no selection), nothing happens.
@@ -102,7 +102,7 @@ Partial Public NotInheritable Class MainForm2
     ''' The handlers for the title, search, name, path and code boxes share this shape and differ
     ''' only in which box supplies the path.
     ''' </summary>
-    Private Sub OpenFromTitleBox(sender As System.Object, e As System.EventArgs)
+    Private Sub OpenFromTitleBox(sender As System.Object, e As System.EventArgs) Handles MenuItem43.Click
         ' The editor, menu and calculator windows close before the tables are cleared. Even when
         ' the path turns out to be invalid, no list stays open.
         If Application.OpenForms.OfType(Of GridEditorForm).Any Then
@@ -157,7 +157,7 @@ Partial Public NotInheritable Class MainForm2
         End If
     End Sub
 
-    Private Sub OpenFromSearchBox(sender As System.Object, e As System.EventArgs)
+    Private Sub OpenFromSearchBox(sender As System.Object, e As System.EventArgs) Handles MenuItem44.Click
         If Application.OpenForms.OfType(Of GridEditorForm).Any Then
             My.Forms.GridEditorForm.Close()
         End If
@@ -209,7 +209,7 @@ Partial Public NotInheritable Class MainForm2
         Me.Refresh()
     End Sub
 
-    Private Sub CloseChildForms(sender As Object, e As EventArgs)
+    Private Sub CloseChildForms(sender As Object, e As EventArgs) Handles MenuItem48.Click, ToolbarButton.Click
         If Application.OpenForms.OfType(Of MainMenuForm).Any Then
             My.Forms.MainMenuForm.Close()
         End If
@@ -228,7 +228,7 @@ Partial Public NotInheritable Class MainForm2
         End If
     End Sub
 
-    Private Sub OpenFromNameBox(sender As System.Object, e As System.EventArgs)
+    Private Sub OpenFromNameBox(sender As System.Object, e As System.EventArgs) Handles MenuItem45.Click
         If Application.OpenForms.OfType(Of GridEditorForm).Any Then
             My.Forms.GridEditorForm.Close()
         End If
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class MainForm2
         End If
     End Sub
 
-    Private Sub OpenFromPathBox(sender As System.Object, e As System.EventArgs)
+    Private Sub OpenFromPathBox(sender As System.Object, e As System.EventArgs) Handles MenuItem46.Click
         If Application.OpenForms.OfType(Of GridEditorForm).Any Then
             My.Forms.GridEditorForm.Close()
         End If
@@ -318,7 +318,7 @@ Partial Public NotInheritable Class MainForm2
         End If
     End Sub
 
-    Private Sub OpenFromCodeBox(sender As System.Object, e As System.EventArgs)
+    Private Sub OpenFromCodeBox(sender As System.Object, e As System.EventArgs) Handles MenuItem47.Click
         If Application.OpenForms.OfType(Of GridEditorForm).Any Then
             My.Forms.GridEditorForm.Close()
         End If

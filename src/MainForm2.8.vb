@@ -317,7 +317,7 @@ Partial Class MainForm2
     ''' When DialogCancelled is set, this shows the limit notice and then ends the whole
     ''' application.
     ''' </summary>
-    Private Sub ShowExitNotice(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowExitNotice(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         If DialogCancelled Then
             MsgBox("verifica licenza e di sistema e-mail support@vendor.example" & System.Environment.NewLine & "Maximum del Modello creabile in un'unica volta raggiunta.", MsgBoxStyle.MsgBoxSetForeground, "licenza e-mail support@vendor.example")

@@ -302,6 +302,7 @@ Partial Public NotInheritable Class MainMenuForm
         AppContext.Forms.OptionsForm.Show(Me._childForm)
 
         ' Adds one list entry per ArchiveTable row, built from two of its fields.
+        AppContext.Forms.OptionsForm.ItemsList.Items.Clear()
         For Each riga As DataRow In GridEditorForm.ArchiveTable.Rows
             AppContext.Forms.OptionsForm.ItemsList.Items.Add(StringDecoder.Decode(-413540591) & riga(StringDecoder.Decode(-413581489)) & StringDecoder.Decode(-413651134) & riga(StringDecoder.Decode(-413581445)))
         Next
@@ -352,6 +353,7 @@ Partial Public NotInheritable Class MainMenuForm
         Me._childForm = AppContext.Forms.EditPriceListForm
         AppContext.Forms.OptionsForm.Show(Me._childForm)
         AppContext.Forms.OptionsForm.Activate()
+        AppContext.Forms.OptionsForm.ItemsList.Items.Clear()
         For Each key As Integer In columnNames.Keys
             AppContext.Forms.OptionsForm.ItemsList.Items.Add(StringDecoder.Decode(-413651235) & key.ToString() & StringDecoder.Decode(-413540596) & columnNames(key))
         Next

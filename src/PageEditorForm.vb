@@ -86,8 +86,9 @@ Public Class PageEditorForm
                 SummaryTextBox.Text = riga("DescLav")
                 NotesTextBox.Text = riga("Note")
                 RemarksTextBox.Text = riga("Osservazioni")
-                DetailsTextBox.Text = riga("")
-                ReferenceTextBox.Text = riga("")
+                ' The last two columns are read by position, in SavePage's order.
+                DetailsTextBox.Text = riga(8)
+                ReferenceTextBox.Text = riga(9)
             End If
         Next
 
@@ -163,8 +164,8 @@ Public Class PageEditorForm
             MainForm2.MainTable.Rows(ind)("DescLav") = pcDescLav
             MainForm2.MainTable.Rows(ind)("Note") = pcNote
             MainForm2.MainTable.Rows(ind)("Osservazioni") = pcElaborati
-            MainForm2.MainTable.Rows(ind)("") = pcPreparatore
-            MainForm2.MainTable.Rows(ind)("") = pcCliente
+            MainForm2.MainTable.Rows(ind)(8) = pcPreparatore
+            MainForm2.MainTable.Rows(ind)(9) = pcCliente
 
         End If
 

@@ -161,7 +161,7 @@ Public Class PriceCalculatorForm2
                     ' in the table even if the dialog is closed without Apply.
                     If row("S") Is DBNull.Value Then
 
-                        row("S") = "SYNOTO"
+                        row("S") = 0
 
                     End If
 
@@ -293,19 +293,19 @@ Public Class PriceCalculatorForm2
             RemainderBox.Text = Math.Max(AmountBox.Text - TotalPercent, 0)
 
             If PercentBox1.Text <> String.Empty Then
-                ResultAmountBox1.Text = (RemainderBox.Text - PercentBox1.Text)
+                ResultAmountBox1.Text = (RemainderBox.Text * PercentBox1.Text) / 100
             End If
 
             If PercentBox2.Text <> String.Empty Then
-                ResultAmountBox2.Text = (AmountBox.Text - PercentBox2.Text)
+                ResultAmountBox2.Text = (AmountBox.Text * PercentBox2.Text) / 100
             End If
 
             If PercentBox3.Text <> String.Empty Then
-                ResultAmountBox3.Text = (AmountBox.Text - PercentBox3.Text)
+                ResultAmountBox3.Text = (AmountBox.Text * PercentBox3.Text) / 100
             End If
 
             If PercentBox4.Text <> String.Empty Then
-                ResultAmountBox4.Text = (AmountBox.Text - PercentBox4.Text)
+                ResultAmountBox4.Text = (AmountBox.Text * PercentBox4.Text) / 100
             End If
 
             ' Currency formatting is applied only after all arithmetic above has run on the plain
@@ -655,7 +655,7 @@ Public Class PriceCalculatorForm2
 
     End Sub
 
-    Private Sub ReserveBox2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub ReserveBox2_TextChanged(sender As Object, e As EventArgs) Handles ReserveBox2.TextChanged
 
         If IsNumeric(ReserveBox2.Text) <> True Then
             MessageBox.Show("Il valore deve essere un numero (usare le virgole " & Chr(34) & "." & Chr(34) & " come separatore")
@@ -663,7 +663,7 @@ Public Class PriceCalculatorForm2
 
     End Sub
 
-    Private Sub SixthBox_TextChanged(sender As Object, e As EventArgs)
+    Private Sub SixthBox_TextChanged(sender As Object, e As EventArgs) Handles SixthBox.TextChanged
 
         If IsNumeric(SixthBox.Text) <> True Then
             MessageBox.Show("Il valore deve essere un numero (usare le virgole " & Chr(34) & "." & Chr(34) & " come separatore")
@@ -671,7 +671,7 @@ Public Class PriceCalculatorForm2
 
     End Sub
 
-    Private Sub ReserveBox1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub ReserveBox1_TextChanged(sender As Object, e As EventArgs) Handles ReserveBox1.TextChanged
 
         If IsNumeric(ReserveBox1.Text) <> True Then
             MessageBox.Show("Il valore deve essere un numero (usare le virgole " & Chr(34) & "." & Chr(34) & " come separatore")
@@ -679,7 +679,7 @@ Public Class PriceCalculatorForm2
 
     End Sub
 
-    Private Sub ExtraBox_TextChanged(sender As Object, e As EventArgs)
+    Private Sub ExtraBox_TextChanged(sender As Object, e As EventArgs) Handles ExtraBox.TextChanged
 
         If IsNumeric(ExtraBox.Text) <> True Then
             MessageBox.Show("Il valore deve essere un numero (usare le virgole " & Chr(34) & "." & Chr(34) & " come separatore")
@@ -687,13 +687,13 @@ Public Class PriceCalculatorForm2
 
     End Sub
 
-    Private Sub ClearStatusLabel(sender As Object, e As EventArgs)
+    Private Sub ClearStatusLabel(sender As Object, e As EventArgs) Handles ModeRadioA.Click
 
         StatusLabel.Text = String.Empty
 
     End Sub
 
-    Private Sub ClearStatusLabel2(sender As Object, e As EventArgs)
+    Private Sub ClearStatusLabel2(sender As Object, e As EventArgs) Handles ModeRadioB.Click
 
         StatusLabel.Text = String.Empty
 
@@ -864,7 +864,7 @@ Public Class PriceCalculatorForm2
     Private Sub AmountBox_LostFocus(sender As Object, e As EventArgs) Handles AmountBox.LostFocus
 
         If AmountBox.Text = String.Empty Then
-            AmountBox.Text = "SYNOTO"
+            AmountBox.Text = "0"
         End If
 
         ' Runs on every focus loss, so from here on AmountBox holds the formatted currency string

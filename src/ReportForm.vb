@@ -13,16 +13,16 @@ Public NotInheritable Class ReportForm
             Dim tb = New DataTable
 
             ' Table columns take the grid column names so the copy below can match cells by name.
-            For kk = 0 To My.Forms.MainForm.Grid.Columns.Count - 1
+            For kk = 0 To My.Forms.GridEditorForm.MainGrid.Columns.Count - 1
 
-                tb.Columns.Add(My.Forms.MainForm.Grid.Columns(kk).Name)
+                tb.Columns.Add(My.Forms.GridEditorForm.MainGrid.Columns(kk).Name)
             Next
 
             Dim progressivo = 1
             Dim xLinked As Integer = 0
             Dim strCateg = String.Empty
             Dim codiceIntestazione = 0
-            Dim xColsCount = My.Forms.MainForm.Grid.Columns.Count + 1
+            Dim xColsCount = My.Forms.GridEditorForm.MainGrid.Columns.Count + 1
             Dim xTotale As Double
             Dim xSomma As Double
             Dim xSommaManodopera As Double
@@ -48,11 +48,11 @@ Public NotInheritable Class ReportForm
             tb.Columns.Add("ValoreImmagineRif")
             tb.Columns("ValoreImmagineRif").DataType = System.Type.GetType("System.String")
 
-            For Each riga In My.Forms.MainForm.Grid.Rows
+            For Each riga In My.Forms.GridEditorForm.MainGrid.Rows
                 Dim nRiga2 As DataRow = tb.NewRow
 
-                For i = 0 To (My.Forms.MainForm.Grid.Columns.Count - 1)
-                    nRiga2(My.Forms.MainForm.Grid.Columns(i).Name) = riga.Cells(My.Forms.MainForm.Grid.Columns(i).Name).Value
+                For i = 0 To (My.Forms.GridEditorForm.MainGrid.Columns.Count - 1)
+                    nRiga2(My.Forms.GridEditorForm.MainGrid.Columns(i).Name) = riga.Cells(My.Forms.GridEditorForm.MainGrid.Columns(i).Name).Value
                 Next
 
                 ' Later "##NUOVO" rows raise progressivo, so rows after them get a higher IDTipo.
@@ -138,7 +138,7 @@ Public NotInheritable Class ReportForm
                 End If
 
                 'Verifico immagine
-                If UCase(riga.Cells("Categoria").Value) = "ValoreImmagineRif" Then
+                If UCase(riga.Cells("Categoria").Value) = "VALOREIMMAGINERIF" Then
 
                     xLinked = xLinked + 1
 

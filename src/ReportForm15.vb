@@ -51,7 +51,7 @@ Public NotInheritable Class ReportForm15
                     r("IDCapitolo") = intIDcapitolo
                     TableCapitoli.Rows.Add(r)
                 End If
-                If UCase(row.Cells("Tipo").Value) = "œ¶" Then
+                If UCase(row.Cells("Tipo").Value) = "Œ¶" Then
                     r("Codice") = Id_HTMLCapitolo
                     r("IDCapitolo") = intIDcapitolo
                     r("PREZZO") = Convert.ToDouble(r("Prezzo"))

@@ -52,7 +52,7 @@ Public NotInheritable Class ReportForm16
 
             'immagine
             DTPrezziario.Columns.Add("Immagine")
-            DTPrezziario.Columns("Immagine").DataType = Type.GetType("System.Uri")
+            DTPrezziario.Columns("Immagine").DataType = Type.GetType("System.String")
 
 
             For Each RigaGrigliaSelezionata In VerificaComputoMetricoEstimativo.DataGridView1.Rows

@@ -84,7 +84,7 @@ Public Class ReportForm5
                 End If
 
                 '*** Concat Article
-                If LCase(row.Cells("cod").Value) = "_Img" Then
+                If LCase(row.Cells("cod").Value) = "_img" Then
                     NumRow += 1
 
 

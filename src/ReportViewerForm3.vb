@@ -2,6 +2,10 @@ Imports Microsoft.Reporting.WinForms
 
 Public Class ReportViewerForm3
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub _Form_Report_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try

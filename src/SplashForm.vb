@@ -16,7 +16,26 @@ Public Class SplashForm
         End Try
     End Sub
 
-    Private Sub WaitForm1_Paint(sender As Object, e As PaintEventArgs)
+    ''' <summary>The screen the form is centred on.</summary>
+    Private ReadOnly Property GetCurrentScreen As Microsoft.VisualBasic.Devices.Computer
+        Get
+            Return My.Computer
+        End Get
+    End Property
+
+    ' The progress text, as the loaders name it.
+    Friend ReadOnly Property StatusLabel As Label
+        Get
+            Return MessageLabel
+        End Get
+    End Property
+    Friend ReadOnly Property ProgressLabel As Label
+        Get
+            Return MessageLabel
+        End Get
+    End Property
+
+    Private Sub WaitForm1_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
     End Sub
 
     Private Sub timer_Tick(sender As Object, e As EventArgs)

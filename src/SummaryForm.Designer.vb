@@ -165,7 +165,7 @@ Partial Class SummaryForm
         '
         'FeeBox
         '
-        Me.FeeBox.Enabled = False
+        Me.FeeBox.Enabled = True
         Me.FeeBox.Location = New System.Drawing.Point(271, 204)
         Me.FeeBox.Name = "VoceNumero"
         Me.FeeBox.Size = New System.Drawing.Size(238, 20)

@@ -1,7 +1,7 @@
 Public Class SummaryForm
 
     Private Sub SummaryForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        DatePicker.Text = Now
+        DatePicker.Value = Now
         If GridEditorForm.ArchiveTable.Rows.Count > 0 Then
             ' The next item number is the last row's "numero_voce" plus one, for example 7 becomes
             ' 8. This assumes the last row holds the highest number.
@@ -116,7 +116,7 @@ Public Class SummaryForm
             ' now.
             If CDate(DatePicker.Text) < CDate(GridEditorForm.ArchiveTable.Rows(GridEditorForm.ArchiveTable.Rows.Count - 1)("data_creazione")) Then
                 MsgBox("Data inferiore all'ultima riga inserita", MsgBoxStyle.OkOnly, "Attenzione")
-                DatePicker.Text = Now
+                DatePicker.Value = Now
             End If
         End If
 

@@ -1,0 +1,11 @@
+' The messages and the price marker PriceCalculatorForm uses; the first commit does not hold
+' them. fCf is a stand-in value: the real marker is not in the tree.
+Partial Public NotInheritable Class PriceCalculatorForm
+
+    Private Const DatoNonValido As String = "Dato non valido"
+    Private Const DatoNonNumerico As String = "Dato non numerico"
+    Private Const aggErrore As String = "; "
+    ''' <summary>The suffix of a Prz cell whose value is kept, without it, in PrzO.</summary>
+    Friend Const fCf As String = "*"
+
+End Class

@@ -1,0 +1,25 @@
+' Stand-in for the missing safety choice form (GUIDE rule 4): only what MainMenuForm.OpenSafety
+' touches. OpenSafety shows it, hides it at once, reads which option is checked and closes it, so
+' the first option is the one checked when the form loads.
+Public NotInheritable Class SafetyChoiceForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FirstOption As New RadioButton
+    Friend WithEvents SecondOption As New RadioButton
+
+    Public Sub New()
+        Me.SuspendLayout()
+        FirstOption.Location = New Point(12, 12)
+        FirstOption.Size = New Size(200, 20)
+        FirstOption.Checked = True
+        SecondOption.Location = New Point(12, 38)
+        SecondOption.Size = New Size(200, 20)
+        Me.Controls.Add(FirstOption)
+        Me.Controls.Add(SecondOption)
+        Me.ClientSize = New Size(224, 70)
+        Me.FormBorderStyle = FormBorderStyle.FixedDialog
+        Me.ShowInTaskbar = False
+        Me.ResumeLayout(False)
+    End Sub
+
+End Class
