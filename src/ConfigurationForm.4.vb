@@ -1,7 +1,3 @@
-' Stays out of the build: this piece is another screen (a clients/suppliers, warehouse and
-' movement browser) that no designer hosts; the price-list search runs through
-' ConfigurationForm.5 BuildTree. To be replaced by a Compile Remove in the project file.
-#If False Then
 #Region "Imports"
 
 
@@ -556,4 +552,3 @@ Partial Public NotInheritable Class ConfigurationForm
     End Sub
 
 End Class
-#End If

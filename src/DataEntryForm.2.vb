@@ -1,7 +1,3 @@
-' Stays out of the build: this piece is another screen (a SAL grid dgvSAL with its boxes
-' txt_cp_prev_sconto/_prezzo) that no designer hosts and no job reaches. To be replaced by a
-' Compile Remove in the project file.
-#If False Then
 Partial Public NotInheritable Class DataEntryForm
     Inherits Form
 
@@ -262,4 +258,3 @@ Partial Public NotInheritable Class DataEntryForm
     End Sub
 
 End Class
-#End If

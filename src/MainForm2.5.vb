@@ -113,7 +113,7 @@ Partial Public NotInheritable Class MainForm2
     End Sub
 
 
-    Private Sub OpenFile(sender As System.Object, e As System.EventArgs)
+    Private Sub OpenFile(sender As System.Object, e As System.EventArgs) Handles MenuItem23.Click
         Try
 
 
@@ -134,6 +134,7 @@ Partial Public NotInheritable Class MainForm2
                     Dim nuovoForm As Form = New Form
                     Dim forminput As DataEntryForm = AppContext.Instance.DataEntry
                     forminput.MdiParent = Me
+                    If forminput.Visible Then forminput.LoadPriceList(SelectedFilePath)
                     ChildWindowCount += 1
                     forminput.Show()
                     LayoutMdi(MdiLayout.TileVertical)

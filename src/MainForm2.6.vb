@@ -8,10 +8,10 @@ Partial Public NotInheritable Class MainForm2
     ''' <summary>
     ''' A Boolean assigned here is stored as the text "True".
     ''' </summary>
-    Public LoadedFlag As String
+    Public LoadedFlag As String = CStr(False)
 
 
-    Private Sub OpenDocumentWindow(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenDocumentWindow(ByVal sender As Object, ByVal e As EventArgs) Handles ApriIndiceToolStripMenuItem.Click
 
         Try
             ' Every user action restarts the session timer first, when auto-save is on.
@@ -85,7 +85,7 @@ Partial Public NotInheritable Class MainForm2
 
     End Sub
 
-    Private Sub SaveRecords(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem56.Click
+    Private Sub SaveRecords(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem66.Click
 
         Dim numAerrore As Integer
         Dim serialeFrasi_OK As Boolean
@@ -293,7 +293,7 @@ Partial Public NotInheritable Class MainForm2
         End Try
     End Sub
 
-    Private Sub RefreshCache(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem66.Click
+    Private Sub RefreshCache(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem56.Click
 
         If AutoSaveEnabled = True Then
             ActivationState.ResetSessionTimer()

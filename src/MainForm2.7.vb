@@ -454,7 +454,7 @@ Partial Public NotInheritable Class MainForm2
         My.Forms.PreviewForm.Show()
     End Sub
 
-    Private Sub ShowLicenseDialog(sender As System.Object, e As System.EventArgs)
+    Private Sub ShowLicenseDialog(sender As System.Object, e As System.EventArgs) Handles MenuItem04.Click
         ' The licence window is not shown while a filter is active in the editor.
         If GridEditorForm.IsFilterActive Then
             MsgBox(StringDecoder.Decode(-413542143), MsgBoxStyle.OkOnly, StringDecoder.Decode(-413574431))
