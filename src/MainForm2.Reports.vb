@@ -4,7 +4,7 @@ Partial Public NotInheritable Class MainForm2
     ''' The article grid that ReportForm13 ("StampeElenchi") prints: the grid editor's grid, the
     ''' program's only article grid (MainForm2 itself holds none).
     ''' </summary>
-    Friend ReadOnly Property dgvArticoli As DataGridView
+    Friend Shared ReadOnly Property dgvArticoli As DataGridView
         Get
             Return My.Forms.GridEditorForm.ItemsGrid
         End Get
