@@ -3,29 +3,22 @@
 ''' two options).
 ''' </summary>
 Public Class NewPriceList
-    Inherits Form
-
-    Friend WithEvents PriceListOption As New RadioButton()
-    Friend WithEvents EstimateOption As New RadioButton()
-    Friend WithEvents OkButton As New Button()
+    Inherits TwoOptionForm
 
     Public Sub New()
-        Text = "Nuovo"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterParent
-        ClientSize = New Size(260, 120)
-        PriceListOption.Text = "Prezziario"
-        PriceListOption.SetBounds(20, 15, 220, 24)
-        EstimateOption.Text = "Preventivo"
-        EstimateOption.SetBounds(20, 45, 220, 24)
-        OkButton.Text = "OK"
-        OkButton.SetBounds(160, 82, 80, 26)
-        Controls.AddRange(New Control() {PriceListOption, EstimateOption, OkButton})
-        AcceptButton = OkButton
+        MyBase.New("Nuovo", "Prezziario", "Preventivo")
     End Sub
 
-    Private Sub OkButton_Click(sender As Object, e As EventArgs) Handles OkButton.Click
-        Hide()
-    End Sub
+    Friend ReadOnly Property PriceListOption As RadioButton
+        Get
+            Return FirstRadio
+        End Get
+    End Property
+
+    Friend ReadOnly Property EstimateOption As RadioButton
+        Get
+            Return SecondRadio
+        End Get
+    End Property
 
 End Class
