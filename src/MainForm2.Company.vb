@@ -3,13 +3,13 @@
 Partial Public NotInheritable Class MainForm2
 
     ''' <summary>Opens the company and bank data (MainForm, "Aziende").</summary>
-    Private Sub ShowCompanyData(ByVal sender As Object, ByVal e As EventArgs)
+    Friend Sub ShowCompanyData(ByVal sender As Object, ByVal e As EventArgs)
         My.Forms.MainForm.Show()
         My.Forms.MainForm.Activate()
     End Sub
 
     ''' <summary>Opens the About box (AboutForm).</summary>
-    Private Sub ShowAboutWindow(ByVal sender As Object, ByVal e As EventArgs)
+    Friend Sub ShowAboutWindow(ByVal sender As Object, ByVal e As EventArgs)
         My.Forms.AboutForm.Show()
         My.Forms.AboutForm.Activate()
     End Sub
