@@ -59,6 +59,7 @@ Public Class CompanyAndConfigTests
                 again.Close()
             End Using
         Finally
+            AppContext.Forms.MainForm.Close()
             AppContext.cyb().cyq().atm = Nothing
         End Try
     End Sub
@@ -86,6 +87,7 @@ Public Class CompanyAndConfigTests
                 f.Close()
             End Using
         Finally
+            AppContext.Forms.MainForm.Close()
             AppContext.cyb().cyq().atm = Nothing
         End Try
     End Sub
@@ -104,6 +106,7 @@ Public Class CompanyAndConfigTests
             End Using
         Finally
             AppContext.cyb().cym().Close()
+            AppContext.Forms.MainForm.Close()
             AppContext.cyb().cyq().atm = Nothing
         End Try
     End Sub
