@@ -1,0 +1,301 @@
+Imports Prezziario
+
+' The progress statement (SAL): the items picker (EntryForm), the SAL grid (AllocationForm) and the
+' new-SAL dialog (DataEntryForm2), driven as the main window and their own buttons drive them.
+Public Class SalTests
+    Implements IDisposable
+
+    Private ReadOnly _mainTable As DataTable = GridEditorForm.MainTable
+    Private ReadOnly _changeTable As DataTable = GridEditorForm.ChangeTable
+
+    Public Sub New()
+        GridEditorForm.MainTable = SalTable()
+        GridEditorForm.ChangeTable = New DataTable()
+        GridEditorForm.ErrorCount = 0
+        ' An empty price list in the editor.
+        Dim prices As DataGridView = AppContext.Forms.PriceListForm.PriceGrid
+        prices.AllowUserToAddRows = False
+        prices.Rows.Clear()
+        ' The editor's grid stays locked: re-enabling the editor otherwise runs the editor's own
+        ' EnabledChanged handler (GridEditorForm.11), which reads a hidden column its grid lacks.
+        prices.Enabled = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Using New MessageBoxes(DialogResult.OK)
+            For Each f As Form In New Form() {AppContext.Forms.EntryForm, AppContext.Forms.AllocationForm, AppContext.Forms.DataEntryForm2, AppContext.Forms.GridEditorForm}
+                f.Dispose()
+            Next
+        End Using
+        GridEditorForm.MainTable = _mainTable
+        GridEditorForm.ChangeTable = _changeTable
+        GridEditorForm.ErrorCount = 0
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        main.OpenedState = 0
+        main.RefreshRequested = False
+        main.LoadedFlag = CStr(False)
+    End Sub
+
+    Private Shared Function D(id As Integer) As String
+        Return StringDecoder.Decode(id)
+    End Function
+
+    ''' <summary>The SAL rows table as GridEditorForm.3 builds MainTable.</summary>
+    Private Shared Function SalTable() As DataTable
+        Dim t As New DataTable()
+        t.Columns.Add(D(-413593639), GetType(Integer))
+        t.Columns.Add(D(-413593620), GetType(DateTime))
+        t.Columns.Add(D(-413583929), GetType(Integer))
+        t.Columns.Add(D(-413583926), GetType(Integer))
+        t.Columns.Add(D(-413583877), GetType(String))
+        t.Columns.Add(D(-413583890), GetType(String))
+        t.Columns.Add(D(-413594343), GetType(String))
+        t.Columns.Add(D(-413584124), GetType(String))
+        t.Columns.Add(D(-413584091), GetType(Double))
+        t.Columns.Add(D(-413584075), GetType(Double))
+        t.Columns.Add(D(-413584043), GetType(Double))
+        t.Columns.Add(D(-413584037), GetType(Double))
+        t.Columns.Add(D(-413584056), GetType(Double))
+        t.Columns.Add(D(-413584025), GetType(String))
+        Return t
+    End Function
+
+    Private Shared Sub AddSalRow(number As Integer, day As Date, id As Integer, quantity As Double)
+        Dim r As DataRow = GridEditorForm.MainTable.NewRow()
+        r(D(-413593639)) = number
+        r(D(-413593620)) = day
+        r(D(-413583929)) = id
+        r(D(-413584056)) = quantity
+        GridEditorForm.MainTable.Rows.Add(r)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a main-window item that the licence state leaves disabled here, as the licensed
+    ''' state would let the user click it.
+    ''' </summary>
+    Private Shared Sub Click(item As ToolStripItem)
+        item.Enabled = True
+        Try
+            item.PerformClick()
+        Finally
+            item.Enabled = False
+        End Try
+    End Sub
+
+    ''' <summary>Runs a form's event handler as its event would.</summary>
+    Private Shared Sub Raise(target As Object, handler As String, Optional e As EventArgs = Nothing)
+        Dim m = target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
+        Try
+            m.Invoke(target, New Object() {target, If(e, EventArgs.Empty)})
+        Catch ex As Reflection.TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Sub
+
+    ''' <summary>A ChangeTable chapter row, as EntryForm's second fill loop reads it.</summary>
+    Private Shared Sub AddChapter(id As Integer, amount As Double)
+        Dim t As DataTable = GridEditorForm.ChangeTable
+        If t.Columns.Count = 0 Then
+            For Each c As Integer In New Integer() {-413594229, -413575812, -413594119, -413575916, -413575830, -413576037, -413594161, -413594357, -413584124, -413584091, -413574613, -413574565, -413574583, -413574530, -413576055}
+                t.Columns.Add(D(c), GetType(String))
+            Next
+        End If
+        Dim r As DataRow = t.NewRow()
+        For Each c As DataColumn In t.Columns
+            r(c) = String.Empty
+        Next
+        r(D(-413594229)) = D(-413579115)
+        r(D(-413575812)) = id.ToString()
+        r(D(-413574530)) = amount.ToString()
+        t.Rows.Add(r)
+    End Sub
+
+    ' --- Job 1: pick the items of a new SAL (EntryForm) ---
+
+    <Fact>
+    Public Sub PickerLoadNumbersTheNextSalAndListsTheChapters()
+        AddSalRow(3, #3/1/2024#, 7, 4)
+        AddChapter(7, 100)
+        AddChapter(8, 50)
+        Using boxes As New MessageBoxes()
+            Dim picker As EntryForm = AppContext.Forms.ComputationForm
+            picker.Show()
+            Assert.Empty(boxes.Texts)
+            Assert.Equal("4", picker.CountBox.Text)
+            Assert.False(picker.DatePicker.Enabled)
+            Assert.False(AppContext.Forms.PriceListForm.Enabled)
+            Assert.Equal(3, picker.EntryGrid.Rows.Count)
+            Assert.Equal("7", picker.EntryGrid.Rows(1).Cells(D(-413583929)).Value)
+            Assert.Equal(100.0, CDbl(picker.EntryGrid.Rows(1).Cells(D(-413657261)).Value))
+            Assert.Equal(50.0, CDbl(picker.EntryGrid.Rows(2).Cells(D(-413657261)).Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PickerOkRefusesALockedSameOrEarlierDate()
+        AddSalRow(1, #1/10/2024#, 7, 2)
+        AddSalRow(2, #2/10/2024#, 7, 3)
+        Using boxes As New MessageBoxes()
+            Dim picker As EntryForm = AppContext.Forms.ComputationForm
+            picker.Show()
+            picker.SaveButton.PerformClick()
+            Assert.Equal(D(-413658832), boxes.Texts.Last())
+
+            Raise(picker, "DateLabel_Click")
+            picker.DatePicker.Value = #2/10/2024#
+            picker.SaveButton.PerformClick()
+            Assert.Equal(D(-413540999) & "2", boxes.Texts.Last())
+
+            picker.DatePicker.Value = #2/1/2024#
+            picker.SaveButton.PerformClick()
+            Assert.Equal(D(-413541237), boxes.Texts.Last())
+            Assert.Equal(3, boxes.Texts.Count)
+            Assert.True(picker.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingThePickerAsksThenReenablesTheEditor()
+        Dim picker As EntryForm = AppContext.Forms.ComputationForm
+        Using New MessageBoxes()
+            picker.Show()
+        End Using
+        AppContext.Forms.MainForm2.OpenedState = 1
+        Using boxes As New MessageBoxes(DialogResult.Cancel)
+            picker.Close()
+            Assert.True(picker.Visible)
+        End Using
+        Using boxes As New MessageBoxes(DialogResult.OK)
+            picker.Close()
+            Assert.Equal(D(-413659003), boxes.Texts.Last())
+        End Using
+        Assert.False(picker.Visible)
+        Assert.True(AppContext.Forms.PriceListForm.Enabled)
+        Assert.Equal(0, AppContext.Forms.MainForm2.OpenedState)
+    End Sub
+
+    ' --- Job 2: the SAL grid (AllocationForm) ---
+
+    <Fact>
+    Public Sub SalGridOpensFromTheMainWindowAsMaximizedChild()
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        Using boxes As New MessageBoxes()
+            Click(main.MenuItem28)
+            Dim grid As AllocationForm = AppContext.Forms.PhraseEntryForm
+            Assert.Same(main, grid.MdiParent)
+            Assert.Equal(FormWindowState.Maximized, grid.WindowState)
+            Assert.Equal(D(-413545882), MainForm2.StatusText)
+            ' The main window is not shown behind the licence check, so its child's Load is run
+            ' as Show would run it. It builds the header and end marker, then stops at the
+            ' columns' sort mode set by a hidden member name.
+            Raise(grid, "PopulateDetailGrid")
+            Assert.Equal(D(-413567241), grid.MainGrid.Rows(grid.MainGrid.Rows.Count - 1).Cells(D(-413583877)).Value)
+            Assert.Equal({D(-413540035), D(-413539978)}, boxes.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FormulaPanelEvaluatesTheExpressionWithNCalc()
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        Raise(grid, "ShowExpressionPanel")
+        grid.TxtFormula.Text = "2X3"
+        Assert.EndsWith("6", grid.LblRisultato.Text)
+        grid.TxtFormula.Text = "2*(3+4.5)"
+        Raise(grid, "CommitEntry")
+        Assert.Equal("15", grid.TextBoxLungh.Text)
+        Assert.Contains("2*(3+4.5)", grid.rtbComputo.Text)
+        Assert.False(grid.GpBoxFormula.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub FormulaPanelTakesTheCircleAreaFromItsDiameter()
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        Raise(grid, "ShowNewEntryPanel")
+        grid.TxtFormula.Text = "2+2"
+        Raise(grid, "CommitEntry")
+        Assert.Equal(CStr(12.57), grid.TextBoxLungh.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FormulaPanelLeavesABadExpressionUncommitted()
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        Raise(grid, "ShowExpressionPanel")
+        grid.TxtFormula.Text = "2*("
+        Assert.Equal("Errore", grid.LblRisultato.Text)
+        grid.TextBoxLungh.Text = "1"
+        Raise(grid, "CommitEntry")
+        Assert.Equal("1", grid.TextBoxLungh.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmReenablesTheEditorAndClosesThePicker()
+        AddSalRow(1, #1/10/2024#, 7, 2)
+        GridEditorForm.ErrorCount = 1
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        main.OpenedState = 1
+        AppContext.Forms.PriceListForm.Enabled = False
+        Dim picker As EntryForm = AppContext.Forms.ImportForm
+        Using New MessageBoxes()
+            picker.Show()
+        End Using
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        Using boxes As New MessageBoxes()
+            Raise(grid, "ConfirmButtonClick")
+            ' The picker, still open, asks before it closes.
+            Assert.Equal(D(-413659003), boxes.Texts.Single())
+        End Using
+        Assert.True(AppContext.Forms.PriceListForm.Enabled)
+        Assert.Equal(0, main.OpenedState)
+        Assert.Equal(0, GridEditorForm.ErrorCount)
+        Assert.True(GridEditorForm.IsFilterActive)
+        Assert.False(picker.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheGridAsksToExportAndDropsThePendingExport()
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        main.RefreshRequested = True
+        main.OpenedState = 1
+        AppContext.Forms.PriceListForm.Enabled = False
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        Using boxes As New MessageBoxes(DialogResult.No)
+            Raise(grid, "HandleFormClosing", New FormClosingEventArgs(CloseReason.UserClosing, False))
+            Assert.Equal(D(-413539373), boxes.Texts.Single())
+        End Using
+        Assert.False(main.RefreshRequested)
+        Assert.True(AppContext.Forms.PriceListForm.Enabled)
+        Assert.Equal(0, main.OpenedState)
+        Assert.Equal(D(-413568259), MainForm2.StatusText)
+    End Sub
+
+    <Fact>
+    Public Sub CancelRestoresTheEditor()
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        main.OpenedState = 1
+        AppContext.Forms.PriceListForm.Enabled = False
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        Raise(grid, "CancelButtonClick")
+        Assert.True(AppContext.Forms.PriceListForm.Enabled)
+        Assert.Equal(0, main.OpenedState)
+    End Sub
+
+    <Fact>
+    Public Sub ChangingTheDateAsksForRecalculation()
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        grid.DatePicker.Value = grid.DatePicker.Value.AddDays(-3)
+        Assert.True(AppContext.Forms.MainForm2.RefreshRequested)
+    End Sub
+
+    ' --- Job 3: the new-SAL dialog (DataEntryForm2) ---
+
+    <Fact>
+    Public Sub DialogWithNoSalRowsSaysSoAndCloses()
+        Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
+        Using boxes As New MessageBoxes()
+            dialog.Show()
+            Assert.Equal("Nessuna Elemento Inserito ", boxes.Texts.Single())
+        End Using
+        Assert.False(dialog.Visible)
+    End Sub
+
+End Class
