@@ -7,10 +7,13 @@ Public Class SalTests
 
     Private ReadOnly _mainTable As DataTable = GridEditorForm.MainTable
     Private ReadOnly _changeTable As DataTable = GridEditorForm.ChangeTable
+    Private ReadOnly _archiveTable As DataTable = GridEditorForm.ArchiveTable
+    Private ReadOnly _filePath As String = MainForm2.CurrentFilePath
 
     Public Sub New()
         GridEditorForm.MainTable = SalTable()
         GridEditorForm.ChangeTable = New DataTable()
+        GridEditorForm.ArchiveTable = StatementTable()
         GridEditorForm.ErrorCount = 0
         ' An empty price list in the editor.
         Dim prices As DataGridView = AppContext.Forms.PriceListForm.PriceGrid
@@ -29,6 +32,8 @@ Public Class SalTests
         End Using
         GridEditorForm.MainTable = _mainTable
         GridEditorForm.ChangeTable = _changeTable
+        GridEditorForm.ArchiveTable = _archiveTable
+        MainForm2.CurrentFilePath = _filePath
         GridEditorForm.ErrorCount = 0
         Dim main As MainForm2 = AppContext.Forms.MainForm2
         main.OpenedState = 0
@@ -57,6 +62,19 @@ Public Class SalTests
         t.Columns.Add(D(-413584037), GetType(Double))
         t.Columns.Add(D(-413584056), GetType(Double))
         t.Columns.Add(D(-413584025), GetType(String))
+        Return t
+    End Function
+
+    ''' <summary>The statements table as GridEditorForm.3 builds ArchiveTable.</summary>
+    Private Shared Function StatementTable() As DataTable
+        Dim t As New DataTable()
+        t.Columns.Add(D(-413581489), GetType(Integer))
+        t.Columns.Add(D(-413581445), GetType(DateTime))
+        t.Columns.Add(D(-413593639), GetType(Integer))
+        t.Columns.Add(D(-413581679), GetType(Integer))
+        For Each id As Integer In New Integer() {-413581683, -413576763, -413576731, -413576935, -413576904, -413577500, -413576874, -413576887, -413576858, -413577057, -413577035, -413577046, -413577009, -413565749}
+            t.Columns.Add(D(id), GetType(Double))
+        Next
         Return t
     End Function
 
@@ -296,6 +314,68 @@ Public Class SalTests
             Assert.Equal("Nessuna Elemento Inserito ", boxes.Texts.Single())
         End Using
         Assert.False(dialog.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub DialogRateLineIsTheRateOfTheRemainderWithinZeroToHundred()
+        Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
+        dialog.GetFifthTextBox().Text = "200"
+        dialog.GetEighthTextBox().Text = "5"
+        Raise(dialog, "CalculateFirstRow")
+        Assert.Equal(FormatCurrency(10), dialog.GetTwelfthTextBox().Text)
+        Assert.Equal(FormatCurrency(10), dialog.GetSeventhTextBox().Text)
+        dialog.GetEighthTextBox().Text = "150"
+        Using boxes As New MessageBoxes()
+            Raise(dialog, "CalculateFirstRow")
+            Assert.Equal(D(-413565673), boxes.Texts.Single())
+        End Using
+        Assert.Equal(FormatCurrency(10), dialog.GetTwelfthTextBox().Text)
+    End Sub
+
+    <Fact>
+    Public Sub DialogDifferenceIsTheNetLessThePreviousAmount()
+        Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
+        dialog.GetSixthTextBox().Text = "100"
+        dialog.GetFourthTextBox().Text = "30,5".Replace(",", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+        Raise(dialog, "RecalculateDifference")
+        Assert.Equal(FormatCurrency(69.5), dialog.GetSeventeenthTextBox().Text)
+        Assert.Equal(FormatCurrency(69.5), dialog.GetEighteenthTextBox().Text)
+    End Sub
+
+    Private Shared Function FillStatement(number As Integer) As DataEntryForm2
+        Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
+        dialog.GetNameTextBox().Text = number.ToString()
+        dialog.GetTwentyFirstLabel().Text = number.ToString()
+        ' The date box gives its text once it has a window, as in the shown dialog.
+        Assert.NotEqual(IntPtr.Zero, dialog.GetDescriptionTextBox().Handle)
+        dialog.GetDescriptionTextBox().Value = #4/2/2024#
+        dialog.GetFifthTextBox().Text = "200"
+        dialog.GetSeventeenthTextBox().Text = "70"
+        dialog.GetEighteenthTextBox().Text = "75"
+        Return dialog
+    End Function
+
+    <Fact>
+    Public Sub DialogSaveWritesTheStatementRowThenStopsAtTheHiddenSortKey()
+        Dim dialog As DataEntryForm2 = FillStatement(2)
+        ' The rows are then sorted by a hidden name that is none of the table's columns.
+        Assert.Throws(Of IndexOutOfRangeException)(Sub() dialog.SaveEntryRow())
+        Dim row As DataRow = GridEditorForm.ArchiveTable.Rows(0)
+        Assert.Equal(2, row(D(-413581489)))
+        Assert.Equal(#4/2/2024#, row(D(-413581445)))
+        Assert.Equal(200.0, row(D(-413576904)))
+        Assert.Equal(5.0, row(D(-413565749)))
+    End Sub
+
+    <Fact>
+    Public Sub DialogCancelDropsItsOwnStatementOnly()
+        GridEditorForm.ArchiveTable.Rows.Add(3)
+        Dim dialog As DataEntryForm2 = FillStatement(4)
+        Raise(dialog, "RemoveSelectedRowAndClose")
+        Assert.Equal(1, GridEditorForm.ArchiveTable.Select().Length)
+        dialog = FillStatement(3)
+        Raise(dialog, "RemoveSelectedRowAndClose")
+        Assert.Empty(GridEditorForm.ArchiveTable.Select())
     End Sub
 
 End Class
