@@ -600,7 +600,7 @@ Partial Public NotInheritable Class MainForm2
         End Try
     End Sub
 
-    Private Sub ToggleColumnVisibility(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub ToggleColumnVisibility(ByVal sender As System.Object, ByVal e As EventArgs) Handles MenuItem54.Click
         Try
             ' Not applies to the whole comparison, so this branch runs while the column is hidden.
             ' The button text follows the new state.

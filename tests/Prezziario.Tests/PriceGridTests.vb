@@ -1,0 +1,293 @@
+Imports Prezziario
+Imports System.Configuration
+Imports System.Drawing
+Imports System.Reflection
+Imports System.Xml.XPath
+
+' The price-list grid (DataEntryForm), the structure tree (ConfigurationForm) and the main window's
+' row, file and project commands, as the main window reaches them behind the licence check.
+Public Class PriceGridTests
+    Implements IDisposable
+
+    ' Each test leaves no grid or tree window behind, even when it fails.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) TypeOf x Is DataEntryForm OrElse TypeOf x Is ConfigurationForm).ToList()
+            f.Dispose()
+        Next
+    End Sub
+
+    ' The folders the program reads from its appSettings. The test host has none, so a test puts
+    ' the ones its job reads into the loaded configuration (Mono's, which builds AppSettings from
+    ' it on every read) and removes them afterwards.
+    Private Shared Sub SetSetting(key As String, value As String)
+        Dim system As Object = GetType(ConfigurationManager).GetProperty("ConfigurationSystem", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim config As Configuration = CType(system.GetType().GetProperty("Configuration", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(system), Configuration)
+        config.AppSettings.Settings.Remove(key)
+        If value IsNot Nothing Then config.AppSettings.Settings.Add(key, value)
+    End Sub
+
+    Private Shared Sub Run(target As Object, handler As String, ParamArray args() As Object)
+        target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
+    End Sub
+
+    Private Shared Function TempFolder(name As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "prezziario_" & name)
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ' A shown price-list grid whose rows carry the given values by column index.
+    Private Shared Function GridWith(ParamArray rows()() As String) As DataEntryForm
+        Dim f As DataEntryForm = AppContext.Forms.DataEntryForm
+        f.Show()
+        For Each values As String() In rows
+            Dim r As DataGridViewRow = f.DgElencoPrezzi.Rows(f.DgElencoPrezzi.Rows.Add())
+            For i As Integer = 0 To values.Length - 1 Step 2
+                r.Cells(CInt(values(i))).Value = values(i + 1)
+            Next
+        Next
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub OpenFileShowsThePriceListGridAsAChildOfTheMainWindowAndReadsTheChosenFile()
+        Dim file As String = Path.Combine(TempFolder("open"), "elenco.xml")
+        IO.File.WriteAllText(file, "<Prezzario/>")
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        GridEditorForm.IsAdminMode = False
+        Using boxes As New MessageBoxes()
+            ' OpenFile after its file dialog: the chosen path, then the grid as a tiled child.
+            main.SelectedFilePath = file
+            Dim grid As DataEntryForm = AppContext.Instance.DataEntry
+            grid.MdiParent = main
+            grid.Show()
+            main.LayoutMdi(MdiLayout.TileVertical)
+
+            Assert.True(AppContext.Forms.DataEntryForm.IsMdiChild)
+            Assert.Same(grid, main.MdiChildren.Single())
+            Assert.True(GridEditorForm.IsAdminMode)   ' the loader read the chosen file
+            Assert.Empty(boxes.Texts)
+        End Using
+        main.SelectedFilePath = Nothing
+        GridEditorForm.IsAdminMode = False
+    End Sub
+
+    <Fact>
+    Public Sub SelectingARowFillsTheBoxesAndInheritsTheCodeFromAbove()
+        Dim f As DataEntryForm = GridWith({"1", "H", "2", "S"},
+                                          {"1", "A", "2", "S", "5", "m2", "8", "12.5"},
+                                          {"5", "kg", "6", "nota", "8", "7", "14", "20 %"})
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(5)
+
+        Assert.Equal("A", f.CodeTextBox.Text)
+        Assert.Equal("kg", f.UnitTextBox.Text)
+        Assert.Equal("nota", f.NotesTextBox.Text)
+        Assert.Equal(FormatCurrency("7", 2), f.PriceTextBox.Text)
+        Assert.Equal("20", f.DiscountTextBox.Text)
+    End Sub
+
+    <Fact>
+    Public Sub LeavingTheGridPricesTheGroupAndWritesItsSumsAndTheTotal()
+        Dim f As DataEntryForm = GridWith({"1", "Z", "2", "S"},
+                                          {"1", "A", "2", "S", "7", "4"},
+                                          {"2", "", "7", "2", "9", "7"},
+                                          {"2", "", "7", "3", "9", "5"},
+                                          {"1", "B", "2", "S", "7", "1", "9", "30"})
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(1)
+        f.CodeTextBox.Text = "A"
+        f.PriceTextBox.Text = "10"
+        f.DiscountTextBox.Text = "50"
+
+        Run(f, "HandleGridLeave", f.DgElencoPrezzi, EventArgs.Empty)
+
+        Dim rows As DataGridViewRowCollection = f.DgElencoPrezzi.Rows
+        Assert.Equal(10.0, CDbl(rows(3).Cells(8).Value))        ' the group's price
+        Assert.Equal("50", rows(3).Cells(14).Value)              ' and percentage
+        Assert.Equal(Nothing, rows(4).Cells(8).Value)            ' the next group is left alone
+        Assert.Equal("5", rows(1).Cells(7).Value)                ' header: sum of quantities
+        Assert.Equal(12.0, CDbl(rows(1).Cells(9).Value))         ' and of amounts
+        Assert.Equal(42.0.ToString("#,##0.00"), f.txtPrezzoTotale.Text)   ' headers' amounts
+    End Sub
+
+    <Fact>
+    Public Sub AChapterCodeBelowHundredIsRaisedByHundredAndADuplicateIsRefused()
+        Dim f As DataEntryForm = GridWith({"1", "Z", "2", "S"},
+                                          {"1", "100,00", "2", "S"},
+                                          {"2", ""})
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(1)
+        f.CodeTextBox.Text = "5.10"
+        Using boxes As New MessageBoxes(DialogResult.OK)
+            Run(f, "CommitCurrentCell", f.CodeTextBox, EventArgs.Empty)
+            Assert.StartsWith("105", f.CodeTextBox.Text)
+            Assert.Empty(boxes.Texts)
+
+            ' Another header already has that code: the user is asked and the box goes back.
+            Dim taken As String = f.CodeTextBox.Text
+            f.DgElencoPrezzi.Rows.Add(Nothing, taken, "S")
+            f.CodeTextBox.Text = "5.10"
+            Run(f, "CommitCurrentCell", f.CodeTextBox, EventArgs.Empty)
+            Assert.Contains(taken, Assert.Single(boxes.Texts))
+            Assert.Equal("100,00", f.CodeTextBox.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DroppedTextGoesIntoTheCurrentCellAndTheTotalFollowsTheGrid()
+        Dim f As DataEntryForm = GridWith({"1", "A"})
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(0).Cells(4)
+        Dim drop As New DragEventArgs(New DataObject("Muratura"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        Run(f, "HandleCellDragDrop", f.DgElencoPrezzi, drop)
+        Assert.Equal("Muratura", f.DgElencoPrezzi.Rows(0).Cells(4).Value)
+
+        f.Size = New Size(900, 600)
+        Assert.Equal(860, f.DgElencoPrezzi.Width)
+        Assert.Equal(f.DgElencoPrezzi.Bottom, f.txtPrezzoTotale.Top)
+        Assert.Equal(f.DgElencoPrezzi.Right, f.txtPrezzoTotale.Right)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteElementReachesTheGridAndStopsAtItsPlainColumnName()
+        ' The row kind is read from a column "CODICE"; the grid's columns carry hidden names.
+        Dim f As DataEntryForm = GridWith({"1", "A"}, {"1", "B"})
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(1)
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        main.MenuItem42.Enabled = True
+        Using boxes As New MessageBoxes(DialogResult.Yes)
+            main.MenuItem42.PerformClick()
+            Assert.Equal({StringDecoder.Decode(-413545482)}, boxes.Texts)
+        End Using
+        Assert.Equal(2, f.DgElencoPrezzi.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub OpenIndexShowsTheStructureTreeWithThePriceListFiles()
+        Dim folder As String = TempFolder("prezziari")
+        Dim list As String = Path.Combine(folder, "Prezziario_completo_2024.xml")
+        IO.File.WriteAllText(list, "<ARTICOLI/>")
+        IO.File.WriteAllText(Path.Combine(folder, "altro.xml"), "<x/>")
+        SetSetting("Percorso_Prezziari", folder)
+        SetSetting("percorso_xml", folder)
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        main.ApriIndiceToolStripMenuItem.Enabled = True
+        Try
+            Using boxes As New MessageBoxes()
+                main.ApriIndiceToolStripMenuItem.PerformClick()
+                Dim tree As ConfigurationForm = AppContext.Forms.ConfigurationForm
+                Assert.True(tree.IsMdiChild)
+                Assert.Equal(FormWindowState.Maximized, tree.WindowState)
+                Assert.Equal(1, tree.ComboBox1.Items.Count)
+                Assert.Equal(list, tree.ComboBox1.SelectedValue)
+                Assert.Empty(boxes.Texts)
+                End Using
+        Finally
+            SetSetting("Percorso_Prezziari", Nothing)
+            SetSetting("percorso_xml", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClickingANodeLoadsItsChildrenAndTheSearchFindsSelectsAndCollapses()
+        Dim tree As ConfigurationForm = AppContext.Forms.ConfigurationForm
+        tree.Show()
+        ' The structure the tree fill leaves in Document.
+        tree.Document = New XPathDocument(New StringReader(
+            "<GruppoArticoli><Gruppo CODICE='10'><Categoria CODICE='10'><c>10</c><d>Edilizia</d>" &
+            "<Sottocategoria CODICE='20'><c>20</c><d>Murature</d></Sottocategoria>" &
+            "<Sottocategoria CODICE='30'><c>30</c><d>Intonaci</d></Sottocategoria>" &
+            "</Categoria></Gruppo></GruppoArticoli>"))
+        Dim group As TreeNode = tree.TreeViewSpecie.Nodes.Add("10", "10 - Edilizia")
+
+        Run(tree, "HandleNodeClick", tree.TreeViewSpecie, New TreeNodeMouseClickEventArgs(group, MouseButtons.Left, 1, 0, 0))
+        Assert.Equal({"20 - Murature", "30 - Intonaci"}, group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+
+        tree.SearchTextBox.Text = "into"
+        tree.Button11.PerformClick()
+        Assert.Equal("30 - Intonaci", tree.TreeViewSpecie.SelectedNode.Text)
+        Assert.Equal(Color.Yellow, group.Nodes(1).BackColor)
+        Assert.Equal(Color.White, group.Nodes(0).BackColor)
+
+        tree.DNo.PerformClick()
+        Assert.False(group.IsExpanded)
+
+        tree.SearchTextBox.Text = "nothing like it"
+        Using boxes As New MessageBoxes()
+            tree.Button11.PerformClick()
+            Assert.Single(boxes.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewCommessaWritesAnEmptyPsmOnceAndNeverOverwritesIt()
+        Dim folder As String = TempFolder("commesse")
+        SetSetting("PercorsoCommesse", folder)
+        Try
+            Using boxes As New MessageBoxes()
+                ' PromptAndSaveAs after its InputBox answered "Scuola.old".
+                Dim name As String = "Scuola.old"
+                Dim file As String = Path.Combine(ConfigurationManager.AppSettings("PercorsoCommesse"), Path.GetFileNameWithoutExtension(name)) & ".psm"
+                ActivationState.CreateXmlFile(file)
+                Assert.Equal(Path.Combine(folder, "Scuola.psm"), file)
+                Dim written As String = IO.File.ReadAllText(file)
+                Assert.Contains("<" & StringDecoder.Decode(-413594464) & " />", written)
+
+                ActivationState.CreateXmlFile(file)
+                Assert.Equal(2, boxes.Texts.Count)
+                Assert.Contains(file, boxes.Texts(1))
+                Assert.Equal(written, IO.File.ReadAllText(file))
+            End Using
+        Finally
+            SetSetting("PercorsoCommesse", Nothing)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MdbOpenClearsTheIconsAndTablesThenAsksAboutUnsavedChanges()
+        Dim project As String = TempFolder("progetti")
+        Directory.CreateDirectory(Path.Combine(project, "_conv"))
+        Dim icon As String = Path.Combine(project, "_conv", "right_icon1.wmf")
+        IO.File.WriteAllText(icon, "")
+        SetSetting("DefaultProjectFolder", project)
+        ' The main table as the licensed start builds it.
+        Dim table As DataTable = MainForm2.MainTable
+        Dim built As Boolean = table.Columns.Count = 0
+        If built Then
+            table.Columns.Add(StringDecoder.Decode(-413588862), GetType(String))
+            table.Columns.Add(StringDecoder.Decode(-413588986), GetType(Date))
+            For Each id As Integer In {-413588802, -413588819, -413588769, -413588785, -413588739, -413588765, -413588970, -413588981}
+                table.Columns.Add(StringDecoder.Decode(id), GetType(String))
+            Next
+        End If
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        main.HasUnsavedChanges = True
+        Try
+            Using boxes As New MessageBoxes(DialogResult.Cancel)
+                Run(main, "OpenDocumentClick", main, EventArgs.Empty)
+                Assert.Equal({"Aprire prezziario esistente?"}, boxes.Texts)
+            End Using
+            Assert.False(IO.File.Exists(icon))
+            Assert.Equal("Avviato...", main.StatusLabel.Text)
+            Assert.Equal("TABELLA_EXPORT", Assert.Single(table.Rows.Cast(Of DataRow)).Item(0))
+        Finally
+            SetSetting("DefaultProjectFolder", Nothing)
+            main.HasUnsavedChanges = False
+            table.Rows.Clear()
+            If built Then table.Columns.Clear()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MdbOpenLogsWriteTheStopTimeAndTheOpenedFileBesideIt()
+        Dim mdb As String = Path.Combine(TempFolder("mdb"), "listino.mdb")
+        FileHelper.Wf_ScriviLogFile(mdb, "STOP ALLE ", "")
+        FileHelper.Wf_ScriviLogFileBLANK(mdb & ".log", "opening file:  ", "|"c, mdb & ".log", Nothing)
+        FileHelper.Wf_ScriviLogFileBLANK(mdb & ".log", mdb)
+
+        Dim lines As String() = IO.File.ReadAllLines(mdb & ".log")
+        Assert.Equal(3, lines.Length)
+        Assert.StartsWith("STOP ALLE ", lines(0))
+        Assert.Equal("opening file:  |" & mdb & ".log", lines(1))
+        Assert.Equal(mdb, lines(2))
+    End Sub
+
+End Class
