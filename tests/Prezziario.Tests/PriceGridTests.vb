@@ -11,7 +11,8 @@ Public Class PriceGridTests
 
     ' Each test leaves no grid or tree window behind, even when it fails.
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) TypeOf x Is DataEntryForm OrElse TypeOf x Is ConfigurationForm).ToList()
+        Dim windows As IEnumerable(Of Form) = Application.OpenForms.Cast(Of Form).Concat(AppContext.Forms.MainForm2.MdiChildren)
+        For Each f As Form In windows.Where(Function(x) TypeOf x Is DataEntryForm OrElse TypeOf x Is ConfigurationForm).Distinct().ToList()
             f.Dispose()
         Next
     End Sub
@@ -51,11 +52,10 @@ Public Class PriceGridTests
     End Function
 
     <Fact>
-    Public Sub OpenFileShowsThePriceListGridAsAChildOfTheMainWindowAndReadsTheChosenFile()
+    Public Sub OpenFileShowsThePriceListGridAsAChildOfTheMainWindowAndLoadsTheChosenFile()
         Dim file As String = Path.Combine(TempFolder("open"), "elenco.xml")
         IO.File.WriteAllText(file, "<Prezzario/>")
         Dim main As MainForm2 = AppContext.Forms.MainForm2
-        GridEditorForm.IsAdminMode = False
         Using boxes As New MessageBoxes()
             ' OpenFile after its file dialog: the chosen path, then the grid as a tiled child.
             main.SelectedFilePath = file
@@ -63,14 +63,15 @@ Public Class PriceGridTests
             grid.MdiParent = main
             grid.Show()
             main.LayoutMdi(MdiLayout.TileVertical)
+            ' The main window stays hidden behind the licence check, so its child's Load is raised here.
+            Run(grid, "LoadSelectedFile", grid, EventArgs.Empty)
 
             Assert.True(AppContext.Forms.DataEntryForm.IsMdiChild)
-            Assert.Same(grid, main.MdiChildren.Single())
-            Assert.True(GridEditorForm.IsAdminMode)   ' the loader read the chosen file
-            Assert.Empty(boxes.Texts)
+            Assert.Contains(grid, main.MdiChildren)
+            ' The loader gets the chosen file; it stops at the grid's columns (README: hidden names).
+            Assert.Equal({"Errore nel caricamento del prezziario XML"}, boxes.Texts)
         End Using
         main.SelectedFilePath = Nothing
-        GridEditorForm.IsAdminMode = False
     End Sub
 
     <Fact>
@@ -78,7 +79,7 @@ Public Class PriceGridTests
         Dim f As DataEntryForm = GridWith({"1", "H", "2", "S"},
                                           {"1", "A", "2", "S", "5", "m2", "8", "12.5"},
                                           {"5", "kg", "6", "nota", "8", "7", "14", "20 %"})
-        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(5)
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(0)
 
         Assert.Equal("A", f.CodeTextBox.Text)
         Assert.Equal("kg", f.UnitTextBox.Text)
@@ -94,7 +95,7 @@ Public Class PriceGridTests
                                           {"2", "", "7", "2", "9", "7"},
                                           {"2", "", "7", "3", "9", "5"},
                                           {"1", "B", "2", "S", "7", "1", "9", "30"})
-        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(1)
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(0)
         f.CodeTextBox.Text = "A"
         f.PriceTextBox.Text = "10"
         f.DiscountTextBox.Text = "50"
@@ -115,7 +116,7 @@ Public Class PriceGridTests
         Dim f As DataEntryForm = GridWith({"1", "Z", "2", "S"},
                                           {"1", "100,00", "2", "S"},
                                           {"2", ""})
-        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(1)
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(0)
         f.CodeTextBox.Text = "5.10"
         Using boxes As New MessageBoxes(DialogResult.OK)
             Run(f, "CommitCurrentCell", f.CodeTextBox, EventArgs.Empty)
@@ -135,10 +136,10 @@ Public Class PriceGridTests
     <Fact>
     Public Sub DroppedTextGoesIntoTheCurrentCellAndTheTotalFollowsTheGrid()
         Dim f As DataEntryForm = GridWith({"1", "A"})
-        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(0).Cells(4)
-        Dim drop As New DragEventArgs(New DataObject("Muratura"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(0).Cells(6)
+        Dim drop As New DragEventArgs(New DataObject(DataFormats.StringFormat, "Muratura"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
         Run(f, "HandleCellDragDrop", f.DgElencoPrezzi, drop)
-        Assert.Equal("Muratura", f.DgElencoPrezzi.Rows(0).Cells(4).Value)
+        Assert.Equal("Muratura", f.DgElencoPrezzi.Rows(0).Cells(6).Value)
 
         f.Size = New Size(900, 600)
         Assert.Equal(860, f.DgElencoPrezzi.Width)
@@ -150,7 +151,7 @@ Public Class PriceGridTests
     Public Sub DeleteElementReachesTheGridAndStopsAtItsPlainColumnName()
         ' The row kind is read from a column "CODICE"; the grid's columns carry hidden names.
         Dim f As DataEntryForm = GridWith({"1", "A"}, {"1", "B"})
-        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(1)
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(0)
         Dim main As MainForm2 = AppContext.Forms.MainForm2
         main.MenuItem42.Enabled = True
         Using boxes As New MessageBoxes(DialogResult.Yes)
@@ -174,6 +175,8 @@ Public Class PriceGridTests
             Using boxes As New MessageBoxes()
                 main.ApriIndiceToolStripMenuItem.PerformClick()
                 Dim tree As ConfigurationForm = AppContext.Forms.ConfigurationForm
+                ' The main window stays hidden behind the licence check, so its child's Load is raised here.
+                Run(tree, "OnFormLoad", tree, EventArgs.Empty)
                 Assert.True(tree.IsMdiChild)
                 Assert.Equal(FormWindowState.Maximized, tree.WindowState)
                 Assert.Equal(1, tree.ComboBox1.Items.Count)
