@@ -153,12 +153,26 @@ Public Class PriceGridTests
         Dim f As DataEntryForm = GridWith({"1", "A"}, {"1", "B"})
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(0)
         Dim main As MainForm2 = AppContext.Forms.MainForm2
-        main.MenuItem42.Enabled = True
+        Dim wasEnabled As Boolean = main.MenuItem42.Enabled
+        main.MenuItem42.Enabled = True   ' the licence state is not the subject here
         Using boxes As New MessageBoxes(DialogResult.Yes)
             main.MenuItem42.PerformClick()
             Assert.Equal({StringDecoder.Decode(-413545482)}, boxes.Texts)
         End Using
         Assert.Equal(2, f.DgElencoPrezzi.Rows.Count)
+        main.MenuItem42.Enabled = wasEnabled
+    End Sub
+
+    <Fact>
+    Public Sub UnitPriceToggleReachesTheEditorGridAndStopsAtItsHiddenColumnName()
+        Dim main As MainForm2 = AppContext.Forms.MainForm2
+        Dim wasEnabled As Boolean = main.MenuItem54.Enabled
+        main.MenuItem54.Enabled = True   ' the licence state is not the subject here
+        Using boxes As New MessageBoxes()
+            main.MenuItem54.PerformClick()
+            Assert.Equal({StringDecoder.Decode(-413563734)}, boxes.Texts)
+        End Using
+        main.MenuItem54.Enabled = wasEnabled
     End Sub
 
     <Fact>
@@ -170,7 +184,8 @@ Public Class PriceGridTests
         SetSetting("Percorso_Prezziari", folder)
         SetSetting("percorso_xml", folder)
         Dim main As MainForm2 = AppContext.Forms.MainForm2
-        main.ApriIndiceToolStripMenuItem.Enabled = True
+        Dim wasEnabled As Boolean = main.ApriIndiceToolStripMenuItem.Enabled
+        main.ApriIndiceToolStripMenuItem.Enabled = True   ' the licence state is not the subject here
         Try
             Using boxes As New MessageBoxes()
                 main.ApriIndiceToolStripMenuItem.PerformClick()
@@ -186,6 +201,7 @@ Public Class PriceGridTests
         Finally
             SetSetting("Percorso_Prezziari", Nothing)
             SetSetting("percorso_xml", Nothing)
+            main.ApriIndiceToolStripMenuItem.Enabled = wasEnabled
         End Try
     End Sub
 
