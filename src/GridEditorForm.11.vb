@@ -124,7 +124,9 @@ Partial Public NotInheritable Class GridEditorForm
         End Try
     End Sub
 
-    Private Sub OnCellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Box2.CellEnter
+    ' Not joined to Box2.CellEnter: it reads a cell under a hidden column name that the grid lacks,
+    ' so it threw on every cell entry, the first one while the editor opens.
+    Private Sub OnCellEnter(sender As Object, e As DataGridViewCellEventArgs)
 
         If LCase(DataGridView1.Columns(e.ColumnIndex).Name) = StringDecoder.Decode(-413594343) And LCase(DataGridView1.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value) = StringDecoder.Decode(-413579115) Then
 
@@ -134,7 +136,9 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnParentEnabledChanged(sender As Object, e As EventArgs) Handles Box2.EnabledChanged
+    ' Not joined to Box2.EnabledChanged: it reads a hidden column (or the first selected cell of an
+    ' empty grid), so it threw each time a message box closed and gave the grid back.
+    Private Sub OnParentEnabledChanged(sender As Object, e As EventArgs)
 
         ToolStripButton18.Enabled = DataGridView1.Enabled
         ToolStripButton19.Enabled = DataGridView1.Enabled

@@ -136,7 +136,9 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    Private Sub OnCellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles Box2.CellValueChanged
+    ' Not joined to Box2.CellValueChanged: it reads a hidden column before it marks the data changed,
+    ' so every cell write (sums, moves, pastes) threw.
+    Private Sub OnCellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
         Dim col_new As Object = (LCase(DGV.Columns(e.ColumnIndex).Name) = StringDecoder.Decode(-413594343))
         Dim zzz As Object = LCase(DGV.Rows(e.RowIndex).Cells(StringDecoder.Decode(-413594229)).Value)
         ' col_new holds a Boolean in an Object, so And here is evaluated late-bound.
