@@ -15,6 +15,8 @@ Public Class GridEditorTests
     ' without a key) is taken off Load, and the tables that the licensed start builds are built here
     ' as MainForm2.3 builds them.
     Public Sub New()
+        ' A window left by another test may carry its licence state (New and Open switched off).
+        AppContext.Forms.MainForm2.Dispose()
         main = AppContext.Forms.MainForm2
         GetType(Form).GetEvent("Load").RemoveEventHandler(main, [Delegate].CreateDelegate(GetType(EventHandler), main, "HandleLoad"))
         MainForm2.MainTable = New DataTable
