@@ -165,6 +165,20 @@ Public Class CalculatorTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SalAmountLeftEmptyReadsAsZero()
+        WithSalSettings(
+            Sub(f)
+                f.IncludeCheckBox.Checked = True
+                f.Activate()
+                f.AmountBox.Focus()
+                f.AmountBox.Text = String.Empty
+                f.PercentBox1.Focus()
+                Application.DoEvents()
+                Assert.Equal(FormatCurrency(0), f.AmountBox.Text)
+            End Sub)
+    End Sub
+
     ' ---- Price revaluation by period (InterestCalculatorForm) ----
 
     Private Shared Function Elemento(inizio As String, fine As String, base As String) As XmlNode
