@@ -119,6 +119,7 @@ Public Class CalculatorTests
         WithSalSettings(
             Sub(f)
                 Assert.Equal(FormatCurrency(0), f.AmountBox.Text)
+                ' The discounted rows' share, as Load sums it from the grid.
                 f.TotalPercent = 300
                 f.IncludeCheckBox.Checked = True
                 f.AmountBox.Text = "1000"
