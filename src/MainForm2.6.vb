@@ -11,7 +11,7 @@ Partial Public NotInheritable Class MainForm2
     Public LoadedFlag As String = CStr(False)
 
 
-    Private Sub OpenDocumentWindow(ByVal sender As Object, ByVal e As EventArgs) Handles ApriIndiceToolStripMenuItem.Click
+    Private Sub OpenDocumentWindow(ByVal sender As Object, ByVal e As EventArgs) Handles ApriIndiceToolStripMenuItem.Click, mnFileApriIndice.Click, MenuItem69.Click
 
         Try
             ' Every user action restarts the session timer first, when auto-save is on.
