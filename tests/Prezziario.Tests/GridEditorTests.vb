@@ -247,7 +247,7 @@ Public Class GridEditorTests
     Public Sub CalculatorEvaluatesTheExpressionAndReportsOneItCannotRead()
         main.MenuItem13.PerformClick()
         Dim editor As GridEditorForm = Assert.Single(Editors())
-        GetType(GridEditorForm).GetMethod("ShowEditPanel", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(editor, {Nothing, EventArgs.Empty})
+        Raise(editor, "ShowEditPanel")
 
         editor.TextBox1.Text = "2*3+1.5"
         Assert.Equal(StringDecoder.Decode(-413563709) & (7.5).ToString(), editor.Label34.Text)
@@ -260,7 +260,7 @@ Public Class GridEditorTests
     Public Sub CalculatorInDiameterModeGivesTheCircleArea()
         main.MenuItem13.PerformClick()
         Dim editor As GridEditorForm = Assert.Single(Editors())
-        GetType(GridEditorForm).GetMethod("OnBeginEntry", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(editor, {Nothing, EventArgs.Empty})
+        Raise(editor, "OnBeginEntry")
 
         editor.TextBox1.Text = "10"
 

@@ -27,10 +27,6 @@ Public Class PriceGridTests
         If value IsNot Nothing Then config.AppSettings.Settings.Add(key, value)
     End Sub
 
-    Private Shared Sub Run(target As Object, handler As String, ParamArray args() As Object)
-        target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
-    End Sub
-
     Private Shared Function TempFolder(name As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "prezziario_" & name)
         If Directory.Exists(folder) Then Directory.Delete(folder, True)
@@ -64,7 +60,7 @@ Public Class PriceGridTests
             grid.Show()
             main.LayoutMdi(MdiLayout.TileVertical)
             ' The main window stays hidden behind the licence check, so its child's Load is raised here.
-            Run(grid, "LoadSelectedFile", grid, EventArgs.Empty)
+            Raise(grid, "LoadSelectedFile")
 
             Assert.True(AppContext.Forms.DataEntryForm.IsMdiChild)
             Assert.Contains(grid, main.MdiChildren)
@@ -100,7 +96,7 @@ Public Class PriceGridTests
         f.PriceTextBox.Text = "10"
         f.DiscountTextBox.Text = "50"
 
-        Run(f, "HandleGridLeave", f.DgElencoPrezzi, EventArgs.Empty)
+        Raise(f, "HandleGridLeave", sender:=f.DgElencoPrezzi)
 
         Dim rows As DataGridViewRowCollection = f.DgElencoPrezzi.Rows
         Assert.Equal(10.0, CDbl(rows(3).Cells(8).Value))        ' the group's price
@@ -119,7 +115,7 @@ Public Class PriceGridTests
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(0)
         f.CodeTextBox.Text = "5.10"
         Using boxes As New MessageBoxes(DialogResult.OK)
-            Run(f, "CommitCurrentCell", f.CodeTextBox, EventArgs.Empty)
+            Raise(f, "CommitCurrentCell", sender:=f.CodeTextBox)
             Assert.StartsWith("105", f.CodeTextBox.Text)
             Assert.Empty(boxes.Texts)
 
@@ -127,7 +123,7 @@ Public Class PriceGridTests
             Dim taken As String = f.CodeTextBox.Text
             f.DgElencoPrezzi.Rows.Add(Nothing, taken, "S")
             f.CodeTextBox.Text = "5.10"
-            Run(f, "CommitCurrentCell", f.CodeTextBox, EventArgs.Empty)
+            Raise(f, "CommitCurrentCell", sender:=f.CodeTextBox)
             Assert.Contains(taken, Assert.Single(boxes.Texts))
             Assert.Equal("100,00", f.CodeTextBox.Text)
         End Using
@@ -138,7 +134,7 @@ Public Class PriceGridTests
         Dim f As DataEntryForm = GridWith({"1", "A"})
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(0).Cells(6)
         Dim drop As New DragEventArgs(New DataObject(DataFormats.StringFormat, "Muratura"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
-        Run(f, "HandleCellDragDrop", f.DgElencoPrezzi, drop)
+        Raise(f, "HandleCellDragDrop", drop, f.DgElencoPrezzi)
         Assert.Equal("Muratura", f.DgElencoPrezzi.Rows(0).Cells(6).Value)
 
         f.Size = New Size(900, 600)
@@ -153,26 +149,20 @@ Public Class PriceGridTests
         Dim f As DataEntryForm = GridWith({"1", "A"}, {"1", "B"})
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(0)
         Dim main As MainForm2 = AppContext.Forms.MainForm2
-        Dim wasEnabled As Boolean = main.MenuItem42.Enabled
-        main.MenuItem42.Enabled = True   ' the licence state is not the subject here
         Using boxes As New MessageBoxes(DialogResult.Yes)
-            main.MenuItem42.PerformClick()
+            ClickGated(main.MenuItem42)
             Assert.Equal({StringDecoder.Decode(-413545482)}, boxes.Texts)
         End Using
         Assert.Equal(2, f.DgElencoPrezzi.Rows.Count)
-        main.MenuItem42.Enabled = wasEnabled
     End Sub
 
     <Fact>
     Public Sub UnitPriceToggleReachesTheEditorGridAndStopsAtItsHiddenColumnName()
         Dim main As MainForm2 = AppContext.Forms.MainForm2
-        Dim wasEnabled As Boolean = main.MenuItem54.Enabled
-        main.MenuItem54.Enabled = True   ' the licence state is not the subject here
         Using boxes As New MessageBoxes()
-            main.MenuItem54.PerformClick()
+            ClickGated(main.MenuItem54)
             Assert.Equal({StringDecoder.Decode(-413563734)}, boxes.Texts)
         End Using
-        main.MenuItem54.Enabled = wasEnabled
     End Sub
 
     <Fact>
@@ -191,7 +181,7 @@ Public Class PriceGridTests
                 main.ApriIndiceToolStripMenuItem.PerformClick()
                 Dim tree As ConfigurationForm = AppContext.Forms.ConfigurationForm
                 ' The main window stays hidden behind the licence check, so its child's Load is raised here.
-                Run(tree, "OnFormLoad", tree, EventArgs.Empty)
+                Raise(tree, "OnFormLoad")
                 Assert.True(tree.IsMdiChild)
                 Assert.Equal(FormWindowState.Maximized, tree.WindowState)
                 Assert.Equal(1, tree.ComboBox1.Items.Count)
@@ -217,7 +207,7 @@ Public Class PriceGridTests
             "</Categoria></Gruppo></GruppoArticoli>"))
         Dim group As TreeNode = tree.TreeViewSpecie.Nodes.Add("10", "10 - Edilizia")
 
-        Run(tree, "HandleNodeClick", tree.TreeViewSpecie, New TreeNodeMouseClickEventArgs(group, MouseButtons.Left, 1, 0, 0))
+        Raise(tree, "HandleNodeClick", New TreeNodeMouseClickEventArgs(group, MouseButtons.Left, 1, 0, 0), tree.TreeViewSpecie)
         Assert.Equal({"20 - Murature", "30 - Intonaci"}, group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
 
         tree.SearchTextBox.Text = "into"
@@ -281,7 +271,7 @@ Public Class PriceGridTests
         main.HasUnsavedChanges = True
         Try
             Using boxes As New MessageBoxes(DialogResult.Cancel)
-                Run(main, "OpenDocumentClick", main, EventArgs.Empty)
+                Raise(main, "OpenDocumentClick")
                 Assert.Equal({"Aprire prezziario esistente?"}, boxes.Texts)
             End Using
             Assert.False(IO.File.Exists(icon))

@@ -91,25 +91,6 @@ Public Class SalTests
     ''' Clicks a main-window item that the licence state leaves disabled here, as the licensed
     ''' state would let the user click it.
     ''' </summary>
-    Private Shared Sub Click(item As ToolStripItem)
-        item.Enabled = True
-        Try
-            item.PerformClick()
-        Finally
-            item.Enabled = False
-        End Try
-    End Sub
-
-    ''' <summary>Runs a form's event handler as its event would.</summary>
-    Private Shared Sub Raise(target As Object, handler As String, Optional e As EventArgs = Nothing)
-        Dim m = target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
-        Try
-            m.Invoke(target, New Object() {target, If(e, EventArgs.Empty)})
-        Catch ex As Reflection.TargetInvocationException
-            Throw ex.InnerException
-        End Try
-    End Sub
-
     ''' <summary>A ChangeTable chapter row, as EntryForm's second fill loop reads it.</summary>
     Private Shared Sub AddChapter(id As Integer, amount As Double)
         Dim t As DataTable = GridEditorForm.ChangeTable
@@ -198,7 +179,7 @@ Public Class SalTests
     Public Sub SalGridOpensFromTheMainWindowAsMaximizedChild()
         Dim main As MainForm2 = AppContext.Forms.MainForm2
         Using boxes As New MessageBoxes()
-            Click(main.MenuItem28)
+            ClickGated(main.MenuItem28)
             Dim grid As AllocationForm = AppContext.Forms.PhraseEntryForm
             Assert.Same(main, grid.MdiParent)
             Assert.Equal(FormWindowState.Maximized, grid.WindowState)
