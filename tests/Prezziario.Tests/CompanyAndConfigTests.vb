@@ -308,6 +308,7 @@ Public Class CompanyAndConfigTests
                                 End Sub
         closer.Start()
         Try
+            GridEditorForm.IsFilterActive = False   ' another test's SAL may have left it on
             main.MenuItem04.PerformClick()
             Assert.True(shown)
             closer.Stop()

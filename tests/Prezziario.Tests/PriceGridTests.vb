@@ -149,6 +149,7 @@ Public Class PriceGridTests
         Dim f As DataEntryForm = GridWith({"1", "A"}, {"1", "B"})
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(0)
         Dim main As MainForm2 = AppContext.Forms.MainForm2
+        GridEditorForm.IsFilterActive = False   ' with a filter on, the row is not deleted
         Using boxes As New MessageBoxes(DialogResult.Yes)
             ClickGated(main.MenuItem42)
             Assert.Equal({StringDecoder.Decode(-413545482)}, boxes.Texts)
