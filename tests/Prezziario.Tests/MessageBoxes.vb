@@ -2,6 +2,17 @@ Imports System.Reflection
 
 ' The tests run one at a time: the forms are the program's default instances, one per thread.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: TestCollectionOrderer("Prezziario.Tests.ByClassName", "Prezziario.Tests")>
+
+' xunit runs the test classes in a random order; one fixed order makes every run repeatable.
+Public Class ByClassName
+    Implements ITestCollectionOrderer
+
+    Public Function OrderTestCollections(collections As IEnumerable(Of Abstractions.ITestCollection)) As IEnumerable(Of Abstractions.ITestCollection) Implements ITestCollectionOrderer.OrderTestCollections
+        Return collections.OrderBy(Function(c) c.DisplayName, StringComparer.Ordinal)
+    End Function
+
+End Class
 
 ' Answers the message boxes that a job shows while a test drives it, and keeps their texts for the
 ' test to check. Create it on the test's thread before the job runs; its timer ticks inside the
