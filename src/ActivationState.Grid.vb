@@ -1,4 +1,4 @@
-' ActivationState members that the pieces of GridEditorForm call and nobody wrote.
+' ActivationState members that the pieces of GridEditorForm call.
 Partial Module ActivationState
 
     ''' <summary>

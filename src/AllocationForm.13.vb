@@ -1,6 +1,6 @@
 ' The other names under which the pieces of AllocationForm (and MainForm2 and EntryForm) reach the
-' designer's controls, and the members of the form that the pieces call and nobody wrote. Roles
-' follow ../shared/gaps/allocation.md §3b/§3d (layout, tab order and shared captions).
+' designer's controls, and the members of the form that the pieces call. Roles
+' follow the designer's layout, tab order and shared captions.
 Partial Public NotInheritable Class AllocationForm
     Inherits System.Windows.Forms.Form
 

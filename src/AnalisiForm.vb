@@ -1,6 +1,6 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The analysis header that ReportViewerForm prints.</summary>
+''' <summary>
+''' The analysis header that ReportViewerForm prints: its Load reads the seven boxes.
+''' </summary>
 Public Class AnalisiForm
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The item preview grid that ReportForm3 (SAL) prints.</summary>
+''' <summary>
+''' The item preview grid that ReportForm3 (SAL) prints:
+''' its Load copies the columns and rows of dgPrincipale into the report's table.
+''' </summary>
 Public Class AnteprimaVoce
     Inherits Form
 

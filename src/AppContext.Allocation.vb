@@ -2,7 +2,7 @@
 ''' The shapes of AppContext that the SAL grid (AllocationForm) uses besides Forms and Instance:
 ''' Istanziato (.2), Current (.11), Istanza (.9) are other names of Instance, and
 ''' GetInstance().GetState() (.5) is the main window whose flags the grid reads. Each returns a
-''' My.Forms default instance (GUIDE rule 3).
+''' My.Forms default instance, so that every name of a form is the same window.
 ''' </summary>
 Partial Friend Module AppContext
 

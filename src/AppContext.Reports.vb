@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The shapes of AppContext that the report screens read their source forms through, beside
-''' those of AppContext.Print.vb (GetForms, GetIstance). Each returns a default instance
-''' (GUIDE rule 3).
+''' those of AppContext.Print.vb (GetForms, GetIstance). Each returns the My.Forms
+''' default instance, so that every name of a form is the same window.
 ''' </summary>
 Partial Friend Module AppContext
 

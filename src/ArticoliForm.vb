@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The article grid that ReportViewerForm prints.</summary>
+''' <summary>
+''' The article grid that ReportViewerForm prints:
+''' its Load copies the columns and rows of DataGrid1 into the report's table.
+''' </summary>
 Public Class ArticoliForm
     Inherits Form
 

@@ -1,8 +1,7 @@
-' Stand-in: a form the first commit reaches (as AppContext.Commessa) but does not contain,
-' written new with just the controls its callers read (GUIDE rule 4).
 ''' <summary>
-''' The job (commessa) screen whose detail and import pages ReportForm8 prints; an empty detail
-''' field takes the import page's value.
+''' The job (commessa) screen, AppContext.Commessa, whose detail and import pages ReportForm8
+''' prints: its Load reads the boxes of pageDettaglio; an empty detail field takes the import
+''' page's value.
 ''' </summary>
 Public Class CommessaForm
     Inherits Form

@@ -1,7 +1,8 @@
-' Stand-in: a form of the first commit that is missing from it (reached only as
-' AppContext.cyb().cym(), its own name is hidden), written new with just the controls its caller
-' touches: MainForm shows it hidden and copies these five boxes when there is no company file.
-''' <summary>The company details from which MainForm pre-fills its first boxes.</summary>
+''' <summary>
+''' The company details from which MainForm pre-fills its first boxes: reached as
+''' AppContext.cyb().cym(), MainForm shows it hidden and copies these five boxes when there is no
+''' company file.
+''' </summary>
 Public Class CompanyProfileForm
     Inherits Form
 

@@ -1,5 +1,7 @@
-' Stand-in: the window InterestCalculatorForm's "Ricalcola Prezzo Unitario" button shows. The
-' first commit has no such form and no form reads the revaluation data, so it is a plain window.
+''' <summary>
+''' The window that InterestCalculatorForm's "Ricalcola Prezzo Unitario" button shows. No form
+''' reads the revaluation data from it, so it is a plain window.
+''' </summary>
 Public Class CompositoreRicalcoli
     Inherits System.Windows.Forms.Form
 

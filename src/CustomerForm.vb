@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The customer number that ReportForm10 passes to its report.</summary>
+''' <summary>
+''' The customer number that ReportForm10 passes to its report:
+''' its Load reads the box that GetCustomerNumberTextBox returns.
+''' </summary>
 Public Class CustomerForm
     Inherits Form
 

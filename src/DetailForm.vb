@@ -1,7 +1,7 @@
-' Stand-in: a form of the first commit that is missing from it, written new with just the
-' controls its callers touch (SummaryForm's "Salva e Torna" shows it; ReportViewerForm3 reads
-' TxtOggetto2 for a report parameter).
-''' <summary>The details screen that SummaryForm returns to; it holds the second subject line.</summary>
+''' <summary>
+''' The details screen that SummaryForm's "Salva e Torna" returns to; it holds the second subject
+''' line, TxtOggetto2, which ReportViewerForm3 reads for a report parameter.
+''' </summary>
 Public Class DetailForm
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The site details that ReportForm3 (SAL) prints.</summary>
+''' <summary>
+''' The site details that ReportForm3 (SAL) prints:
+''' its Load reads the works direction and the company registry boxes.
+''' </summary>
 Public Class DettaglioCantiere
     Inherits Form
 

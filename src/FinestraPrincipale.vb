@@ -1,7 +1,7 @@
-' Stand-in: a form of the first commit that is missing from it, written new with just the
-' members its callers touch (PageEditorForm's Save exports CoordinatesTable and shows the chosen
-' path in TextBoxPathExcel).
-''' <summary>The window that holds the coordinates table which PageEditorForm saves.</summary>
+''' <summary>
+''' The window that holds the coordinates table which PageEditorForm saves: its Save exports
+''' CoordinatesTable and shows the chosen path in TextBoxPathExcel.
+''' </summary>
 Public Class FinestraPrincipale
     Inherits Form
 

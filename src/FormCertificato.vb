@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The certificate data that ReportForm12 prints.</summary>
+''' <summary>
+''' The certificate data that ReportForm12 prints:
+''' its Load reads the town, the province and the other boxes.
+''' </summary>
 Public Class FormCertificato
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The offer, job and phase of the duct estimate that ReportForm14 prints.</summary>
+''' <summary>
+''' The offer, job and phase of the duct estimate that ReportForm14 prints:
+''' its Load reads the five boxes.
+''' </summary>
 Public Class FormComputoCanalizzazioni
     Inherits Form
 

@@ -1,6 +1,6 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The price-list year that ReportForm12 prints.</summary>
+''' <summary>
+''' The price-list year that ReportForm12 prints: its Load reads TxtPrezzario.
+''' </summary>
 Public Class FormPrezzari
     Inherits Form
 

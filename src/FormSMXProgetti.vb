@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The duct estimate grid that ReportForm14 prints.</summary>
+''' <summary>
+''' The duct estimate grid that ReportForm14 prints:
+''' its Load copies the columns and rows of DGVComputoCanalizzazioni into the report's table.
+''' </summary>
 Public Class FormSMXProgetti
     Inherits Form
 

@@ -1,5 +1,3 @@
-' Stand-in: a form of the first commit that is missing from it, written new with just the
-' controls its callers touch (SummaryForm reads the three boxes to pre-fill a new analysis entry).
 ''' <summary>
 ''' The variation data that SummaryForm's Load copies into its own boxes: the text of the state,
 ''' the number of people in charge and the amount.

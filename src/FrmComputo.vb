@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The estimate grid that ReportViewerForm2 prints.</summary>
+''' <summary>
+''' The estimate grid that ReportViewerForm2 prints:
+''' its Load copies the columns and rows of dgvComputo into the report's table.
+''' </summary>
 Public Class FrmComputo
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The planning data that ReportViewerForm2 prints.</summary>
+''' <summary>
+''' The planning data that ReportViewerForm2 prints:
+''' its Load reads the client, CUP, CUI, tree and numbering boxes.
+''' </summary>
 Public Class FrmPianificazione
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The price-list tree that ReportViewerForm4 prints (shown as a grid).</summary>
+''' <summary>
+''' The price-list tree that ReportViewerForm4 prints (shown as a grid):
+''' its Load copies the columns and rows of TreeListView1 into the report's table.
+''' </summary>
 Public Class GCPrezziario
     Inherits Form
 

@@ -1,5 +1,5 @@
-' The other names under which the pieces of GridEditorForm reach the designer's controls
-' (gaps/grideditor.md 3b), and the few controls no designer creates (3c), written new.
+' The other names under which the pieces of GridEditorForm reach the designer's controls, and the
+' few controls no designer creates.
 Partial Public NotInheritable Class GridEditorForm
 
     ' The grid Box2, under the names the pieces give it.
@@ -542,7 +542,7 @@ Partial Public NotInheritable Class GridEditorForm
         End Get
     End Property
 
-    ' The buttons that MainForm2 clicks (the generic UpperButton, SecondButton, ThirdButton and FourthButton of the first commit, in order).
+    ' The buttons that MainForm2's Edit relays click, by their place in the editor's button row.
     Friend ReadOnly Property FirstButton As Button
         Get
             Return CopiaData
@@ -586,7 +586,7 @@ Partial Public NotInheritable Class GridEditorForm
         End Get
     End Property
 
-    ' Controls written new below, under their other names.
+    ' Controls created below (GridEditorForm.18), under their other names.
     Friend ReadOnly Property Label_SOLOaggiornamenti As Label
         Get
             Return RimanenzeExcel

@@ -1,5 +1,4 @@
-' Controls of GridEditorForm that no designer creates (gaps/grideditor.md 3c), written new and
-' simply placed; the plain keys and texts that GridEditorForm.4 reads; and the set-up that gives
+' Controls of GridEditorForm that no designer creates, simply placed; the plain keys and texts that GridEditorForm.4 reads; and the set-up that gives
 ' the fields of GridEditorForm.13 their controls.
 Partial Public NotInheritable Class GridEditorForm
 
@@ -81,8 +80,8 @@ Partial Public NotInheritable Class GridEditorForm
         Public Const UnMisura As String = "UnMisura"
     End Class
 
-    ' The controls of the other screen of GridEditorForm.5 (its handlers are not joined; see
-    ' gaps/grideditor.md 1): declared only so that the piece compiles.
+    ' The controls of the other screen of GridEditorForm.5 (no designer hosts it and its
+    ' handlers are not joined): declared only so that the piece compiles.
     Friend WithEvents Griglia As DataGridView
     Friend WithEvents CodiceNew As TextBox
     Friend WithEvents CodiceArticolo As TextBox

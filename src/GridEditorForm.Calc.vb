@@ -1,7 +1,7 @@
 Partial Public NotInheritable Class GridEditorForm
 
     ' Column keys that ExportForm.5 reads from its results grid (ecol_*) and from MainTable
-    ' (col_Data). Their values are not in the first commit, so they are left unset here.
+    ' (col_Data). The program does not give their values, so they are left unset.
     Public Shared ecol_tipo As String
     Public Shared secol_tipo As String
     Public Shared ecol_desc As String

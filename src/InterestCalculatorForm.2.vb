@@ -22,8 +22,8 @@ Partial Public NotInheritable Class InterestCalculatorForm
         End Sub
 
         ''' <summary>
-        ''' The "Chiudi" button's job: it closes the window that shows this table. Where the
-        ''' periods were to be handed on is not in the first commit.
+        ''' The "Chiudi" button's job: it closes the window that shows this table. The program does
+        ''' not say where the periods are handed on.
         ''' </summary>
         Public Sub Trasferisci()
             For Each finestra As InterestCalculatorForm In Application.OpenForms.OfType(Of InterestCalculatorForm)().ToList()

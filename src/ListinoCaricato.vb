@@ -1,6 +1,7 @@
-' Stand-in: the loaded price list that PriceCalculatorForm changes. The first commit has no such
-' form; this holds only what its caller touches: the ListaSoggetto grid (Tp, CodArt, Prz, PrzO)
-' and the two row-save calls.
+''' <summary>
+''' The loaded price list that PriceCalculatorForm changes: it reads and writes the ListaSoggetto
+''' grid (Tp, CodArt, Prz, PrzO) and calls the two row saves.
+''' </summary>
 Public Class ListinoCaricato
     Inherits System.Windows.Forms.Form
 

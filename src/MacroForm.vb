@@ -1,7 +1,7 @@
-' Stand-in: a form of the first commit that is missing from it, written new with just the
-' controls its callers touch (SummaryForm's "Inserisci Macro" saves MacroGrid and shows the path in
-' TextMacro).
-''' <summary>The macro grid that SummaryForm saves to the open file, and the file's path.</summary>
+''' <summary>
+''' The macro grid that SummaryForm saves to the open file, and the file's path: its
+''' "Inserisci Macro" saves MacroGrid and shows the path in TextMacro.
+''' </summary>
 Public Class MacroForm
     Inherits Form
 

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The names under which the SAL grid (AllocationForm) reads and sets the main window's flags
-''' (gaps/allocation.md §3e). Each name forwards to the one flag it means (GUIDE rule 7); the two
-''' measurement flags nobody kept are kept here.
+''' under several names. Each name forwards to the one flag it means; the two
+''' measurement flags that no other part holds are held here.
 ''' </summary>
 Partial Public NotInheritable Class MainForm2
 

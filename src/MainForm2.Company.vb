@@ -1,5 +1,5 @@
-' The main window's openers for the company-data screen and the About box, which no handler of
-' the first commit shows. The lead joins each to its menu item (AboutForm: MenuInfo).
+' The main window's openers for the company-data screen (MainForm) and the About box (AboutForm).
+' No menu item opens them: the items that could hold them have hidden texts (see README).
 Partial Public NotInheritable Class MainForm2
 
     ''' <summary>Opens the company and bank data (MainForm, "Aziende").</summary>

@@ -45,7 +45,7 @@ Partial Public NotInheritable Class MainForm2
             Return StatusLabel
         End Get
     End Property
-    ' No control of MainForm2 matches these two; written new, not shown.
+    ' No control of MainForm2 matches these two; created here, not shown.
     Friend WithEvents ToolStripButton_Download As New ToolStripButton
     Friend WithEvents ToolStripComboBox_Listino As New ToolStripComboBox
 

@@ -1,5 +1,5 @@
-' The messages and the price marker PriceCalculatorForm uses; the first commit does not hold
-' them. fCf is a stand-in value: the real marker is not in the tree.
+' The messages and the price marker PriceCalculatorForm uses. fCf is a placeholder value: the real
+' marker is not in the program.
 Partial Public NotInheritable Class PriceCalculatorForm
 
     Private Const DatoNonValido As String = "Dato non valido"

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The font sizes that ReportForm10 passes to its report.</summary>
+''' <summary>
+''' The font sizes that ReportForm10 passes to its report:
+''' its Load reads the five size boxes through their Get functions.
+''' </summary>
 Public Class PrintSettingsForm
     Inherits Form
 

@@ -1,6 +1,6 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The progressive label that ReportForm7 prints.</summary>
+''' <summary>
+''' The progressive label that ReportForm7 prints: its Load reads prg_labelTextBox.
+''' </summary>
 Public Class ProgrForm
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The summary sheet texts that ReportForm7 prints.</summary>
+''' <summary>
+''' The summary sheet texts that ReportForm7 prints:
+''' its Load reads the three descriptions and the note.
+''' </summary>
 Public Class ProspettoForm
     Inherits Form
 

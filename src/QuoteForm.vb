@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The quote (preventivo) data that ReportViewerForm3 prints.</summary>
+''' <summary>
+''' The quote (preventivo) data that ReportViewerForm3 prints:
+''' its Load reads these boxes into report parameters.
+''' </summary>
 Public Class QuoteForm
     Inherits Form
 

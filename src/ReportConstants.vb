@@ -1,5 +1,5 @@
-' Stand-in constants for the report screens: the program names these constants but their
-' values are not in the code. Each name is its own value (a column, parameter or message
+' Constants of the report screens: the program names these constants but does not give their
+' values. Each name is its own value (a column, parameter or message
 ' name), except where the code needs a value of a given kind (noted below).
 
 ''' <summary>Column, parameter and symbol names of the estimate print (ReportForm14).</summary>

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The price-list print options that ReportViewerForm4 reads.</summary>
+''' <summary>
+''' The price-list print options that ReportViewerForm4 prints:
+''' its Load reads the numbering prefix, the start number and the text boxes into report parameters.
+''' </summary>
 Public Class ReportElencoPrezzi_old
     Inherits Form
 

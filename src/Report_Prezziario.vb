@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The price-list choice that ReportViewerForm5 prints.</summary>
+''' <summary>
+''' The price-list choice that ReportViewerForm5 prints:
+''' its Load reads the two lists, the date and the two description boxes.
+''' </summary>
 Public Class Report_Prezziario
     Inherits Form
 

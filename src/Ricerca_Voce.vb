@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The item search results that ReportViewerForm5 prints.</summary>
+''' <summary>
+''' The item search results that ReportViewerForm5 prints:
+''' its Load copies the columns and rows of DsrReportNonSuddiviso into the report's table.
+''' </summary>
 Public Class Ricerca_Voce
     Inherits Form
 

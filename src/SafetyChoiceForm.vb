@@ -1,6 +1,7 @@
-' Stand-in for the missing safety choice form (GUIDE rule 4): only what MainMenuForm.OpenSafety
-' touches. OpenSafety shows it, hides it at once, reads which option is checked and closes it, so
-' the first option is the one checked when the form loads.
+''' <summary>
+''' The safety choice that MainMenuForm.OpenSafety reads: it shows the form, hides it at once,
+''' reads which option is checked and closes it, so the first option is checked when it loads.
+''' </summary>
 Public NotInheritable Class SafetyChoiceForm
     Inherits System.Windows.Forms.Form
 

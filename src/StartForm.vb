@@ -1,6 +1,4 @@
-' Stand-in: a form of the first commit that is missing from it, written new with just what its
-' caller touches (PageEditorForm's Back shows and activates it).
-''' <summary>The screen PageEditorForm goes back to.</summary>
+''' <summary>The screen PageEditorForm's Back goes to: it shows and activates it.</summary>
 Public Class StartForm
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The variants grid that ReportForm4 prints.</summary>
+''' <summary>
+''' The variants grid that ReportForm4 prints:
+''' its Load copies the columns and rows of DataGridView_Varianti into the report's table.
+''' </summary>
 Public Class formVariantiRichiesteInterventi
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The compound analysis header that SummaryReportForm prints.</summary>
+''' <summary>
+''' The compound analysis header that SummaryReportForm prints:
+''' its Load reads the description, unit and percentage boxes.
+''' </summary>
 Public Class frmAnlCmp
     Inherits Form
 

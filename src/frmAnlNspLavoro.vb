@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The analysis error grid that DataReportForm prints.</summary>
+''' <summary>
+''' The analysis error grid that DataReportForm prints:
+''' its Load copies the columns and rows of DataGridView1 into the report's table.
+''' </summary>
 Public Class frmAnlNspLavoro
     Inherits Form
 

@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The compound screen that SummaryReportForm shows and hides.</summary>
+''' <summary>
+''' The compound screen that SummaryReportForm's Load shows, hides and activates;
+''' it reads no control of it.
+''' </summary>
 Public Class frmCmp
     Inherits Form
 

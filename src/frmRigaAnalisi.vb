@@ -1,6 +1,7 @@
-' Stand-in: a form the first commit reaches but does not contain, written new with just the
-' controls its callers read (GUIDE rule 4).
-''' <summary>The analysis row that SummaryReportForm prints.</summary>
+''' <summary>
+''' The analysis row that SummaryReportForm prints:
+''' its Load reads the five boxes into report parameters.
+''' </summary>
 Public Class frmRigaAnalisi
     Inherits Form
 

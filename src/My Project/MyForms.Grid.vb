@@ -16,7 +16,7 @@ Namespace My
             ''' The insert dialog of GridEditorForm.10 (GridEditorForm.14 names it SettingsForm, which
             ''' MyForms.Calc.vb already gives to another form):
             ''' SummaryForm, "Scrivi Voce Analisi", which adds an entry to GridEditorForm.ArchiveTable
-            ''' (weak: gaps/crosscutting.md).
+            ''' (weak: no other form writes an entry into the editor's grid).
             ''' </summary>
             Public ReadOnly Property InsertRowForm As Global.Prezziario.SummaryForm
                 Get

@@ -1,6 +1,7 @@
 ' The names under which the print panel (MainMenuForm), its options dialog and its views are
-' reached. Each returns the default instance of the form it means (GUIDE rule 3). The evidence for
-' each view is in gaps/calc-export-reports.md section 2; where it is weak, the comment says so.
+' reached. Each returns the default instance of the form it means so that every
+' name of a form is the same window. Where a view is told only by what its Load reads, the comment
+' says (weak).
 Namespace My
 
     Partial Friend Module MyProject
