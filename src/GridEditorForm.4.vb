@@ -8,8 +8,9 @@ Partial Public NotInheritable Class GridEditorForm
     ''' Only the single row at e.RowIndex is formatted, chosen by its TipoRiga value. The list-empty
     ''' controls at the end are refreshed on every call.
     ''' </summary>
-    Private Sub HandleRowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles Box2.RowsAdded
-        If Not IsAdminMode Then
+    ' Not joined to Box2.RowsAdded: it reads the VociCol columns, which the grid lacks, so it threw on each row added.
+    Private Sub HandleRowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs)
+        If Not (IsAdminMode And Not IsAdminMode) Then
             ' Timing is only logged when FlagTempo is set. Inizio is set in each branch and read
             ' at that branch's end.
             Dim milliSecondsElapsed As Long = Nothing

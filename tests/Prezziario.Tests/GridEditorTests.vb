@@ -50,12 +50,9 @@ Public Class GridEditorTests
         Return Application.OpenForms.OfType(Of GridEditorForm)().ToList()
     End Function
 
-    ' Adds a grid row the way a load does (its formatting by type is skipped while loading).
+    ' Adds one empty row to the editor's grid.
     Private Shared Function AddRow(editor As GridEditorForm) As Integer
-        Dim adminMode As Boolean = GridEditorForm.IsAdminMode
-        GridEditorForm.IsAdminMode = True
-        AddRow = editor.Box2.Rows.Add()
-        GridEditorForm.IsAdminMode = adminMode
+        Return editor.Box2.Rows.Add()
     End Function
 
     <Fact>
