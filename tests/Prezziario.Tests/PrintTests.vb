@@ -67,12 +67,8 @@ Public Class PrintTests
         Dim panel As MainMenuForm = Nothing
         Using New MessageBoxes()
             AppContext.Forms.GridEditorForm.Show()
-            Try
-                ' A row of the open file. The editor's RowsAdded handler then reads a column that
-                ' only a loaded file brings; the row is in the grid by then.
-                AppContext.Forms.GridEditorForm.ItemsGrid.Rows.Add()
-            Catch ex As ArgumentException
-            End Try
+            ' A row of the open file.
+            AppContext.Forms.GridEditorForm.ItemsGrid.Rows.Add()
             GridEditorForm.IsFilterActive = True
             MainForm2.MainTable.Columns.Add("header")
             MainForm2.MainTable.Rows.Add("1")
