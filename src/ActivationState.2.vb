@@ -271,6 +271,7 @@ Partial Friend Module ActivationState
                     MainForm2.saveMenuItem.Enabled = False
                     MainForm2.Button02.Enabled = False
                     MainForm2.Button03.Enabled = False
+                    MainForm2.FeatureItem01.Enabled = False
                     MainForm2.MenuItem13.Enabled = False
                     MainForm2.MenuItem15.Enabled = False
                     MainForm2.FeatureItem29.Enabled = False
