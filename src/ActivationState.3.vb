@@ -9,6 +9,11 @@ Partial Module ActivationState
         'by = true --> carica un prezziario solo con le voci e le sottovoci di lavoro
         'by = false --> carica un prezziario con tutte le note e tutte le possibili sottovoci
 
+        Dim eInizio As Integer = -1
+        Dim eTotale As Integer = 0
+        Dim mainTotale As Integer = 0
+        Dim detailTotale As Integer = 0
+
         Try
 
             Call WriteLogEntry("Caricamento prezziario " & [as])
@@ -16,6 +21,11 @@ Partial Module ActivationState
             ' IsAdminMode is turned back off only in the Catch, so after a successful load it
             ' stays True.
             GridEditorForm.IsAdminMode = True
+
+            eTotale = e.Rows.Count
+            mainTotale = MainForm2.MainTable.Rows.Count
+            detailTotale = MainForm2.DetailTable.Rows.Count
+            eInizio = If(e.NewRowIndex >= 0, e.NewRowIndex, e.Rows.Count)
 
             'lo carico in un datagridview temporaneo anziche' direttamente in e
 
@@ -122,12 +132,11 @@ Partial Module ActivationState
                 Dim MaterialeSottoCompArti As String = String.Empty
                 Dim AltroSottoCompArti As String = String.Empty
                 Dim NoloSottoCompArti As String = String.Empty
-                ' These three are declared without an initializer inside the loop, so VB keeps
-                ' their value from the previous item. A work item with no ComponentiArti node
-                ' reuses the last item's values, or Nothing for the first.
-                Dim SottoComponentiArti As String
-                Dim UnitaMisuraArti As String
-                Dim unitaArti As String
+                ' These three start empty for each item, so a work item with no ComponentiArti
+                ' node gets empty values.
+                Dim SottoComponentiArti As String = String.Empty
+                Dim UnitaMisuraArti As String = String.Empty
+                Dim unitaArti As String = String.Empty
 
                 Dim CapitoliClone As String = "1"
 
@@ -539,6 +548,18 @@ Partial Module ActivationState
             ErrorLogger.LogError(v_, True)
 
             GridEditorForm.IsReadOnly = False
+
+            If eInizio >= 0 Then
+                For k As Integer = 1 To e.Rows.Count - eTotale
+                    e.Rows.RemoveAt(eInizio)
+                Next
+                While MainForm2.MainTable.Rows.Count > mainTotale
+                    MainForm2.MainTable.Rows.RemoveAt(MainForm2.MainTable.Rows.Count - 1)
+                End While
+                While MainForm2.DetailTable.Rows.Count > detailTotale
+                    MainForm2.DetailTable.Rows.RemoveAt(MainForm2.DetailTable.Rows.Count - 1)
+                End While
+            End If
 
             AppContext.Forms.ProgressForm.Close()
 
