@@ -500,16 +500,22 @@ Partial Module ActivationState
             MessageBox.Show(StringDecoder.Decode(-413649604))
             Dim message As String = StringDecoder.Decode(-413649548)
             WriteLogEntry(message)
+            WriteLogEntry(ex.ToString)
             ErrorLogger.WriteError(message, True)
 
             'se esisteva un file precedente lo ripristino lasciando quello
             'precedentemente esistente
 
             Try
+                ' The writer is closed first to release its handle on the target file;
+                ' otherwise copying the backup over it can fail.
+                If writer IsNot Nothing Then writer.Close()
+            Catch ex1 As Exception
+                WriteLogEntry(ex1.ToString)
+            End Try
+
+            Try
                 If backupCreated = True Then
-                    ' The writer is closed first to release its handle on the target file;
-                    ' otherwise copying the backup over it can fail.
-                    If writer IsNot Nothing Then writer.Close()
                     File.Copy(backupPath, filePath, True)
                     File.Delete(backupPath)
                     ' Cleared so the final cleanup below does not try to delete the backup again.
@@ -517,7 +523,9 @@ Partial Module ActivationState
                     MessageBox.Show(StringDecoder.Decode(-413649732))
                 End If
             Catch ex1 As Exception
-
+                ' The backup is kept so the previous file is not lost.
+                backupCreated = False
+                WriteLogEntry(ex1.ToString)
             End Try
 
         End Try
