@@ -14,6 +14,7 @@ Partial Module ActivationState
             Dim nmAs As Integer = 0
             Dim nAr As String
             Dim capividZoom As String = String.Empty
+            Dim groupOpen As Boolean = False
             For r As Integer = 0 To table.Rows.Count - 1
                 ' Null cells come back as DBNull, whose ToString is empty, so missing values are
                 ' written as empty elements.
@@ -60,10 +61,11 @@ Partial Module ActivationState
                 ' under the root.
                 If elementiCodice <> nAr Then
                     ' No group is open before the first one, so the close is skipped then.
-                    If elementiCodice <> String.Empty Then
+                    If groupOpen Then
                         writer.WriteEndElement()
                     End If
                     writer.WriteStartElement(StringDecoder.Decode(-413649711))
+                    groupOpen = True
                     writer.WriteStartElement(StringDecoder.Decode(-413575812))
                     writer.WriteString(nAr)
                     writer.WriteEndElement()
@@ -246,7 +248,7 @@ Partial Module ActivationState
                         writer.WriteEndElement()
                 End Select
             Next
-            If elementiCodice <> String.Empty Then
+            If groupOpen Then
                 writer.WriteEndElement()
             End If
             ' This closes the root element opened before the loop.
@@ -363,6 +365,7 @@ Partial Module ActivationState
             Dim mess As String = StringDecoder.Decode(-413649010)
             WriteLogEntry(mess)
             ErrorLogger.LogError(mess, True)
+            MainForm2.IsFileOpened = False
             ' The progress form is closed on the failure path too, so it does not stay on screen.
             AppContext.Forms().ProgressForm().Close()
         End Try
@@ -475,9 +478,8 @@ Partial Module ActivationState
             Case StringDecoder.Decode(-413579115), StringDecoder.Decode(-413560918)
                 Return grid.Rows(rowIndex).Cells(StringDecoder.Decode(-413583929)).Value
             Case StringDecoder.Decode(-413575833), StringDecoder.Decode(-413575869), StringDecoder.Decode(-413575853)
-                ' The walk stops above row 0, so a first-case row at index 0 is never reached. A
-                ' rowIndex of 0 skips the walk entirely.
-                While irA > 0 ' rows before the selected one
+                ' The walk goes down to row 0. A rowIndex of 0 skips the walk entirely.
+                While irA >= 0 ' rows before the selected one
                     If grid.Rows(irA).Cells.Item(StringDecoder.Decode(-413594229)).Value = StringDecoder.Decode(-413579115) Then
                         returnValue = grid.Rows(irA).Cells.Item(StringDecoder.Decode(-413575812)).Value
                         ' Setting irA to -1 ends the loop at the nearest first-case row.
