@@ -7,7 +7,7 @@ Partial Module ActivationState
 #Region "Funzioni elenchi dinamici DataGrid"
     ''' <summary>
     ''' Returns "0" when the row is neither an article nor a component, or when no "A" row is found
-    ''' above it. Only "A" rows count as parents, and the upward scan stops before row 0.
+    ''' above it. Only "A" rows count as parents, and the upward scan includes row 0.
     ''' </summary>
     Function FindParentCategory(ByVal rowIndex As Integer, ByVal grid As DataGridView) As Object
         Dim parentValue As String = "0" : Dim rowType As String : Dim index As Integer = rowIndex - 1
@@ -15,7 +15,7 @@ Partial Module ActivationState
         If rowType = "A" Or rowType = "articolo_base" Then
             parentValue = grid.Rows(rowIndex).Cells("indici").Value
         ElseIf rowType = "SA" Or rowType = "SubArticolo" Or rowType = "ComponenteArticolo" Then
-            Do While index > 0
+            Do While index >= 0
                 If grid.Rows(index).Cells("tipo").Value = "A" Then
                     parentValue = grid.Rows(index).Cells("indici").Value
                     index = -1
