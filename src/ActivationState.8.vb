@@ -138,12 +138,13 @@ Partial Module ActivationState
                 Dim query As String = StringDecoder.Decode(-413650705) + newCode + StringDecoder.Decode(-413534864)
                 Dim selqual As XPath.XPathNodeIterator = nav.Select(query)
                 ' A rename from a non-empty old code to a code that already exists is refused with
-                ' a message, and nothing is written.
+                ' a message, and nothing is written. An empty old code updates the item that has
+                ' the new code, if there is one.
                 If selqual.Count = 1 And oldCode <> newCode And oldCode <> String.Empty Then
                     MsgBox(StringDecoder.Decode(-413562737) + newCode + StringDecoder.Decode(-413650185), vbExclamation, StringDecoder.Decode(-413650425))
                 Else
                     Dim oldNode As XmlNode
-                    If oldCode <> newCode Then
+                    If oldCode <> newCode And oldCode <> String.Empty Then
                         oldNode = doc.SelectSingleNode(StringDecoder.Decode(-413650705) + oldCode + StringDecoder.Decode(-413534864))
                     Else
                         oldNode = doc.SelectSingleNode(StringDecoder.Decode(-413650705) + newCode + StringDecoder.Decode(-413534864))
@@ -629,10 +630,12 @@ Partial Module ActivationState
                     If cont < dimension Then
                         If table.Rows(cont)(StringDecoder.Decode(-413581489)) = ordinal Then
                             table.Rows(cont).Delete()
-                            dimension -= 1
-                            ' Stepping back re-reads the current index, into which the next row
-                            ' moves when the deleted row leaves the collection.
-                            cont -= 1
+                            If table.Rows.Count < dimension Then
+                                dimension -= 1
+                                ' Stepping back re-reads the current index, into which the next row
+                                ' moves when the deleted row leaves the collection.
+                                cont -= 1
+                            End If
                         End If
                     End If
                 Next
