@@ -28,6 +28,7 @@ Partial NotInheritable Class AllocationForm
         Dim id_struttura As Integer
         Dim indice_riga_analisi_analitiche As Integer
         Dim coeff_1 As Integer
+        Dim coeff_capo As Object
         Dim valore_capo_1 As String
         Dim valore_capo_2 As String
         Dim valore_capo_3 As String
@@ -83,13 +84,15 @@ Partial NotInheritable Class AllocationForm
 
                     art_capo = DataGridView1.Rows(CurrentRowIndex).Cells("ART").Value
 
+                    coeff_capo = DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value
                     ' vedo se è numerico
                     If IsNumeric(DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value) Then
-                        Math.Round(CDbl(DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value), 2)
+                        coeff_capo = Math.Round(CDbl(DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value), 2)
                     ElseIf DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value IsNot Nothing And DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value <> "" And DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value <> "" And DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value <> ":" Then
 
                         Dim parts As String() = Split(DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value, ":")
                         Dim lastPart As Double = parts(0)
+                        coeff_capo = lastPart
 
                     End If
 
@@ -171,9 +174,9 @@ Partial NotInheritable Class AllocationForm
                     ' inserisco le voci della struttura
                     For k As Integer = posizione To posizione + num_voci - 1
 
-                        ' The text must convert to Integer; anything else raises and ends the
-                        ' rebuild in the Catch, leaving the rows inserted so far in place.
-                        coeff_1 = TextBox_C1.Text
+                        ' Text that is not an Integer leaves 0 here and does not stop the
+                        ' rebuild.
+                        Integer.TryParse(TextBox_C1.Text, coeff_1)
 
                         id_capo = DataGridView1.Rows(CurrentRowIndex).Cells("ID").Value
                         ' Called again after each insert, so every new row is numbered against a
@@ -311,7 +314,7 @@ Partial NotInheritable Class AllocationForm
                     ' inserisco le voci modificate della struttura
                     For k As Integer = posizione To posizione + num_voci - 1
 
-                        coeff_1 = TextBox_C1.Text
+                        Integer.TryParse(TextBox_C1.Text, coeff_1)
 
                         id_capo = DataGridView1.Rows(CurrentRowIndex).Cells("ID").Value
                         nuovo_id = ActivationState.GetMaxValueForKey("15", DataGridView1)
@@ -409,13 +412,15 @@ Partial NotInheritable Class AllocationForm
 
                     For Each riga_capo As Object In DataGridView1.Rows
 
+                        coeff_capo = DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value
                         ' vedo se è numerico
                         If IsNumeric(DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value) Then
-                            Math.Round(CDbl(DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value), 2)
+                            coeff_capo = Math.Round(CDbl(DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value), 2)
                         ElseIf DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value IsNot Nothing And DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value <> "" And DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value <> "" And DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value <> ":" Then
 
                             Dim parts As String() = Split(DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value, ":")
                             Dim lastPart As Double = parts(0)
+                            coeff_capo = lastPart
 
                         End If
 
@@ -484,7 +489,7 @@ Partial NotInheritable Class AllocationForm
                             riga_capo.Cells(StringDecoder.Decode(-413574943)).Value = DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574943)).Value
 
                             If variazione_riduzione = StringDecoder.Decode(-413539851) Then
-                                DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413575152)).Value = DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574943)).Value * DataGridView1.Rows(CurrentRowIndex).Cells("COEFF").Value
+                                DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413575152)).Value = DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574943)).Value * coeff_capo
                                 riga_capo.Cells(StringDecoder.Decode(-413575153)).Value = DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413575152)).Value / DataGridView1.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413575011)).Value
                             Else
                                 ' Example: header value 50 with reduction 80 gives 40.
@@ -529,7 +534,7 @@ Partial NotInheritable Class AllocationForm
             MessageBox.Show("Errore setup formule.")
 
             Dim errore As String
-            errore = "Errore setup formule." & Chr(13) & "Form: " & Me.Name
+            errore = "Errore setup formule." & Chr(13) & "Form: " & Me.Name & Chr(13) & ex.ToString()
 
             ActivationState.WriteLogEntry(errore)
             ErrorLogger.confermascrittura(errore, True)
