@@ -79,7 +79,7 @@ Partial Public NotInheritable Class AllocationForm
 
 
                 For c = 0 To DataGridView1.Rows.Count - 1
-                    If DataGridView1.Rows(c).Cells("Tipo").Value.ToString = "M" Then
+                    If Convert.ToString(DataGridView1.Rows(c).Cells("Tipo").Value) = "M" Then
                         ' Only material rows with a non-zero quantity are copied.
                         If Not DataGridView1.Rows(c).Cells("QT_I").Value Is Nothing AndAlso DataGridView1.Rows(c).Cells("QT_I").Value <> 0 Then
                             GridEditorForm.MainTable.Rows.Add()
@@ -123,8 +123,8 @@ Partial Public NotInheritable Class AllocationForm
                             Else
                                 DesMod = DataGridView1.Rows(c).Cells("C4").Value
                             End If
-                            If DataGridView1.Rows(c).Cells("Modificatore").Value.ToString <> "S" Then
-                                If DataGridView1.Rows(c).Cells("Modificatore").Value.ToString <> String.Empty Or DataGridView1.Rows(c).Cells("Modificatore").Value Is Nothing Then
+                            If Convert.ToString(DataGridView1.Rows(c).Cells("Modificatore").Value) <> "S" Then
+                                If DataGridView1.Rows(c).Cells("Modificatore").Value Is Nothing OrElse DataGridView1.Rows(c).Cells("Modificatore").Value.ToString <> String.Empty Then
                                     ' When the modifier is set and not "S", a percent value is
                                     ' stored as a plain number, so " 10 % " becomes 10 in both C4
                                     ' and QT_I.
@@ -169,9 +169,9 @@ Partial Public NotInheritable Class AllocationForm
             MainForm2.RefreshRequested = False
 
         Catch ex As Exception
-            ' Every failure gets the same message, with the form name added to the log.
+            ' Every failure gets the same message, with the form name and exception detail added to the log.
             MessageBox.Show("Si è verificato un Errore")
-            Dim descrizioneErrore As String = "Si è verificato un Errore" & " PrezzoMconsumoCambioDate" & vbCrLf & Me.Name
+            Dim descrizioneErrore As String = "Si è verificato un Errore" & " PrezzoMconsumoCambioDate" & vbCrLf & Me.Name & vbCrLf & ex.ToString
             ActivationState.WriteLogEntry(descrizioneErrore)
             ErrorLogger.LogError(descrizioneErrore, True)
         End Try
