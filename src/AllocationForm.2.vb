@@ -101,12 +101,12 @@ Partial Public NotInheritable Class AllocationForm
             ' DisplayTariffa = 1 starts a new allocation from the article grid. Any other value
             ' shows the last allocation stored in the tables.
             If AppContext.Istanziato.cvar_mVarGenerale.DisplayTariffa = 1 Then
-                If rowCount = 0 Then
+                If GridEditorForm.MainTable.Rows.Count = 0 Then
                     progressive = 1
                 Else
                     ' A new allocation takes the number one past the last row's value, so 7
                     ' becomes 8. It takes 1 when there are no rows.
-                    progressive = CInt(GridEditorForm.MainTable.Rows(rowCount - 1)(StringDecoder.Decode(-413593639)) + 1)
+                    progressive = CInt(GridEditorForm.MainTable.Rows(GridEditorForm.MainTable.Rows.Count - 1)(StringDecoder.Decode(-413593639)) + 1)
                 End If
                 txtTariffa.Text = CStr(progressive)
                 In_Data.Value = AppContext.Istanziato.ArticoliForm.DatePicker.Value
@@ -729,7 +729,7 @@ Partial Public NotInheritable Class AllocationForm
                             DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413576037)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413576037)), StringDecoder.Decode(-413575889), CallType.Get)
                             DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413594161)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413594161)), StringDecoder.Decode(-413575889), CallType.Get)
                             DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413594357)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413594357)), StringDecoder.Decode(-413575889), CallType.Get)
-                            If DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413574583)).Value = 0 Then
+                            If Convert.ToString(CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574583)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty OrElse CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574583)), StringDecoder.Decode(-413575889), CallType.Get) = 0 Then
                                 DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413574583)).Value = String.Empty
                             Else
                                 DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413574583)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574583)), StringDecoder.Decode(-413575889), CallType.Get)
