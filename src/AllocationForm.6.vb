@@ -84,30 +84,29 @@ Partial Public Class AllocationForm
                                             If DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584025)).Value.ToString <> "" Then GridEditorForm.MainTable.Rows(prossima).Item(StringDecoder.Decode(-413584025)) = DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584025)).Value
                                         End If
                                         Dim Riferimento As String
-                                        ' An empty cell is stored as 1. The cell value must not be
-                                        ' Nothing here, because ToString is called on it.
-                                        If DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584043)).Value.ToString = "" Then
+                                        ' An empty or Nothing cell is stored as 1.
+                                        If Convert.ToString(DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584043)).Value) = "" Then
                                             Riferimento = 1
                                         Else
                                             Riferimento = DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584043)).Value
                                         End If
                                         GridEditorForm.MainTable.Rows(prossima).Item(StringDecoder.Decode(-413584043)) = Riferimento
                                         Dim lung As String
-                                        If DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584075)).Value.ToString = "" Then
+                                        If Convert.ToString(DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584075)).Value) = "" Then
                                             lung = 1
                                         Else
                                             lung = DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584075)).Value
                                         End If
                                         GridEditorForm.MainTable.Rows(prossima).Item(StringDecoder.Decode(-413584075)) = lung
                                         Dim lar As String
-                                        If DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584091)).Value.ToString = "" Then
+                                        If Convert.ToString(DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584091)).Value) = "" Then
                                             lar = 1
                                         Else
                                             lar = DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584091)).Value
                                         End If
                                         GridEditorForm.MainTable.Rows(prossima).Item(StringDecoder.Decode(-413584091)) = lar
                                         Dim alt As String
-                                        If DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584124)).Value.ToString = "" Then
+                                        If Convert.ToString(DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584124)).Value) = "" Then
                                             alt = 1
                                         Else
                                             alt = DataGridView1.Rows(row).Cells(StringDecoder.Decode(-413584124)).Value
@@ -188,9 +187,9 @@ Partial Public Class AllocationForm
 
     ''' <summary>
     ''' With serial set, a fixed file in the working directory is loaded and decrypted with an RSA
-    ''' key read from a second XML file. Otherwise the file at percorso is read as plain XML. Load
-    ''' errors are only written to the console, and the method goes on with whatever the document
-    ''' holds.
+    ''' key read from a second XML file. Otherwise the file at percorso is read as plain XML. An
+    ''' error loading the main document is written to the console and thrown again; other load
+    ''' errors are only written to the console, and the method goes on with whatever it holds.
     ''' </summary>
     Public Sub LoadXmlDocument(ByVal serial As Boolean, ByVal percorso As String)
 
@@ -210,6 +209,7 @@ Partial Public Class AllocationForm
             End If
         Catch e As Exception
             Console.WriteLine(e.Message)
+            Throw
         End Try
         If serial Then
             Dim RSAKey As New RSACryptoServiceProvider()
@@ -398,7 +398,9 @@ Partial Public Class AllocationForm
 
 
         ' The border uses the current _borderColor and _borderWidth over ESC5's full size.
-        e.Graphics.DrawRectangle(New Pen(_borderColor, _borderWidth), 0, 0, ESC5.Width, ESC5.Height)
+        Using borderPen As New Pen(_borderColor, _borderWidth)
+            e.Graphics.DrawRectangle(borderPen, 0, 0, ESC5.Width, ESC5.Height)
+        End Using
 
 
 
