@@ -327,10 +327,11 @@ Partial Public NotInheritable Class AllocationForm
                 ' without error.
                 AppContext.Instance.State.RowsInserted = True
             Else
-                ' Only the message is shown for a row that is not a header, but the recomputation
-                ' below still runs. percentage and unitPrice then keep their default 0, so the
-                ' amounts computed from them come out as 0.
+                ' Only the message is shown for a row that is not a header, and the recomputation
+                ' below is skipped. percentage and unitPrice would keep their default 0, so the
+                ' amounts computed from them would come out as 0.
                 MsgBox(StringDecoder.Decode(-413540309), MsgBoxStyle.OkOnly, StringDecoder.Decode(-413574431))
+                Exit Sub
             End If
 
             total = 0
@@ -369,7 +370,7 @@ Partial Public NotInheritable Class AllocationForm
 
                         ' An empty base cell is set to 0 so the addition below works on a number,
                         ' not on an empty string.
-                        If dgv.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574943)).Value Is Nothing OrElse dgv.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574943)).Value = String.Empty Then
+                        If dgv.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574943)).Value Is Nothing OrElse dgv.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574943)).Value.ToString() = String.Empty Then
                             dgv.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413574943)).Value = 0
                         End If
 
@@ -415,9 +416,9 @@ Partial Public NotInheritable Class AllocationForm
         Catch ex As Exception
 
             ' The logged text is the fixed message plus the form's Name, so the log shows which
-            ' form failed. The exception details are not included.
+            ' form failed. The exception details follow on a new line.
             MessageBox.Show(StringDecoder.Decode(-413540276))
-            Dim errorMessage As String = StringDecoder.Decode(-413540276) & StringDecoder.Decode(-413578877) & Me.Name
+            Dim errorMessage As String = StringDecoder.Decode(-413540276) & StringDecoder.Decode(-413578877) & Me.Name & Environment.NewLine & ex.ToString()
             ActivationState.WriteLogEntry(errorMessage)
             ErrorLogger.LogError(errorMessage, True)
 
