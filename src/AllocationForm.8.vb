@@ -133,7 +133,7 @@ Partial Public NotInheritable Class AllocationForm
                     If NewLateBinding.LateGet(Nothing, GetType(Strings), StringDecoder.Decode(-413576178), New Object() {DtgPrgwDettFascia.Rows(currentRow).Cells(StringDecoder.Decode(-413594229)).Value}, Nothing, Nothing, Nothing) = StringDecoder.Decode(-413579115) Then
                         trovato = False
                         indice = currentRow
-                        While Not trovato
+                        While Not trovato AndAlso indice + 1 < DtgPrgwDettFascia.Rows.Count
                             indice = indice + 1
                             If Not NewLateBinding.LateGet(Nothing, GetType(Strings), StringDecoder.Decode(-413576178), New Object() {DtgPrgwDettFascia.Rows(indice).Cells(StringDecoder.Decode(-413594229)).Value}, Nothing, Nothing, Nothing) = StringDecoder.Decode(-413575869) Then
                                 If NewLateBinding.LateGet(Nothing, GetType(Strings), StringDecoder.Decode(-413576178), New Object() {DtgPrgwDettFascia.Rows(indice).Cells(StringDecoder.Decode(-413594229)).Value}, Nothing, Nothing, Nothing) = StringDecoder.Decode(-413575833) Then
