@@ -13,8 +13,8 @@ Partial Public NotInheritable Class AllocationForm
             If tipoFatturaSL.Value < GridEditorForm.MainTable.Rows(GridEditorForm.MainTable.Rows.Count - 1)("DATA") Then
                 MsgBox("Data non compatibile", MsgBoxStyle.OkOnly, StringDecoder.Decode(-413574431))
                 tipoFatturaSL.Value = Now
-                ' Clears the recalculation flag set above, because the entered date was rejected.
-                AppContext.Istanza.config.ForzaRicalcolo = False
+                ' Keeps the recalculation flag set above, because the date was replaced with now.
+                AppContext.Istanza.config.ForzaRicalcolo = Not _isLoading
             End If
         End If
 
