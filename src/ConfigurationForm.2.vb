@@ -48,13 +48,14 @@ Partial Public NotInheritable Class ConfigurationForm
                 End Try
 
                 Dim xmlKey As String = xmlDoc.OuterXml.ToString()
-                ' FromXmlString throws on a malformed key document. That error is not caught here
-                ' and goes to the outer handler.
-                Key.FromXmlString(xmlKey)
+                ' FromXmlString throws on a malformed key document. That error, like a decryption
+                ' error, is passed on to the outer handler after the key is cleared.
                 Try
+                    Key.FromXmlString(xmlKey)
                     DecryptXmlDocument(xd1, Key, StringDecoder.Decode(-413580095))
                 Catch exc As Exception
                     Console.WriteLine(exc.Message)
+                    Throw
                 Finally
                     ' Key material is cleared whether or not decryption succeeded.
                     Key.Clear()
@@ -200,9 +201,8 @@ Partial Public NotInheritable Class ConfigurationForm
                 list.Add(String.Empty, StringDecoder.Decode(-413533860))
                 Dim cifra As String
                 i = 0
-                While (i <= nodes.Count - 1)
-                    nodes.MoveNext()
-                    ' i advances even for a node without children. Nodes(i) below relies on the
+                While nodes.MoveNext()
+                    ' i advances only for a node with children. Nodes(i) below relies on the
                     ' i-th child of the root being the one added in this step, and the same holds
                     ' for ii, is1 and is2 at the deeper levels.
                     If nodes.Current.HasChildren Then
@@ -358,8 +358,8 @@ Partial Public NotInheritable Class ConfigurationForm
                             End While
                             ii += 1
                         End While
+                        i += 1
                     End If
-                    i += 1
                 End While
                 ' The combo is rebound only after the whole tree is built. If anything fails
                 ' earlier, it keeps its previous data.
