@@ -113,9 +113,9 @@ Partial Public NotInheritable Class ConfigurationForm
         If fullWarehouseFilter <> String.Empty Then fullWarehouseFilter = "[magazz] LIKE '%" & fullWarehouseFilter & "%'"
 
         If CaseSensitiveCheckBox.Checked Then
-            query = "[cliente] LIKE '%" & warehouseFilter
+            query = "[cliente] LIKE '%%'" & If(warehouseFilter <> String.Empty, " AND " & warehouseFilter, String.Empty)
         Else
-            query = "[cliente] LIKE '%" & warehouseFilter
+            query = "[cliente] LIKE '%%'" & If(warehouseFilter <> String.Empty, " AND " & warehouseFilter, String.Empty)
         End If
 
         ' Counts matching nodes at every level, not only partners. One matching partner with two
@@ -160,7 +160,7 @@ Partial Public NotInheritable Class ConfigurationForm
 
             ' Child records are found by matching the current partner key inside the full
             ' warehouse filter.
-            query = "[cliente] LIKE '%" & partnerKey & "%' AND " & fullWarehouseFilter
+            query = "[cliente] LIKE '%" & partnerKey & "%'" & If(fullWarehouseFilter <> String.Empty, " AND " & fullWarehouseFilter, String.Empty)
 
             warehouseIterator = navigator.Select(query)
 
@@ -184,11 +184,15 @@ Partial Public NotInheritable Class ConfigurationForm
                         partnerPos1 = ResultsTreeView.Nodes(0).Nodes.Count - 1
                         If SearchTextBox.Text <> String.Empty Then
                             ResultsTreeView.Nodes(0).Nodes(partnerPos1).Nodes.Add(warehouseKey, warehouseText).BackColor = Color.Yellow
+                        Else
+                            ResultsTreeView.Nodes(0).Nodes(partnerPos1).Nodes.Add(warehouseKey, warehouseText)
                         End If
                     Else
                         partnerPos2 = ResultsTreeView.Nodes(0).Nodes.Count - 1
                         If SearchTextBox.Text <> String.Empty Then
                             ResultsTreeView.Nodes(0).Nodes(partnerPos2).Nodes.Add(warehouseKey, warehouseText).BackColor = Color.Yellow
+                        Else
+                            ResultsTreeView.Nodes(0).Nodes(partnerPos2).Nodes.Add(warehouseKey, warehouseText)
                         End If
                     End If
 
@@ -237,6 +241,8 @@ Partial Public NotInheritable Class ConfigurationForm
                             If expiryDate = String.Empty Then
                                 If SearchTextBox.Text <> String.Empty Then
                                     ResultsTreeView.Nodes(0).Nodes(partnerPos3).Nodes(warehousePos1).Nodes.Add(movementKey, movementText).BackColor = Color.Yellow
+                                Else
+                                    ResultsTreeView.Nodes(0).Nodes(partnerPos3).Nodes(warehousePos1).Nodes.Add(movementKey, movementText)
                                 End If
                             Else
                                 movementNodeA = New TreeNode
@@ -260,6 +266,8 @@ Partial Public NotInheritable Class ConfigurationForm
                                 If expiryDate = String.Empty Then
                                     If SearchTextBox.Text <> String.Empty Then
                                         ResultsTreeView.Nodes(0).Nodes(partnerPos4).Nodes(warehousePos2).Nodes.Add(movementKey, movementText).BackColor = Color.Yellow
+                                    Else
+                                        ResultsTreeView.Nodes(0).Nodes(partnerPos4).Nodes(warehousePos2).Nodes.Add(movementKey, movementText)
                                     End If
                                 Else
                                     movementNodeB = New TreeNode
@@ -278,6 +286,8 @@ Partial Public NotInheritable Class ConfigurationForm
                                 If expiryDate = String.Empty Then
                                     If SearchTextBox.Text <> String.Empty Then
                                         ResultsTreeView.Nodes(0).Nodes(partnerPos4).Nodes(warehousePos3).Nodes.Add(movementKey, movementText).BackColor = Color.Yellow
+                                    Else
+                                        ResultsTreeView.Nodes(0).Nodes(partnerPos4).Nodes(warehousePos3).Nodes.Add(movementKey, movementText)
                                     End If
                                 Else
                                     movementNodeC = New TreeNode
@@ -335,6 +345,8 @@ Partial Public NotInheritable Class ConfigurationForm
                                 If expiryDate = String.Empty Then
                                     If SearchTextBox.Text <> String.Empty Then
                                         ResultsTreeView.Nodes(0).Nodes(partnerPos5).Nodes(warehousePos4).Nodes(movementPos1).Nodes.Add(rowKey, rowText).BackColor = Color.Yellow
+                                    Else
+                                        ResultsTreeView.Nodes(0).Nodes(partnerPos5).Nodes(warehousePos4).Nodes(movementPos1).Nodes.Add(rowKey, rowText)
                                     End If
                                 Else
                                     rowNodeA = New TreeNode
@@ -363,6 +375,8 @@ Partial Public NotInheritable Class ConfigurationForm
                                     If expiryDate = String.Empty Then
                                         If SearchTextBox.Text <> String.Empty Then
                                             ResultsTreeView.Nodes(0).Nodes(partnerPos6).Nodes(warehousePos5).Nodes(movementPos2).Nodes.Add(rowKey, rowText).BackColor = Color.Yellow
+                                        Else
+                                            ResultsTreeView.Nodes(0).Nodes(partnerPos6).Nodes(warehousePos5).Nodes(movementPos2).Nodes.Add(rowKey, rowText)
                                         End If
                                     Else
                                         rowNodeB = New TreeNode
@@ -386,6 +400,8 @@ Partial Public NotInheritable Class ConfigurationForm
                                         If expiryDate = String.Empty Then
                                             If SearchTextBox.Text <> String.Empty Then
                                                 ResultsTreeView.Nodes(0).Nodes(partnerPos6).Nodes(warehousePos6).Nodes(movementPos3).Nodes.Add(rowKey, rowText).BackColor = Color.Yellow
+                                            Else
+                                                ResultsTreeView.Nodes(0).Nodes(partnerPos6).Nodes(warehousePos6).Nodes(movementPos3).Nodes.Add(rowKey, rowText)
                                             End If
                                         Else
                                             rowNodeC = New TreeNode
@@ -406,6 +422,8 @@ Partial Public NotInheritable Class ConfigurationForm
                                         If expiryDate = String.Empty Then
                                             If SearchTextBox.Text <> String.Empty Then
                                                 ResultsTreeView.Nodes(0).Nodes(partnerPos6).Nodes(warehousePos6).Nodes(movementPos4).Nodes.Add(rowKey, rowText).BackColor = Color.Yellow
+                                            Else
+                                                ResultsTreeView.Nodes(0).Nodes(partnerPos6).Nodes(warehousePos6).Nodes(movementPos4).Nodes.Add(rowKey, rowText)
                                             End If
                                         Else
                                             rowNodeD = New TreeNode
