@@ -158,7 +158,7 @@ Partial Public NotInheritable Class DataEntryForm
                 If UCase(dgvSAL.Rows(e.RowIndex - 1).Cells("Cnt").Value) = "E._CALCOLATO" Then
                     dgvSAL.Rows(e.RowIndex).Cells("ContatoreSAL").Value = "TS"
                 Else
-                    dgvSAL.Rows(e.RowIndex).Cells("ContatoreSAL").Value = (dgvSAL.Rows(e.RowIndex - 1).Cells("ContatoreSAL").Value + 1)
+                    dgvSAL.Rows(e.RowIndex).Cells("ContatoreSAL").Value = (Val(dgvSAL.Rows(e.RowIndex - 1).Cells("ContatoreSAL").Value) + 1)
                 End If
 
 
