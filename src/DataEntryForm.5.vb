@@ -55,6 +55,7 @@ Partial Public NotInheritable Class DataEntryForm
       End If
     Catch ex As Exception
       Console.WriteLine(ex.Message)
+      Throw
     End Try
 
     If isEncrypted Then
@@ -66,6 +67,7 @@ Partial Public NotInheritable Class DataEntryForm
         keyDoc.Load(StringDecoder.Decode(-413560371))
       Catch ex As Exception
         Console.WriteLine(ex.Message)
+        Throw
       End Try
       Dim keyXml As String = keyDoc.OuterXml.ToString()
       ' The key file holds the RSA key as XML. If it did not load, the key cannot be imported.
@@ -74,6 +76,7 @@ Partial Public NotInheritable Class DataEntryForm
         DecryptXml(xmlDoc, rsaKey, StringDecoder.Decode(-413580095))
       Catch ex As Exception
         Console.WriteLine(ex.Message)
+        Throw
       Finally
         ' Clear runs whether or not decryption succeeded, releasing the key.
         rsaKey.Clear()
