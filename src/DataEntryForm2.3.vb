@@ -30,6 +30,8 @@ Partial Public NotInheritable Class DataEntryForm2
                 MessageBox.Show(StringDecoder.Decode(-413565453))
             ElseIf CDbl(Me.GetEighthTextBox().Text) > 100D Or CDbl(Me.GetEighthTextBox().Text) < 0 Then
                 MessageBox.Show(StringDecoder.Decode(-413565673))
+            ElseIf Me.GetFifthTextBox().Text <> String.Empty AndAlso IsNumeric(Me.GetFifthTextBox().Text) = False Then
+                MessageBox.Show(StringDecoder.Decode(-413565453))
             Else
                 ' A blank amount counts as 0, so the line becomes 0 rather than throwing.
                 If Me.GetFifthTextBox().Text = String.Empty Then
@@ -73,6 +75,8 @@ Partial Public NotInheritable Class DataEntryForm2
                 MessageBox.Show(StringDecoder.Decode(-413565453))
             ElseIf CDbl(Me.GetNinthTextBox().Text) > 100D Or CDbl(Me.GetNinthTextBox().Text) < 0 Then
                 MessageBox.Show(StringDecoder.Decode(-413565673))
+            ElseIf Me.GetFifthTextBox().Text <> String.Empty AndAlso IsNumeric(Me.GetFifthTextBox().Text) = False Then
+                MessageBox.Show(StringDecoder.Decode(-413565453))
             Else
                 If Me.GetFifthTextBox().Text = String.Empty Then
                     Me.GetFifthTextBox().Text = 0D
@@ -115,6 +119,8 @@ Partial Public NotInheritable Class DataEntryForm2
                 MessageBox.Show(StringDecoder.Decode(-413565453))
             ElseIf CDbl(Me.GetTenthTextBox().Text) > 100D Or CDbl(Me.GetTenthTextBox().Text) < 0 Then
                 MessageBox.Show(StringDecoder.Decode(-413565673))
+            ElseIf Me.GetFifthTextBox().Text <> String.Empty AndAlso IsNumeric(Me.GetFifthTextBox().Text) = False Then
+                MessageBox.Show(StringDecoder.Decode(-413565453))
             Else
                 If Me.GetFifthTextBox().Text = String.Empty Then
                     Me.GetFifthTextBox().Text = 0D
@@ -155,6 +161,8 @@ Partial Public NotInheritable Class DataEntryForm2
                 MessageBox.Show(StringDecoder.Decode(-413565453))
             ElseIf CDbl(Me.GetEleventhTextBox().Text) > 100D Or CDbl(Me.GetEleventhTextBox().Text) < 0 Then
                 MessageBox.Show(StringDecoder.Decode(-413565673))
+            ElseIf Me.GetFifthTextBox().Text <> String.Empty AndAlso IsNumeric(Me.GetFifthTextBox().Text) = False Then
+                MessageBox.Show(StringDecoder.Decode(-413565453))
             Else
                 If Me.GetFifthTextBox().Text = String.Empty Then
                     Me.GetFifthTextBox().Text = 0D
