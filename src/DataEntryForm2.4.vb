@@ -15,13 +15,13 @@ Partial Public NotInheritable Class DataEntryForm2
         ' in the name box.
         If i > 0 AndAlso GridEditorForm.ArchiveTable.Rows(i - 1).Item(StringDecoder.Decode(-413581489)) = GetNameTextBox().Text Then
             GridEditorForm.ArchiveTable.Rows(i - 1).Delete()
-            ' Lowering i keeps it equal to the index of the next appended row, so the replacement
-            ' goes where the deleted row was.
-            i -= 1
+            ' Resetting i to the row count keeps it equal to the index of the next appended row,
+            ' whether or not the deleted row is still held in the table.
+            i = GridEditorForm.ArchiveTable.Rows.Count
         End If
 
-        ' Both branches write the same fields. The second runs only if the row now last has a
-        ' different code, so when two trailing rows share the code, nothing is written.
+        ' Both branches write the same fields.
+        Try
         If i = 0 Then
             GridEditorForm.ArchiveTable.Rows.Add()
             GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413581489)) = GetNameTextBox().Text
@@ -31,7 +31,7 @@ Partial Public NotInheritable Class DataEntryForm2
             GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413581679)) = 0
             ' An empty box is stored as 0. Other text goes through CDbl, which parses with the
             ' current culture and throws on non-numeric text. Because the row was already added, a
-            ' throw leaves it partly filled in the table.
+            ' throw removes it from the table again.
             If Not GetFirstTextBox().Text = String.Empty Then
                 GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413576763)) = CDbl(GetFirstTextBox().Text)
             Else
@@ -92,16 +92,15 @@ Partial Public NotInheritable Class DataEntryForm2
             Else
                 GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413577009)) = 0
             End If
-            ' Neither box is checked for empty text here, so an empty eighteenth or seventeenth
-            ' box throws even though the seventeenth column was set to 0 above. For example, 12.50
-            ' and 10.00 store a difference of 2.50.
-            Dim DifferenzaDiPrezzo As Double = CDbl(GetEighteenthTextBox().Text) - CDbl(GetSeventeenthTextBox().Text)
+            ' An empty eighteenth or seventeenth box counts as 0 here, as in the columns above.
+            ' For example, 12.50 and 10.00 store a difference of 2.50.
+            Dim DifferenzaDiPrezzo As Double = ValueOrZero(GetEighteenthTextBox().Text) - ValueOrZero(GetSeventeenthTextBox().Text)
             GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413565749)) = DifferenzaDiPrezzo
             ' Stored as text from FormatNumber using regional settings, e.g. 1234.5 becomes
             ' "1,234.50" under en-US.
-            GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413581683)) = FormatNumber(GetEighteenthTextBox().Text)
+            GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413581683)) = FormatNumber(ValueOrZero(GetEighteenthTextBox().Text))
 
-        ElseIf i > 0 AndAlso GetNameTextBox().Text <> GridEditorForm.ArchiveTable.Rows(i - 1).Item(StringDecoder.Decode(-413581489)) Then
+        Else
 
             GridEditorForm.ArchiveTable.Rows.Add()
             GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413581489)) = GetNameTextBox().Text
@@ -170,17 +169,25 @@ Partial Public NotInheritable Class DataEntryForm2
             End If
             ' Here the formatted value is written before the difference, so non-numeric text in
             ' the eighteenth box fails before the difference column is set.
-            GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413581683)) = FormatNumber(GetEighteenthTextBox().Text)
-            Dim DifferenzaDiPrezzo As Double = CDbl(GetEighteenthTextBox().Text) - CDbl(GetSeventeenthTextBox().Text)
+            GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413581683)) = FormatNumber(ValueOrZero(GetEighteenthTextBox().Text))
+            Dim DifferenzaDiPrezzo As Double = ValueOrZero(GetEighteenthTextBox().Text) - ValueOrZero(GetSeventeenthTextBox().Text)
             GridEditorForm.ArchiveTable.Rows(i).Item(StringDecoder.Decode(-413565749)) = DifferenzaDiPrezzo
         End If
+        Catch
+            If GridEditorForm.ArchiveTable.Rows.Count > i Then GridEditorForm.ArchiveTable.Rows.RemoveAt(i)
+            Throw
+        End Try
 
-        ' This is set after either branch, even when neither branch wrote a row.
+        ' This is set after either branch.
         GridEditorForm.IsSaveEnabled = True
         ' The table is reordered after every save, so on the next save the trailing-row check
         ' compares against whichever row sorts last, not necessarily the row just saved.
         ActivationState.SortTableByColumn(GridEditorForm.ArchiveTable, StringDecoder.Decode(-413565722))
 
     End Sub
+
+    Private Function ValueOrZero(text As String) As Double
+        Return If(text = String.Empty, 0, CDbl(text))
+    End Function
 
 End Class
