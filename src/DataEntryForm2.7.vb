@@ -10,9 +10,10 @@ Partial Public NotInheritable Class DataEntryForm2
 
         GetSixthTextBox().Text = GetThirdTextBox().Text - GetSeventhTextBox().Text
         GetSixthTextBox().Text = FormatCurrency(GetSixthTextBox().Text)
-        ' The text is converted to Double for this comparison, so an empty or non-numeric quantity
-        ' throws InvalidCastException.
-        If GetQuantityTextBox().Text > 0 Then
+        ' The text is parsed to Double for this comparison; an empty or non-numeric quantity
+        ' counts as not positive.
+        Dim quantity As Double
+        If Double.TryParse(GetQuantityTextBox().Text, quantity) AndAlso quantity > 0 Then
             For Each row As Object In ResultsTable.Rows
                 ' When both values are strings this compares them as text, not as numbers, so "10"
                 ' sorts before "9".
