@@ -18,8 +18,10 @@ Partial Public NotInheritable Class EntryEditForm
 
             If MainForm2.RecordLocation <> String.Empty Then
                 If IO.File.Exists(MainForm2.RecordLocation) Then
-                    ' Image.FromFile keeps the file open while the image is in use.
-                    PhotoBox.Image = Image.FromFile(MainForm2.RecordLocation)
+                    ' A copy of the image is shown, so the file is not kept open.
+                    Using img As Image = Image.FromFile(MainForm2.RecordLocation)
+                        PhotoBox.Image = New Bitmap(img)
+                    End Using
                 End If
             End If
             SummaryTextBox.Text = MainMenuForm._spareTextD
@@ -45,7 +47,7 @@ Partial Public NotInheritable Class EntryEditForm
             Me.SubtitleTextBox.Select()
         Catch ex As Exception
             MessageBox.Show("Errore Generico Visualizza un Msg di Errore ")
-            Dim stringa As String = "Errore Generico Visualizza un Msg di Errore " + Environment.NewLine + Me.Name
+            Dim stringa As String = "Errore Generico Visualizza un Msg di Errore " + Environment.NewLine + Me.Name + Environment.NewLine + ex.ToString()
             ActivationState.WriteLogEntry(stringa)
             ErrorLogger.yw(stringa, True)
         End Try
@@ -135,7 +137,11 @@ Partial Public NotInheritable Class EntryEditForm
         If (Me.ImageFileDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK) Then
             Dim path As String
             path = Me.ImageFileDialog.FileName
-            PhotoBox.Image = Image.FromFile(path)
+            Dim oldImage As Image = PhotoBox.Image
+            Using img As Image = Image.FromFile(path)
+                PhotoBox.Image = New Bitmap(img)
+            End Using
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             MainForm2.RecordLocation = path
         End If
     End Sub
