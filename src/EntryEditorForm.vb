@@ -2,6 +2,8 @@ Imports System.Xml
 
 Public NotInheritable Class EntryEditorForm
 
+    Private saveFailed As Boolean
+
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -49,7 +51,9 @@ Public NotInheritable Class EntryEditorForm
             And ContentTextBox.Text <> String.Empty Then
 
             SaveEntries()
-            Close()
+            If Not saveFailed Then
+                Close()
+            End If
         Else
             MessageBox.Show(
                 "Inserire tutti i dati della v.elemental", "Salvataggio non eseguito")
@@ -61,7 +65,8 @@ Public NotInheritable Class EntryEditorForm
     ''' file.
     ''' </summary>
     Public Sub SaveEntries()
-        Dim tw As XmlTextWriter
+        Dim tw As XmlTextWriter = Nothing
+        saveFailed = False
         Try
             Dim code As String = TitleTextBox.Text
             Dim descr As String = ContentTextBox.Text
@@ -111,7 +116,13 @@ Public NotInheritable Class EntryEditorForm
             tw.WriteEndElement()
             tw.WriteEndDocument()
             tw.Close()
-        Catch
+        Catch ex As Exception
+            saveFailed = True
+            MessageBox.Show(ex.Message, "Salvataggio non eseguito")
+        Finally
+            If tw IsNot Nothing Then
+                tw.Close()
+            End If
         End Try
     End Sub
 
@@ -125,7 +136,8 @@ Public NotInheritable Class EntryEditorForm
 
     Private Sub DeleteButton_Click(ByVal sender As System.Object,
                          ByVal e As System.EventArgs) Handles DeleteButton.Click
-        Dim tw As XmlTextWriter
+        Dim tw As XmlTextWriter = Nothing
+        Dim found As Boolean = False
         Try
             Dim code As String = TitleTextBox.Text
             Dim descr As String = ContentTextBox.Text
@@ -148,6 +160,7 @@ Public NotInheritable Class EntryEditorForm
             Else
                 'cancellare record
                 MainForm2.OptionTable.Rows(v).Delete()
+                found = True
             End If
 
             tw = New XmlTextWriter(MainForm2.ItemsConfigPath, System.Text.Encoding.UTF8)
@@ -173,9 +186,15 @@ Public NotInheritable Class EntryEditorForm
             tw.WriteEndElement()
             tw.WriteEndDocument()
             tw.Close()
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Cancellazione non eseguita")
+            Return
+        Finally
+            If tw IsNot Nothing Then
+                tw.Close()
+            End If
         End Try
-        MessageBox.Show("Record cancellato correttamente", "Record cancellato")
+        If found Then MessageBox.Show("Record cancellato correttamente", "Record cancellato")
         Close()
     End Sub
 

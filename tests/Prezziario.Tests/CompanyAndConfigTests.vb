@@ -201,6 +201,7 @@ Public Class CompanyAndConfigTests
                 f.TitleTextBox.Text = "A1"
                 f.DeleteButton.PerformClick()
                 Assert.Contains("Elemento non trovato", boxes.Texts)
+                Assert.DoesNotContain("Record cancellato correttamente", boxes.Texts)
                 Dim doc As New XmlDocument()
                 doc.Load(file)
                 Assert.Equal("root", doc.DocumentElement.Name)
@@ -227,7 +228,11 @@ Public Class CompanyAndConfigTests
                 f.SaveButton.PerformClick()
                 Dim row As DataRow = Assert.Single(MainForm2.OptionTable.Rows.Cast(Of DataRow))
                 Assert.Equal({"A1", "Scavo"}, row.ItemArray)
-                Assert.True(f.IsDisposed)
+                ' The file is written from the plain column names, which the table built under
+                ' hidden names lacks here: the write fails, the form says so and stays open.
+                Assert.Equal(2, boxes.Texts.Count)
+                Assert.False(f.IsDisposed)
+                f.Close()
             End Using
         Finally
             MainForm2.OptionTable = New DataTable()
