@@ -92,7 +92,9 @@ Partial Public Class EntryEditorForm2
                     If xmlStrLogo <> String.Empty AndAlso IO.File.Exists(xmlStrLogo) Then
                         'impostato il percorso del logo esistente, prendo quello
                         xmlStrLogo = extractedNode.SelectSingleNode(StringDecoder.Decode(-413559670)).InnerText
+                        Dim oldImage As Image = PreviewPictureBox.Image
                         PreviewPictureBox.Image = Image.FromFile(xmlStrLogo)
+                        If oldImage IsNot Nothing Then oldImage.Dispose()
                         SelectedImagePath = xmlStrLogo
                     End If
 
@@ -130,7 +132,9 @@ Partial Public Class EntryEditorForm2
                 ActivationState.WriteLogEntry(StringDecoder.Decode(-413559596))
                 ActivationState.WriteLogEntry(StringDecoder.Decode(-413559564) & xmlStrLogo)
                 If IO.File.Exists(xmlStrLogo) Then
+                    Dim oldImage As Image = PreviewPictureBox.Image
                     PreviewPictureBox.Image = Image.FromFile(xmlStrLogo)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                     SelectedImagePath = xmlStrLogo
                 End If
 
@@ -299,7 +303,9 @@ Partial Public Class EntryEditorForm2
         ImageFileDialog.FileName = String.Empty
         If ImageFileDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Dim imageL As String = ImageFileDialog.FileName
+            Dim oldImage As Image = PreviewPictureBox.Image
             PreviewPictureBox.Image = Image.FromFile(imageL)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             SelectedImagePath = imageL
         End If
 
@@ -383,12 +389,12 @@ Partial Public Class EntryEditorForm2
                 Try
                     Dim rtlFolder As String = ConfigurationManager.AppSettings(StringDecoder.Decode(-413573896))
                     rtlFolder = IO.Path.Combine(Application.StartupPath, rtlFolder)
-                    ' The retry uses the same file name in the program's folder and always passes
-                    ' MainForm2.ProfileValue, not the key chosen above.
+                    ' The retry uses the same file name in the program's folder and passes the
+                    ' key chosen above.
                     strRif = IO.Path.Combine(rtlFolder, nameFile)    'Ricavo il percorso interno da dov'è stato installato il programma
 
                     Dim txt As String = IO.File.ReadAllText(strRif)
-                    Dim txtDec As String = Constants.XmlCipher.mx(txt, MainForm2.ProfileValue)
+                    Dim txtDec As String = Constants.XmlCipher.mx(txt, strKey)
 
 
                     XmlComuni.LoadXml(txtDec)
