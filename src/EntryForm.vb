@@ -429,6 +429,7 @@ Public NotInheritable Class EntryForm
     ''' last double-click anywhere in the grid, not relative to that row's own state.
     ''' </summary>
     Private Sub EntryGrid_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles EntryGrid.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         If bTextWraped1 = False Then
             EntryGrid.Rows.Item(e.RowIndex).Cells.Item(StringDecoder.Decode(-413594343)).Style.WrapMode = DataGridViewTriState.True
             bTextWraped1 = True
