@@ -20,7 +20,7 @@ Partial Public NotInheritable Class ExportForm
             GridEditorForm.MainTable = ActivationState.LoadItemsFromXml(MainForm2.CurrentFilePath)
         End If
 
-        Dim iii, SUP, SUP1, Totcol, si As Integer
+        Dim iii, SUP, Totcol, si As Integer, SUP1 As Double
         Dim PrezzoO As Double
         Dim Perc As Double
         Dim PartialCost, PartialCost1, PartialCost2, PartialCost3, PartialCost4, PartialCost5, PartialCost6, PartialCost7 As Double
@@ -206,6 +206,12 @@ Partial Public NotInheritable Class ExportForm
                         GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413583929)).Value = SUP
                         GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413583926)).Value = row.Cells(StringDecoder.Decode(-413575812)).Value
 
+                        ' This check runs before the amounts below are computed, so they use the
+                        ' replaced value.
+                        If GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413584025)).Value = StringDecoder.Decode(-413576004) Then
+                            GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413584025)).Value = 1
+                        End If
+
                         If GridEditorForm.MainTable.Rows.Count <> 0 Then
                             For Each row1 As Object In GridEditorForm.MainTable.Rows
                                 ' This finds the table row for the current entry with the same
@@ -220,12 +226,12 @@ Partial Public NotInheritable Class ExportForm
                                     PrezzoO = CDbl(GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413584124)).Value)
 
                                     ' SUP1 sums the same line's quantities from all earlier
-                                    ' entries. The sum is held as an Integer, so each step is
-                                    ' rounded: 1.4 + 0 gives 1, and 2.5 gives 2 because CInt
-                                    ' rounds half to even.
+                                    ' entries. The sum is held as a Double, so fractional
+                                    ' quantities are kept at each step.
+                                    SUP1 = 0
                                     For Each row2 As Object In GridEditorForm.MainTable.Rows
                                         If row2(StringDecoder.Decode(-413593639)) < Totcol AndAlso (GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413583929)).Value = row2(StringDecoder.Decode(-413583929)) And GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413583926)).Value = row2(StringDecoder.Decode(-413583926))) Then
-                                            SUP1 = CInt(row2(StringDecoder.Decode(-413584056)) + SUP1)
+                                            SUP1 = CDbl(row2(StringDecoder.Decode(-413584056)) + SUP1)
                                         End If
                                     Next
 
@@ -248,11 +254,6 @@ Partial Public NotInheritable Class ExportForm
                             Next
                         End If
 
-                        ' This check runs after the amounts above are computed, so they use the
-                        ' cell's value from before this replacement.
-                        If GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413584025)).Value = StringDecoder.Decode(-413576004) Then
-                            GetResultsGrid().Rows(iii).Cells(StringDecoder.Decode(-413584025)).Value = 1
-                        End If
                     End If
 
                     ' Skipped source rows do not advance iii, so grid indexes stay contiguous.
@@ -298,7 +299,7 @@ Partial Public NotInheritable Class ExportForm
 
                         ' Blank item cells are written back as 0, so the grid shows zeros where
                         ' values were missing before.
-                        If row4.Cells(StringDecoder.Decode(-413584037)).Value.ToString = String.Empty Then
+                        If row4.Cells(StringDecoder.Decode(-413584037)).Value Is Nothing OrElse row4.Cells(StringDecoder.Decode(-413584037)).Value.ToString = String.Empty Then
                             row4.Cells(StringDecoder.Decode(-413584037)).Value = 0
                         End If
                         ' Worked example: items with amounts 30 and 20 under the same heading give
@@ -374,12 +375,12 @@ Partial Public NotInheritable Class ExportForm
 
                         ' Empty subtotal cells on heading rows are written back as 0 before they
                         ' are added.
-                        If row5.Cells(StringDecoder.Decode(-413584037)).Value.ToString = String.Empty Then
+                        If row5.Cells(StringDecoder.Decode(-413584037)).Value Is Nothing OrElse row5.Cells(StringDecoder.Decode(-413584037)).Value.ToString = String.Empty Then
                             row5.Cells(StringDecoder.Decode(-413584037)).Value = 0
                         End If
                         PartialCo7 = CDbl(row5.Cells(StringDecoder.Decode(-413584037)).Value + PartialCo7)
 
-                        If row5.Cells(StringDecoder.Decode(-413575011)).Value.ToString = String.Empty Then
+                        If row5.Cells(StringDecoder.Decode(-413575011)).Value Is Nothing OrElse row5.Cells(StringDecoder.Decode(-413575011)).Value.ToString = String.Empty Then
                             row5.Cells(StringDecoder.Decode(-413575011)).Value = 0
                         End If
                         Partial14 = CDbl(row5.Cells(StringDecoder.Decode(-413575011)).Value + Partial14)
