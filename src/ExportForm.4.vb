@@ -1,6 +1,8 @@
 Partial Public NotInheritable Class ExportForm
     Inherits Form
 
+    Private ReadOnly boldCellFont As New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
+
     ''' <summary>
     ''' Handles an edit to one cell of the results grid. It recomputes that row's derived cells,
     ''' then the item row's sums, then the grand totals in the second row. Each step reads what the
@@ -50,14 +52,14 @@ Partial Public NotInheritable Class ExportForm
 
                 ' Bold is set on these eight columns of every item row, whether or not its values
                 ' are rewritten below.
-                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584037)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold))
-                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575011)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold))
-                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574943)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold))
-                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575152)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold))
-                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584056)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold))
-                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575130)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold))
-                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575044)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold))
-                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575063)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold))
+                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584037)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, boldCellFont)
+                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575011)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, boldCellFont)
+                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574943)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, boldCellFont)
+                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575152)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, boldCellFont)
+                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584056)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, boldCellFont)
+                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575130)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, boldCellFont)
+                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575044)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, boldCellFont)
+                CallByName(CallByName(CallByName(Row1, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575063)), StringDecoder.Decode(-413576028), CallType.Get), StringDecoder.Decode(-413576024), CallType.Set, boldCellFont)
 
                 For Each Row In GetResultsGrid().Rows
                     ' Component rows carry a different marker value and the same identifier as
@@ -65,44 +67,44 @@ Partial Public NotInheritable Class ExportForm
                     If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413594229)), StringDecoder.Decode(-413575889), CallType.Get) = StringDecoder.Decode(-413575833) AndAlso CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413583929)), StringDecoder.Decode(-413575889), CallType.Get) = xxIdentificativoRigaVoce Then
                         ' Blank component cells are written back as 0 in the grid itself, so an
                         ' edit can change rows the user did not touch.
-                        If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584037)), StringDecoder.Decode(-413575889), CallType.Get).ToString = String.Empty Then
+                        If Convert.ToString(CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584037)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty Then
                             CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584037)), StringDecoder.Decode(-413575889), CallType.Let, 0)
                         End If
                         voceSomma1 = CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584037)), StringDecoder.Decode(-413575889), CallType.Get) + voceSomma1
 
-                        ' This column, like the other checks written with Is Nothing, only
-                        ' replaces Nothing. A cell holding an empty string is left unchanged.
-                        If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575011)), StringDecoder.Decode(-413575889), CallType.Get) Is Nothing Then
+                        ' This column, like the other checks, replaces Nothing, an empty string
+                        ' or a database null.
+                        If Convert.ToString(CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575011)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty Then
                             CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575011)), StringDecoder.Decode(-413575889), CallType.Let, 0)
                         End If
                         voceSomma2 = CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575011)), StringDecoder.Decode(-413575889), CallType.Get) + voceSomma2
 
-                        If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574943)), StringDecoder.Decode(-413575889), CallType.Get).ToString = String.Empty Then
+                        If Convert.ToString(CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574943)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty Then
                             CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574943)), StringDecoder.Decode(-413575889), CallType.Let, 0)
                         End If
                         voceSomma3 = CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574943)), StringDecoder.Decode(-413575889), CallType.Get) + voceSomma3
 
-                        If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575152)), StringDecoder.Decode(-413575889), CallType.Get) Is Nothing Then
+                        If Convert.ToString(CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575152)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty Then
                             CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575152)), StringDecoder.Decode(-413575889), CallType.Let, 0)
                         End If
                         voceSomma4 = CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575152)), StringDecoder.Decode(-413575889), CallType.Get) + voceSomma4
 
-                        If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584056)), StringDecoder.Decode(-413575889), CallType.Get).ToString = String.Empty Then
+                        If Convert.ToString(CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584056)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty Then
                             CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584056)), StringDecoder.Decode(-413575889), CallType.Let, 0)
                         End If
                         voceSomma5 = CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413584056)), StringDecoder.Decode(-413575889), CallType.Get) + voceSomma5
 
-                        If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575130)), StringDecoder.Decode(-413575889), CallType.Get) Is Nothing Then
+                        If Convert.ToString(CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575130)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty Then
                             CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575130)), StringDecoder.Decode(-413575889), CallType.Let, 0)
                         End If
                         voceSomma6 = CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575130)), StringDecoder.Decode(-413575889), CallType.Get) + voceSomma6
 
-                        If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575044)), StringDecoder.Decode(-413575889), CallType.Get).ToString = String.Empty Then
+                        If Convert.ToString(CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575044)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty Then
                             CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575044)), StringDecoder.Decode(-413575889), CallType.Let, 0)
                         End If
                         voceSomma7 = CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575044)), StringDecoder.Decode(-413575889), CallType.Get) + voceSomma7
 
-                        If CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575063)), StringDecoder.Decode(-413575889), CallType.Get) Is Nothing Then
+                        If Convert.ToString(CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575063)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty Then
                             CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575063)), StringDecoder.Decode(-413575889), CallType.Let, 0)
                         End If
                         voceSomma8 = CallByName(CallByName(Row, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413575063)), StringDecoder.Decode(-413575889), CallType.Get) + voceSomma8
@@ -151,14 +153,14 @@ Partial Public NotInheritable Class ExportForm
         ' The grand totals always go to row index 1, so the grid needs at least two rows. Row 1
         ' must not carry the item marker, or its own total would be added into the next grand
         ' total.
-        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413584037)).Style.Font = New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
-        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575011)).Style.Font = New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
-        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413574943)).Style.Font = New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
-        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575152)).Style.Font = New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
-        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413584056)).Style.Font = New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
-        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575130)).Style.Font = New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
-        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575044)).Style.Font = New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
-        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575063)).Style.Font = New Font(StringDecoder.Decode(-413584871), 8, FontStyle.Bold)
+        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413584037)).Style.Font = boldCellFont
+        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575011)).Style.Font = boldCellFont
+        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413574943)).Style.Font = boldCellFont
+        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575152)).Style.Font = boldCellFont
+        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413584056)).Style.Font = boldCellFont
+        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575130)).Style.Font = boldCellFont
+        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575044)).Style.Font = boldCellFont
+        GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413575063)).Style.Font = boldCellFont
         ' These assignments overwrite whatever row 1 held in the eight columns. Values typed into
         ' them are lost on the next edit.
         GetResultsGrid().Rows(1).Cells(StringDecoder.Decode(-413584037)).Value = totale1
