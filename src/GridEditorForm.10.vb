@@ -116,7 +116,7 @@ Partial Public NotInheritable Class GridEditorForm
                                 ' rest of the grid's width and its full height.
                                 Me.LookupList.Left = Me.DAPAAna.Left + Me.DAPAAna.Columns(StringDecoder.Decode(-413583877)).Width + Me.DAPAAna.Columns(StringDecoder.Decode(-413594132)).Width
                                 Me.LookupList.Top = Me.DAPAAna.Top
-                                Me.LookupList.Size = New System.Drawing.Size(Me.DAPAAna.Width - Me.LookupList.Left, Me.DAPAAna.Height)
+                                Me.LookupList.Size = New System.Drawing.Size(Me.DAPAAna.Left + Me.DAPAAna.Width - Me.LookupList.Left, Me.DAPAAna.Height)
                                 Me.LookupList.Visible = True
                                 Me.LookupList.Focus()
 
@@ -170,9 +170,10 @@ Partial Public NotInheritable Class GridEditorForm
             End If
 
         Catch ex As Exception
-            ' A load or decrypt failure is only written to the console, and the method goes on
-            ' with whatever doc holds.
+            ' A load or decrypt failure is only written to the console, and the method returns
+            ' without changing the list.
             Console.WriteLine(ex.Message)
+            Exit Sub
         End Try
 
 
@@ -207,9 +208,9 @@ Partial Public NotInheritable Class GridEditorForm
             Dim extra2 As String = ns.Current.Value
 
             ' The key joins code and the two extras with the same separator that HandleCellClick
-            ' uses to preselect and ApplyLookupSelection splits on. Dictionary.Add throws on a
-            ' duplicate key, and this runs outside the Try.
-            dict.Add(code + StringDecoder.Decode(-413563643) + extra1 + StringDecoder.Decode(-413563643) + extra2, code + StringDecoder.Decode(-413561447) + description)
+            ' uses to preselect and ApplyLookupSelection splits on. A duplicate key replaces the
+            ' earlier entry.
+            dict(code + StringDecoder.Decode(-413563643) + extra1 + StringDecoder.Decode(-413563643) + extra2) = code + StringDecoder.Decode(-413561447) + description
 
         Next
 
@@ -353,10 +354,10 @@ Partial Public NotInheritable Class GridEditorForm
 
         Dim description As String
 
-        ' Replace with start 1 and count -1 removes every occurrence of code, including any inside
-        ' the description, and LTrim drops the leading spaces left behind. Example: "A1 Bolt" with
+        ' Replace with start 1 and count 1 removes only the first occurrence of code, leaving any
+        ' inside the description, and LTrim drops the leading spaces left behind. Example: "A1 Bolt" with
         ' code "A1" gives "Bolt".
-        description = LTrim(Replace(CStr(CallByName(Me.LookupList.SelectedItem, StringDecoder.Decode(-413578911), CallType.Get)), code, String.Empty, 1, -1, CompareMethod.Binary))
+        description = LTrim(Replace(CStr(CallByName(Me.LookupList.SelectedItem, StringDecoder.Decode(-413578911), CallType.Get)), code, String.Empty, 1, 1, CompareMethod.Binary))
         Me.DAPAAna.CurrentRow.Cells(StringDecoder.Decode(-413594132)).Value = code
         Me.DAPAAna.CurrentRow.Cells(StringDecoder.Decode(-413594615)).Value = description
         Me.DAPAAna.CurrentRow.Cells(StringDecoder.Decode(-413594588)).Value = second
