@@ -136,8 +136,8 @@ Partial Public NotInheritable Class GridEditorForm
 
     End Sub
 
-    ' Not joined to Box2.EnabledChanged: it reads a hidden column (or the first selected cell of an
-    ' empty grid), so it threw each time a message box closed and gave the grid back.
+    ' Not joined to Box2.EnabledChanged: it reads a hidden column, so it threw each time a message
+    ' box closed and gave the grid back.
     Private Sub OnParentEnabledChanged(sender As Object, e As EventArgs)
 
         ToolStripButton18.Enabled = DataGridView1.Enabled
@@ -148,9 +148,9 @@ Partial Public NotInheritable Class GridEditorForm
         ToolStripButton62.Enabled = DataGridView1.Enabled
 
 
-        If DataGridView1.Enabled = True Then
+        If DataGridView1.Enabled = True AndAlso DataGridView1.SelectedCells.Count > 0 Then
 
-            ' This assumes at least one selected cell. A Nothing value keeps the two labels as
+            ' This needs at least one selected cell. A Nothing value keeps the two labels as
             ' mirrored above.
             If DataGridView1.Rows(DataGridView1.SelectedCells(0).RowIndex).Cells(StringDecoder.Decode(-413579106)).Value Is Nothing = False Then
 
@@ -169,7 +169,9 @@ Partial Public NotInheritable Class GridEditorForm
 
     Private Sub OnPaintBorder(sender As Object, e As PaintEventArgs) Handles BorderPanel.Paint
 
-        e.Graphics.DrawRectangle(New Pen(BorderColor, BorderWidth), 0, 0, BorderPanel.Width, BorderPanel.Height)
+        Using borderPen As New Pen(BorderColor, BorderWidth)
+            e.Graphics.DrawRectangle(borderPen, 0, 0, BorderPanel.Width, BorderPanel.Height)
+        End Using
 
     End Sub
 
