@@ -74,9 +74,8 @@ Partial Public NotInheritable Class GridEditorForm
                             Dim value10 = CStr(DataGridView1.Rows(rowIndex).Cells("Column10").Value)
                             Dim value2 = CStr(DataGridView1.Rows(rowIndex).Cells("Column2").Value)
                             Dim value8 = CStr(DataGridView1.Rows(rowIndex).Cells("Column8").Value)
-                            ' ToString throws when the cell value is Nothing. That jumps to the
-                            ' Catch, and rows queued so far stay in the list.
-                            Dim value15 = DataGridView1.Rows(rowIndex).Cells("Column15").Value.ToString
+                            ' CStr turns an empty cell value into an empty string.
+                            Dim value15 = CStr(DataGridView1.Rows(rowIndex).Cells("Column15").Value)
                             Dim value11 = CStr(DataGridView1.Rows(rowIndex).Cells("Column11").Value)
                             Dim value18 = CStr(DataGridView1.Rows(rowIndex).Cells("Column18").Value)
                             Dim value19 = CStr(DataGridView1.Rows(rowIndex).Cells("Column19").Value)
@@ -114,7 +113,7 @@ Partial Public NotInheritable Class GridEditorForm
                         ' The parent category found in the grid takes the place that Column8 holds
                         ' in the other two branches.
                         Dim parentCategory = CStr(ActivationState.FindParentCategory(DataGridView1.SelectedRows(0).Index, DataGridView1))
-                        Dim value15 = DataGridView1.SelectedRows(0).Cells("Column15").Value.ToString
+                        Dim value15 = CStr(DataGridView1.SelectedRows(0).Cells("Column15").Value)
                         Dim value11 = CStr(DataGridView1.SelectedRows(0).Cells("Column11").Value)
                         Dim value18 = CStr(DataGridView1.SelectedRows(0).Cells("Column18").Value)
                         Dim value19 = CStr(DataGridView1.SelectedRows(0).Cells("Column19").Value)
@@ -143,11 +142,12 @@ Partial Public NotInheritable Class GridEditorForm
 
             ToolStripLabel1.Text = "Copiato"
         Catch ex As Exception
-            ' Any failure shows a generic message and writes the form name to both logs. The
-            ' status label is not updated, and _pendingRows keeps whatever was added before the
-            ' error.
+            ' Any failure shows a generic message and writes the form name and exception details
+            ' to both logs. The status label is not updated, and _pendingRows is emptied so no
+            ' partial copy remains.
+            _pendingRows.Clear()
             MessageBox.Show("Errore")
-            Dim errorString = "Errore" & vbCrLf & " " & Me.Name
+            Dim errorString = "Errore" & vbCrLf & " " & Me.Name & vbCrLf & ex.ToString()
             ActivationState.WriteLogEntry(errorString)
             ErrorLogger.LogError(errorString, True)
         End Try
