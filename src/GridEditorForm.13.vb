@@ -246,11 +246,11 @@ Partial Public NotInheritable Class GridEditorForm
 
                             Cella_Agente = Agente_DataGridView1.SelectedRows(0).Cells(MainForm2.TbId)
                             If Strings.Left(Cella_Agente.Value, 1) = "A" Then
-                                ' _pendingRows(1) is the row just added only while a single row
-                                ' was pending before the Add.
-                                Agente_DataGridView1.Rows.Insert(Agente_DataGridView1.SelectedRows(0).Index + 1, _pendingRows(1))
+                                ' The last entry of _pendingRows is the row just added, however
+                                ' many rows were pending before the Add.
+                                Agente_DataGridView1.Rows.Insert(Agente_DataGridView1.SelectedRows(0).Index + 1, _pendingRows(_pendingRows.Count - 1))
                             Else
-                                Agente_DataGridView1.Rows.Insert(Agente_DataGridView1.SelectedRows(0).Index, _pendingRows(1))
+                                Agente_DataGridView1.Rows.Insert(Agente_DataGridView1.SelectedRows(0).Index, _pendingRows(_pendingRows.Count - 1))
                             End If
 
                             _pendingRows.Clear()
@@ -436,7 +436,7 @@ Partial Public NotInheritable Class GridEditorForm
 
             ' Commas are replaced with dots so that decimal commas parse, including the one in the
             ' percentage if the current culture writes one.
-            Dim Formolina As New NCalc.Expression(Replace("=" & percentauy.ToString & "*" & TxtFattore1.Text & "*" & TxtFattore2.Text & "*" & TxtFattore3.Text & ">0", ",", ".",,, CompareMethod.Binary))
+            Dim Formolina As New NCalc.Expression(Replace(percentauy.ToString & "*" & TxtFattore1.Text & "*" & TxtFattore2.Text & "*" & TxtFattore3.Text, ",", ".",,, CompareMethod.Binary))
             ' The result is rounded to 2 decimals. Any parse or evaluation failure shows "ERRORE"
             ' instead.
             TxtRisultato.Text = Math.Round(Formolina.Evaluate, 2)
@@ -459,7 +459,7 @@ Partial Public NotInheritable Class GridEditorForm
             ' Same calculation as on key press.
             Dim percentauy As Double = RowLabels(CInt(ComboListini.Text))
 
-            Dim Formolina As New NCalc.Expression(Replace("=" & percentauy.ToString & "*" & TxtFattore1.Text & "*" & TxtFattore2.Text & "*" & TxtFattore3.Text & ">0", ",", ".",,, CompareMethod.Binary))
+            Dim Formolina As New NCalc.Expression(Replace(percentauy.ToString & "*" & TxtFattore1.Text & "*" & TxtFattore2.Text & "*" & TxtFattore3.Text, ",", ".",,, CompareMethod.Binary))
             TxtRisultato.Text = Math.Round(Formolina.Evaluate, 2)
         Catch
             TxtRisultato.Text = "ERRORE"
@@ -479,7 +479,7 @@ Partial Public NotInheritable Class GridEditorForm
             ' Same calculation as on key press.
             Dim percentauy As Double = RowLabels(CInt(ComboListini.Text))
 
-            Dim Formolina As New NCalc.Expression(Replace("=" & percentauy.ToString & "*" & TxtFattore1.Text & "*" & TxtFattore2.Text & "*" & TxtFattore3.Text & ">0", ",", ".",,, CompareMethod.Binary))
+            Dim Formolina As New NCalc.Expression(Replace(percentauy.ToString & "*" & TxtFattore1.Text & "*" & TxtFattore2.Text & "*" & TxtFattore3.Text, ",", ".",,, CompareMethod.Binary))
             TxtRisultato.Text = Math.Round(Formolina.Evaluate, 2)
         Catch
             TxtRisultato.Text = "ERRORE"
@@ -516,7 +516,7 @@ Partial Public NotInheritable Class GridEditorForm
             ' Same calculation as on key press.
             Dim percentauy As Double = RowLabels(CInt(ComboListini.Text))
 
-            Dim Formolina As New NCalc.Expression(Replace("=" & percentauy.ToString & "*" & TxtFattore1.Text & "*" & TxtFattore2.Text & "*" & TxtFattore3.Text & ">0", ",", ".",,, CompareMethod.Binary))
+            Dim Formolina As New NCalc.Expression(Replace(percentauy.ToString & "*" & TxtFattore1.Text & "*" & TxtFattore2.Text & "*" & TxtFattore3.Text, ",", ".",,, CompareMethod.Binary))
             TxtRisultato.Text = Math.Round(Formolina.Evaluate, 2)
         Catch
             TxtRisultato.Text = "ERRORE"
