@@ -329,12 +329,15 @@ Partial Public NotInheritable Class GridEditorForm
             ItemsGrid.Enabled = False
             IsAddMode = True
             Try
-                ' With no selected cell, this line throws and the empty Catch swallows the error.
-                ' The same happens for any failure in RefreshDetails. EditPanel then stays visible
-                ' and the grid stays disabled.
+                ' With no selected cell, this line throws and the Catch shows the error.
+                ' The same happens for any failure in RefreshDetails. EditPanel is then hidden
+                ' and the grid is enabled again.
                 CurrentRowIndex = ItemsGrid.SelectedCells(0).RowIndex
                 RefreshDetails()
             Catch ex As Exception
+                EditPanel.Visible = False
+                ItemsGrid.Enabled = True
+                MessageBox.Show(ex.Message)
             End Try
         Else
             MsgBox(StringDecoder.Decode(-413563468), MsgBoxStyle.OkOnly, StringDecoder.Decode(-413574431))
