@@ -114,15 +114,17 @@ Partial Public NotInheritable Class GridEditorForm
                                 SaveFileDialog1 = New SaveFileDialog
                                 SaveFileDialog1.InitialDirectory = StringDecoder.Decode(-413575971)
                                 SaveFileDialog1.Filter = StringDecoder.Decode(-413575995)
-                                ' If the dialog is cancelled, CurrentFilePath stays empty and
-                                ' nothing is written, yet the shared tables below are still
-                                ' cleared.
+                                ' If the dialog is cancelled, closing is cancelled and nothing
+                                ' is written or cleared.
                                 If SaveFileDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
                                     MainForm2.CurrentFilePath = SaveFileDialog1.FileName
                                     ActivationState.LoadGridFromXml(Tb1, MainForm2.CurrentFilePath)
                                     NomeFileContabilita.Text = MainForm2.CurrentFilePath
 
+                                Else
+                                    e.Cancel = True
+                                    Exit Sub
                                 End If
                             End If
                         End If
@@ -243,7 +245,8 @@ Partial Public NotInheritable Class GridEditorForm
 
                     ' Reads back the file just written and refreshes the recent-file labels. Path1
                     ' is always filled in, while Path2 to Path5 are hidden when empty or equal to
-                    ' OriginalTitle. Each path shown is also appended to LabelTable.
+                    ' OriginalTitle. When the file lists entries, LabelTable is refilled with each
+                    ' path shown.
                     Try
                         Dim wDocCfg As New XmlDocument
                         If IO.File.Exists(My.Forms.MainForm2.LabelsConfigPath) Then
@@ -251,12 +254,15 @@ Partial Public NotInheritable Class GridEditorForm
                             nodoRoot = wDocCfg.DocumentElement
                             Dim nodo As XmlNode
                             Dim nodeList As XmlNodeList = nodoRoot.SelectNodes(StringDecoder.Decode(-413568354))
+                            If nodeList.Count > 0 Then My.Forms.MainForm2.LabelTable.Rows.Clear()
                             For Each nodo In nodeList
                                 My.Forms.MainForm2.Path1.Text = nodo.SelectSingleNode(StringDecoder.Decode(-413568171)).InnerText
+                                My.Forms.MainForm2.Path1.Visible = True
                                 My.Forms.MainForm2.LabelTable.Rows.Add(My.Forms.MainForm2.Path1.Text)
                                 If nodo.SelectSingleNode(StringDecoder.Decode(-413568166)).InnerText <> String.Empty And _
                                 nodo.SelectSingleNode(StringDecoder.Decode(-413568166)).InnerText <> My.Forms.MainForm2.OriginalTitle Then
                                     My.Forms.MainForm2.Path2.Text = nodo.SelectSingleNode(StringDecoder.Decode(-413568166)).InnerText
+                                    My.Forms.MainForm2.Path2.Visible = True
                                     My.Forms.MainForm2.LabelTable.Rows.Add(My.Forms.MainForm2.Path2.Text)
                                 Else
                                     My.Forms.MainForm2.Path2.Visible = False
@@ -264,6 +270,7 @@ Partial Public NotInheritable Class GridEditorForm
                                 If nodo.SelectSingleNode(StringDecoder.Decode(-413568181)).InnerText <> String.Empty And _
                                 nodo.SelectSingleNode(StringDecoder.Decode(-413568181)).InnerText <> My.Forms.MainForm2.OriginalTitle Then
                                     My.Forms.MainForm2.Path3.Text = nodo.SelectSingleNode(StringDecoder.Decode(-413568181)).InnerText
+                                    My.Forms.MainForm2.Path3.Visible = True
                                     My.Forms.MainForm2.LabelTable.Rows.Add(My.Forms.MainForm2.Path3.Text)
                                 Else
                                     My.Forms.MainForm2.Path3.Visible = False
@@ -271,6 +278,7 @@ Partial Public NotInheritable Class GridEditorForm
                                 If nodo.SelectSingleNode(StringDecoder.Decode(-413568136)).InnerText <> String.Empty And _
                                 nodo.SelectSingleNode(StringDecoder.Decode(-413568136)).InnerText <> My.Forms.MainForm2.OriginalTitle Then
                                     My.Forms.MainForm2.Path4.Text = nodo.SelectSingleNode(StringDecoder.Decode(-413568136)).InnerText
+                                    My.Forms.MainForm2.Path4.Visible = True
                                     My.Forms.MainForm2.LabelTable.Rows.Add(My.Forms.MainForm2.Path4.Text)
                                 Else
                                     My.Forms.MainForm2.Path4.Visible = False
@@ -278,6 +286,7 @@ Partial Public NotInheritable Class GridEditorForm
                                 If nodo.SelectSingleNode(StringDecoder.Decode(-413568151)).InnerText <> String.Empty And _
                                 nodo.SelectSingleNode(StringDecoder.Decode(-413568151)).InnerText <> My.Forms.MainForm2.OriginalTitle Then
                                     My.Forms.MainForm2.Path5.Text = nodo.SelectSingleNode(StringDecoder.Decode(-413568151)).InnerText
+                                    My.Forms.MainForm2.Path5.Visible = True
                                     My.Forms.MainForm2.LabelTable.Rows.Add(My.Forms.MainForm2.Path5.Text)
                                 Else
                                     My.Forms.MainForm2.Path5.Visible = False
