@@ -118,8 +118,9 @@ Partial Public NotInheritable Class GridEditorForm
 
     Private Sub OnDragMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseMove
         If IsEditing Then
-            lb_dragdrop.Left = MousePosition.X - EditRowIndex
-            lb_dragdrop.Top = MousePosition.Y - PageNumber
+            Dim pt As System.Drawing.Point = lb_dragdrop.Parent.PointToClient(MousePosition)
+            lb_dragdrop.Left = pt.X - EditRowIndex
+            lb_dragdrop.Top = pt.Y - PageNumber
             ' The right and bottom edges are clamped first and the left and top edges last. If the
             ' label is larger than the grid, it therefore stays aligned to the grid's top-left.
             If lb_dragdrop.Left + lb_dragdrop.Width > DGV.Left + DGV.Width Then
