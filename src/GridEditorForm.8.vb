@@ -292,7 +292,8 @@ Partial Public NotInheritable Class GridEditorForm
             Dim gruppo As String = TxtArticoloAnalisi.Text
 
             Dim i As Integer
-            ' Both loops stop only at a "ro" row whose cod_voce_breve differs from gruppo. Item
+            ' Both loops stop at a "ro" row whose cod_voce_breve differs from gruppo, and the upward
+            ' loop also stops after writing the chapter's own header. Item
             ' rows never stop them, and rowIndex is written by both loops.
             For i = rowIndex To DataGridView1.Rows.Count - 1
                 If Not (DataGridView1.Rows(i).Cells("cod_voce_breve").Value = gruppo Or DataGridView1.Rows(i).Cells("tipo").Value <> "ro") Then
@@ -306,6 +307,9 @@ Partial Public NotInheritable Class GridEditorForm
                     Exit For
                 End If
                 DataGridView1.Rows(i).Cells(StringDecoder.Decode(-413574667)).Value = codice
+                If DataGridView1.Rows(i).Cells("tipo").Value = "ro" Then
+                    Exit For
+                End If
             Next
         End If
 
@@ -338,6 +342,9 @@ Partial Public NotInheritable Class GridEditorForm
                 Exit For
             End If
             DataGridView1.Rows(i).Cells(StringDecoder.Decode(-413574972)).Value = "NO"
+            If DataGridView1.Rows(i).Cells("tipo").Value = "ro" Then
+                Exit For
+            End If
         Next
 
     End Sub
@@ -349,12 +356,13 @@ Partial Public NotInheritable Class GridEditorForm
 
         Dim etichetta As String = TxtEtichettaGruppo.Text
         Dim rowIndex As Integer = DataGridView1.CurrentCell.RowIndex
-        ' gruppo is read before validation, so the loops match the text as it was before any
-        ' rewrite by ValidateGroupName.
+        ' gruppo is read again after validation, so the loops match the text as rewritten by
+        ' ValidateGroupName.
         Dim gruppo As String = TxtArticoloAnalisi.Text
 
         If DataGridView1.Rows(rowIndex).Cells(StringDecoder.Decode(-413574662)).Value <> etichetta Then
             RevalidateGroupName()
+            gruppo = TxtArticoloAnalisi.Text
         End If
 
         Dim i As Integer
@@ -370,6 +378,9 @@ Partial Public NotInheritable Class GridEditorForm
                 Exit For
             End If
             DataGridView1.Rows(i).Cells(StringDecoder.Decode(-413574662)).Value = etichetta
+            If DataGridView1.Rows(i).Cells("tipo").Value = "ro" Then
+                Exit For
+            End If
         Next
 
     End Sub
