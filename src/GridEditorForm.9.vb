@@ -121,6 +121,7 @@ Partial Public NotInheritable Class GridEditorForm
                 If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413579106)).Value = String.Empty Then
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413575011)).Value = PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584037)).Value * npercper
                 Else   ' (caso in modifica)---------------------------------------------------------------
+                    If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584124)).Value = String.Empty Then PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584124)).Value = StringDecoder.Decode(-413571326)
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413575011)).Value = (PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584124)).Value * npercimp) / 100
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584025)).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584025)).Value = StringDecoder.Decode(-413579079)
@@ -128,7 +129,7 @@ Partial Public NotInheritable Class GridEditorForm
             End If
             If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413594229)).Value = StringDecoder.Decode(-413579115) Then VocePres = True
             If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413583877)).Value = supercat Then
-                If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413579106)).Value = String.Empty Then
+                If ImportPercentTextBox.Text = String.Empty Then
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584025)).Value = npercper
                 Else
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584025)).Value = FormatPercent(ImportPercentTextBox.Text / 100, 2)
@@ -235,6 +236,7 @@ Partial Public NotInheritable Class GridEditorForm
                 If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413579106)).Value = String.Empty Then
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413575011)).Value = PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584037)).Value * npercper
                 Else   ' (caso in modifica)---------------------------------------------------------------
+                    If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584124)).Value = String.Empty Then PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584124)).Value = StringDecoder.Decode(-413571326)
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413575011)).Value = (PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584124)).Value * npercimp) / 100
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584025)).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584025)).Value = StringDecoder.Decode(-413579079)
@@ -242,7 +244,7 @@ Partial Public NotInheritable Class GridEditorForm
             End If
             If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413594229)).Value = StringDecoder.Decode(-413579115) Then VocePres = True
             If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413583877)).Value = supercat Then
-                If PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413579106)).Value = String.Empty Then
+                If nprecimp = String.Empty Then
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584025)).Value = npercper
                 Else
                     PriceGrid.Rows(j1).Cells(StringDecoder.Decode(-413584025)).Value = FormatPercent(npercimp / 100, 2)
