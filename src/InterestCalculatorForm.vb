@@ -190,9 +190,9 @@ Public NotInheritable Class InterestCalculatorForm
         If StartDateTextBox.Text <> "" Then
             If IsDate(StartDateTextBox.Text) Then
                 ' The provider is Nothing, so the current culture applies. The text is rewritten
-                ' in that culture's short-date form, which CDate reads back later.
+                ' in the same dd-MM-yyyy form, which CDate reads back later.
                 If Date.TryParseExact(StartDateTextBox.Text, "dd-MM-yyyy", Nothing, Nothing, TData) Then
-                    StartDateTextBox.Text = CStr(TData)
+                    StartDateTextBox.Text = TData.ToString("dd-MM-yyyy")
                     Check = True
                 End If
             End If
@@ -221,7 +221,7 @@ Public NotInheritable Class InterestCalculatorForm
         If EndDateTextBox.Text <> "" Then
             If IsDate(EndDateTextBox.Text) Then
                 If Date.TryParseExact(EndDateTextBox.Text, "dd-MM-yyyy", Nothing, Nothing, TData) Then
-                    EndDateTextBox.Text = CStr(TData)
+                    EndDateTextBox.Text = TData.ToString("dd-MM-yyyy")
                     Check = True
                 End If
             End If
