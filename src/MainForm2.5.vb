@@ -302,7 +302,7 @@ Partial Public NotInheritable Class MainForm2
                 ' Only rows whose page equals DefaultHeader are shown. DefaultHeader is not
                 ' changed here.
                 If rowPrezziario.Item(StringDecoder.Decode(-413568228)) = GridEditorForm.DefaultHeader Then
-                    table.Rows.Add(rowPrezziario)
+                    table.Rows.Add(rowPrezziario.ItemArray)
                     For Each ItemArray As Object In rowPrezziario.ItemArray
                         ' Values are copied by column position, so table must keep ChangeTable's
                         ' column order. riga counts only the copied rows, which keeps it equal to
@@ -374,7 +374,7 @@ Partial Public NotInheritable Class MainForm2
                 ' at 3 only rows of page 4 are copied, then DefaultHeader becomes 4 and the label
                 ' shows 4. If no row has that page yet, the grid starts empty.
                 If rowPrezziario.Item(StringDecoder.Decode(-413568228)) = GridEditorForm.DefaultHeader + 1 Then
-                    table.Rows.Add(rowPrezziario)
+                    table.Rows.Add(rowPrezziario.ItemArray)
                     For Each ItemArray As Object In rowPrezziario.ItemArray
                         table.Rows(riga)(colonna) = ItemArray
                         colonna += 1
@@ -465,7 +465,6 @@ Partial Public NotInheritable Class MainForm2
                 If MsgBox(StringDecoder.Decode(-413547630) & Environment.NewLine & StringDecoder.Decode(-413547610) & GridEditorForm.DefaultHeader.ToString _
                           & StringDecoder.Decode(-413562616), vbYesNo, "Attenzione") = vbYes Then
 
-                    If CurrentFilePath <> String.Empty Then
                         ' The loop runs backwards so that deleting a row does not shift the index
                         ' of a row still to be checked.
                         For i As Integer = GridEditorForm.ChangeTable.Rows.Count - 1 To 0 Step -1
@@ -476,12 +475,11 @@ Partial Public NotInheritable Class MainForm2
 
 
                         MsgBox("La pagina " & GridEditorForm.DefaultHeader.ToString & " e' stata eliminata dal database interno dell' applicazione (ma non e' stata eliminata dal tuo Prezziario: devi prima salvare)", MsgBoxStyle.Information, "Attenzione")
-                        ' The page number goes down only when a file path is set. The check above
+                        ' The page number goes down once the page rows are deleted. The check above
                         ' keeps it at 1 or more before this line, so it never drops below 0. At 0
                         ' IsPrinting is cleared.
                         GridEditorForm.DefaultHeader -= 1
                         If GridEditorForm.DefaultHeader = 0 Then GridEditorForm.IsPrinting = False
-                    End If
 
                     If CurrentFilePath <> String.Empty Then ActivationState.LoadGridFromXml(AppContext.Instance.CentralForm.Grid, CurrentFilePath)
 
