@@ -518,7 +518,7 @@ Partial Public NotInheritable Class MainForm2
                                     reader.Close()
                                 End Using
                             Else
-                                ActivationState.WriteLogEntry(StringDecoder.Decode(-413541394) & updaterPath & StringDecoder.Decode(-413541579))
+                                ActivationState.WriteLogEntry(StringDecoder.Decode(-413541394) & updateListPath & StringDecoder.Decode(-413541579))
                                 Exit Sub
                             End If
 
@@ -536,7 +536,7 @@ Partial Public NotInheritable Class MainForm2
                             startInfo.FileName = updaterPath
                             startInfo.WindowStyle = ProcessWindowStyle.Normal
                             startInfo.Verb = StringDecoder.Decode(-413541708)
-                            startInfo.Arguments = updateListPath
+                            startInfo.Arguments = """" & updateListPath & """"
                             ActivationState.WriteLogEntry(StringDecoder.Decode(-413541704))
                             Process.Start(startInfo)
                             ActivationState.WriteLogEntry(StringDecoder.Decode(-413541683))
