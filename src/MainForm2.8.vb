@@ -13,7 +13,7 @@ Partial Class MainForm2
     Public Shared WorkingFilePath As String
 
     ''' <summary>
-    ''' Clears the previous icon images and tables, asks what to do with unsaved changes, then opens
+    ''' Asks what to do with unsaved changes, clears the previous icon images and tables, then opens
     ''' a price-list .mdb, writes its log files and shows GridEditorForm as a maximized MDI child.
     ''' </summary>
     Private Sub OpenDocumentClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -25,6 +25,11 @@ Partial Class MainForm2
             Dim ApriFileDialog As OpenFileDialog
             Dim SalvaComeFileDialog As SaveFileDialog
             Dim risposta As Integer
+
+            If HasUnsavedChanges = True Then
+                risposta = MsgBox("Aprire prezziario esistente?", MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton1, "Creazione Prezziario")
+                If risposta = MsgBoxResult.Cancel Then Exit Sub
+            End If
 
             Dim Path_progetto_conv As String = "_conv"
             Dim PathAppoggio2 As String = Path.Combine(Application.StartupPath, System.Configuration.ConfigurationManager.AppSettings("DefaultProjectFolder"))
@@ -91,13 +96,12 @@ Partial Class MainForm2
             String.Empty,
             String.Empty)
 
-            ' The icons and tables are already cleared before this question, so choosing Cancel
-            ' returns with them cleared.
+            ' The question is asked before the icons and tables are cleared, so choosing Cancel
+            ' returns with them untouched.
             If HasUnsavedChanges = True Then
 
                 ' Yes passes the current grid to LoadGridFromXml before opening, No discards it
                 ' after a second confirmation, and Cancel leaves the sub.
-                risposta = MsgBox("Aprire prezziario esistente?", MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton1, "Creazione Prezziario")
 
                 If risposta = MsgBoxResult.Yes Then
 

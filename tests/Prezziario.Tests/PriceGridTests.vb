@@ -252,7 +252,7 @@ Public Class PriceGridTests
     End Sub
 
     <Fact>
-    Public Sub MdbOpenClearsTheIconsAndTablesThenAsksAboutUnsavedChanges()
+    Public Sub MdbOpenAsksAboutUnsavedChangesAndCancelKeepsTheIconsAndTables()
         Dim project As String = TempFolder("progetti")
         Directory.CreateDirectory(Path.Combine(project, "_conv"))
         Dim icon As String = Path.Combine(project, "_conv", "right_icon1.wmf")
@@ -268,6 +268,8 @@ Public Class PriceGridTests
                 table.Columns.Add(StringDecoder.Decode(id), GetType(String))
             Next
         End If
+        table.Rows.Clear()
+        table.Rows.Add("A1")
         Dim main As MainForm2 = AppContext.Forms.MainForm2
         main.HasUnsavedChanges = True
         Try
@@ -275,9 +277,8 @@ Public Class PriceGridTests
                 Raise(main, "OpenDocumentClick")
                 Assert.Equal({"Aprire prezziario esistente?"}, boxes.Texts)
             End Using
-            Assert.False(IO.File.Exists(icon))
-            Assert.Equal("Avviato...", main.StatusLabel.Text)
-            Assert.Equal("TABELLA_EXPORT", Assert.Single(table.Rows.Cast(Of DataRow)).Item(0))
+            Assert.True(IO.File.Exists(icon))
+            Assert.Equal("A1", Assert.Single(table.Rows.Cast(Of DataRow)).Item(0))
         Finally
             SetSetting("DefaultProjectFolder", Nothing)
             main.HasUnsavedChanges = False
