@@ -54,7 +54,7 @@ Partial Class MainMenuForm
         Me.TableLayoutPanel1.Controls.Add(Me.EditPriceListButton, 0, 17)
         Me.TableLayoutPanel1.Controls.Add(Me.SafetyButton, 0, 16)
         Me.TableLayoutPanel1.Controls.Add(Me.PrintPriceListButton, 0, 15)
-        Me.TableLayoutPanel1.Controls.Add(Me.LinkedButton, 0, 13)
+        Me.TableLayoutPanel1.Controls.Add(Me.LinkedButton, 0, 14)
         Me.TableLayoutPanel1.Controls.Add(Me.AccountingButton, 0, 11)
         Me.TableLayoutPanel1.Controls.Add(Me.EstimateButton, 0, 10)
         Me.TableLayoutPanel1.Controls.Add(Me.NewCompoundElementButton, 0, 7)
