@@ -80,6 +80,11 @@ Public NotInheritable Class PriceCalculatorForm
                 ' leaving an unsigned percentage.
                 Select Case AdjustmentBox.Text.Chars(0)
                     Case "+"
+                        If CDbl(AdjustmentBox.Text) >= 100 Then
+                            MsgBox("L'aumento deve essere inferiore a 100.", MsgBoxStyle.Exclamation, DatoNonValido)
+                            AdjustmentBox.Text = String.Empty
+                            Exit Select
+                        End If
                         FCApp = "Aumento"
                         FCAu = AdjustmentBox.Text.Remove(0, 1)
                         StatusLabel.Text = "Aumento del " & FCAu & "%"
