@@ -118,9 +118,8 @@ Public Class ReportForm10
                         Quant = CType(Split(Quant, "$", -1)(0), Double)
                     End If
 
-                    ' The unit text is converted to Boolean here. Anything other than "True",
-                    ' "False" or a number throws.
-                    If desmis Then
+                    ' Only lines whose VOCE has a unit of measure add to the total.
+                    If desmis <> String.Empty Then
 
                         ' An empty quantity counts as 1. E.g. quantity 3 at price 1250 adds 3750
                         ' to the total.
@@ -129,6 +128,7 @@ Public Class ReportForm10
                         End If
                         totcomplexscheda += newRow(CYGridColumn.CYNAME_QUANTITA) * Quant
                     End If
+                    ds.Rows.Add(newRow)
                 End If
 
                 If UCase(row.Cells(CYGridColumn.CYNAME_TIPO).Value) = CYConstants.ARTICLE Then
