@@ -144,11 +144,11 @@ Public NotInheritable Class ReportForm11
             DirectCast(Me.Viewer.LocalReport, Microsoft.Reporting.WinForms.Report).SetParameters(param6)
 
             If MainForm2.DetailTable.Rows.Count > 0 Then
-                If MainForm2.DetailTable.Rows(0)("Ca_CategorieMerc_1") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0)("Ca_CategorieMerc_1").ToString <> String.Empty Then
                     Dim param10 As ReportParameter = New ReportParameter("Ca_CategorieMerc_1", MainForm2.DetailTable.Rows(0)("Ca_CategorieMerc_1").ToString)
                     DirectCast(Me.Viewer.LocalReport, Microsoft.Reporting.WinForms.Report).SetParameters(param10)
                 End If
-                If MainForm2.DetailTable.Rows(0)("Ir_DefaultIdCategMerc") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0)("Ir_DefaultIdCategMerc").ToString <> String.Empty Then
                     Dim param11 As ReportParameter = New ReportParameter("Ir_DefaultIdCategMerc", MainForm2.DetailTable.Rows(0)("Ir_DefaultIdCategMerc").ToString)
                     DirectCast(Me.Viewer.LocalReport, Microsoft.Reporting.WinForms.Report).SetParameters(param11)
                 End If
