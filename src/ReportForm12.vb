@@ -166,10 +166,10 @@ Public Class ReportForm12
             ' Rendering happens only once, after every parameter is set.
             Me.ReportViewer1.RefreshReport()
 
-        Catch
-            ' Any failure above gives this same message and is written to both logs.
-            MessageBox.Show("Riepilogo prodotto non trovato")
-            Dim err As String = "Riepilogo prodotto non trovato" & vbCrLf & "Form name: " & Me.Name
+        Catch ex As Exception
+            ' Any failure above gives this message with its cause and is written to both logs.
+            MessageBox.Show("Riepilogo prodotto non trovato" & vbCrLf & ex.Message)
+            Dim err As String = "Riepilogo prodotto non trovato" & vbCrLf & "Form name: " & Me.Name & vbCrLf & ex.ToString()
             ActivationState.WriteLogEntry(err)
             ErrorLogger.WriteToErrorLogFile(err, True)
         End Try
