@@ -24,7 +24,7 @@ Public NotInheritable Class ReportForm13
             Dt.Columns("Totale").DataType = System.Type.GetType("System.Double")
             Dt.Columns("Totale").DefaultValue = 0
             Dt.Columns.Add("Totale_")
-            Dt.Columns("Totale_").DataType = System.Type.GetType("System.Double")
+            Dt.Columns("Totale_").DataType = System.Type.GetType("System.String")
             Dt.Columns("Totale_").DefaultValue = 0
             Dt.Columns.Add("Num")
             Dt.Columns("Num").DataType = System.Type.GetType("System.Int32")
@@ -69,7 +69,7 @@ Public NotInheritable Class ReportForm13
                 End If
                 ' Attachment rows reuse the document name and number of the last article row. They
                 ' are only added when the file path exists on disk.
-                If Val(dr.Cells(0).Value) = True AndAlso dr.Cells("percorso").Value <> String.Empty AndAlso System.IO.File.Exists(dr.Cells("percorso").Value) = True Then
+                If Val(dr.Cells(0).Value) <> 0 AndAlso dr.Cells("percorso").Value <> String.Empty AndAlso System.IO.File.Exists(dr.Cells("percorso").Value) = True Then
                     row("Documento") = Mat
                     row("Num") = lpp
                     row("Codice") = String.Empty
@@ -86,7 +86,7 @@ Public NotInheritable Class ReportForm13
                 Else
                     numcol = numcol
                 End If
-                If Val(dr.Cells(0).Value) = False Then
+                If Val(dr.Cells(0).Value) = False AndAlso row.RowState = DataRowState.Detached Then
                     Dt.Rows.Add(row)
                 End If
             Next
