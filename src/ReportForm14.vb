@@ -104,6 +104,7 @@ Public NotInheritable Class ReportForm14
                                 ValoreTotale = Split(riga2.Cells(GLB.Importo).Value, GLB.Simbolo)(0)
 
                             Else
+                                Increment = 0
                                 If IsNumeric(riga2.Cells(GLB.Importo).Value) = False Then
                                     If riga2.Cells(GLB.Importo).Value <> GLB.Simbolo Then
                                         ValoreTotale = Trim(Replace(riga2.Cells(GLB.Importo).Value, GLB.Euro, String.Empty))
@@ -276,6 +277,7 @@ Public NotInheritable Class ReportForm14
                                     Increment = riga(GLB.Quantita_Per_Misurazioni)
                                     ValoreTotale = Split(riga(GLB.Importo), GLB.Simbolo)(0)
                                 Else
+                                    Increment = 0
                                     If IsNumeric(riga(GLB.Importo)) = False Then
                                         If riga(GLB.Importo) <> GLB.Simbolo Then
                                             ValoreTotale = Trim(Replace(riga(GLB.Importo), GLB.Euro, String.Empty))
