@@ -147,8 +147,8 @@ Public NotInheritable Class ReportForm15
             Console.WriteLine(Operazione)
             ReportViewer1.RefreshReport()
         Catch ex As Exception
-            MessageBox.Show(Ml.Frm_Report_RicercaInPreviewComputo)
-            Dim msgG As String = Ml.Frm_Report_RicercaInPreviewComputo & vbNewLine & Me.Name
+            MessageBox.Show(Ml.Frm_Report_RicercaInPreviewComputo & vbNewLine & ex.Message)
+            Dim msgG As String = Ml.Frm_Report_RicercaInPreviewComputo & vbNewLine & Me.Name & vbNewLine & ex.ToString()
             ActivationState.WriteLogEntry(msgG)
             ErrorLogger.LogError(msgG, True)
 
