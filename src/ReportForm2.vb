@@ -16,8 +16,8 @@ Public NotInheritable Class ReportForm2
             ' PriceListForm's PriceTable holds at load time.
             Dim RDS As New ReportDataSource("DataSet1", AppContext.Forms.PriceListForm.PriceDataSet.PriceTable)
             Me.ReportViewerControl.LocalReport.DataSources.Clear()
-            ' A relative path, so the file is looked up from the process's current directory.
-            Me.ReportViewerControl.LocalReport.ReportPath = "Elenco_Prezzi.rdlc"
+            ' The file is looked up in the application's base directory.
+            Me.ReportViewerControl.LocalReport.ReportPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Elenco_Prezzi.rdlc")
             Me.ReportViewerControl.LocalReport.DataSources.Add(RDS)
             Me.ReportViewerControl.LocalReport.EnableExternalImages = True
             'parametri-------------------------------------------------------------------------------------------------------------------
@@ -77,8 +77,8 @@ Public NotInheritable Class ReportForm2
             Me.ReportViewerControl.RefreshReport()
         Catch ex As Exception
             MessageBox.Show("Errore caricamento del report!")
-            ' The summary names only the calling form, not the exception details.
-            Dim riassunto As String = "Errore caricamento del report!" + vbNewLine + vbNewLine + "Form chiamante: " + Me.Name
+            ' The summary names the calling form and the exception details.
+            Dim riassunto As String = "Errore caricamento del report!" + vbNewLine + vbNewLine + "Form chiamante: " + Me.Name + vbNewLine + vbNewLine + ex.ToString()
             ActivationState.WriteLogEntry(riassunto)
             ErrorLogger.LogError(riassunto, True)
         End Try
