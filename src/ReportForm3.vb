@@ -149,14 +149,16 @@ Public NotInheritable Class ReportForm3
                                 ' Three forms of pricing. A non-empty percentage column gives the
                                 ' coefficient, and the price is the part before the separator. A
                                 ' non-numeric price has a token stripped and is trimmed, and in
-                                ' that case the percentage coefficient keeps its previous value. A
-                                ' numeric price clears the coefficient.
+                                ' that case the percentage coefficient is cleared. A numeric price
+                                ' clears the coefficient too.
                                 If CallByName(CallByName(drTestata, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413579106)), StringDecoder.Decode(-413578911), CallType.Get) <> String.Empty Then
 
                                     dbCoeff_totpz = CallByName(CallByName(drTestata, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413579106)), StringDecoder.Decode(-413578911), CallType.Get)
                                     dbCoeff_totma = CType(Split(CallByName(CallByName(drTestata, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413578911), CallType.Get), StringDecoder.Decode(-413579079))(0), Double)
 
                                 ElseIf Not IsNumeric(CallByName(CallByName(drTestata, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413578911), CallType.Get)) Then
+
+                                    dbCoeff_totpz = 0
 
                                     If CallByName(CallByName(drTestata, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413578911), CallType.Get) <> StringDecoder.Decode(-413579079) Then
 
@@ -232,7 +234,7 @@ Public NotInheritable Class ReportForm3
 
                             If drDestinazione(StringDecoder.Decode(-413583877)) = strExtCodiceVoce And
                                 drDestinazione(StringDecoder.Decode(-413575812)) = dtAnteprimaVoce(StringDecoder.Decode(-413575812)) And
-                                drDestinazione(StringDecoder.Decode(-413593639)) < dtAnteprimaVoce(StringDecoder.Decode(-413593639)) Then
+                                CInt(drDestinazione(StringDecoder.Decode(-413593639))) < CInt(dtAnteprimaVoce(StringDecoder.Decode(-413593639))) Then
 
                                 If dbCoeff_totpz <> 0 Then
 
@@ -286,7 +288,7 @@ Public NotInheritable Class ReportForm3
                     End If
 
                     ' A change for the same item adds a row only if the table has no row yet for
-                    ' this source row's progressive and item. Its coefficients and flag replace
+                    ' this period's progressive and item. Its coefficients and flag replace
                     ' the header values for the rest of this pass.
                     If GridEditorForm.ChangeTable.Rows.Count > 0 Then
 
@@ -332,7 +334,7 @@ Public NotInheritable Class ReportForm3
 
                                     For Each drDestinazione As DataRow In dtElaborazione.Rows
 
-                                        If drDestinazione(StringDecoder.Decode(-413593639)) = drAnteprima(StringDecoder.Decode(-413593639)) And
+                                        If drDestinazione(StringDecoder.Decode(-413593639)) = dictDate.Values(iCounter) And
                                            drDestinazione(StringDecoder.Decode(-413575812)) = drAnteprima(StringDecoder.Decode(-413583929)) Then
 
                                             bVenticinque = True
@@ -379,9 +381,8 @@ Public NotInheritable Class ReportForm3
 
                                         Next
 
-                                        ' Here the material value is the one from the last
-                                        ' matching MainTable row, not a sum over the matching
-                                        ' rows.
+                                        ' Here the material value is the sum over the matching
+                                        ' MainTable rows.
                                         Dim dMaterialeContrattoModifica As Double = 0
 
                                         For Each drVoce As Object In GridEditorForm.MainTable.Rows
@@ -389,7 +390,7 @@ Public NotInheritable Class ReportForm3
                                             If drVoce(StringDecoder.Decode(-413593639)) = dictDate.Values(iCounter) And
                                                 drVoce(StringDecoder.Decode(-413583929)) = dtAnteprimaVoce(StringDecoder.Decode(-413575812)) Then
 
-                                                dMaterialeContrattoModifica = drVoce(StringDecoder.Decode(-413584056))
+                                                dMaterialeContrattoModifica += drVoce(StringDecoder.Decode(-413584056))
 
                                             End If
 
@@ -458,7 +459,7 @@ Public NotInheritable Class ReportForm3
 
         For Each dcColonna As Object In dtVoci.Columns
 
-            If CallByName(dcColonna, StringDecoder.Decode(-413656931), CallType.Get) <> StringDecoder.Decode(-413594498) Then
+            If CallByName(dcColonna, StringDecoder.Decode(-413656931), CallType.Get) = StringDecoder.Decode(-413594498) Then
 
                 iColonnaMancante = 0
                 Exit For
@@ -609,12 +610,16 @@ Public NotInheritable Class ReportForm3
 
                 End If
 
+                Dim bContataL2 As Boolean = False
+
                 For Each drTestata As Object In My.Forms.AnteprimaVoce.dgPrincipale.Rows
 
                     If CallByName(CallByName(drTestata, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413594229)), StringDecoder.Decode(-413578911), CallType.Get) = StringDecoder.Decode(-413579115) Then
 
                         If CallByName(CallByName(drTestata, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413575812)), StringDecoder.Decode(-413578911), CallType.Get) = CallByName(drVoce, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413583929)) And
                             CallByName(CallByName(drTestata, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413574906)), StringDecoder.Decode(-413578911), CallType.Get) Then
+
+                            bContataL2 = True
 
                             If CallByName(CallByName(drVoce, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413579128), CallType.Get, StringDecoder.Decode(-413579079)) Then
 
@@ -643,7 +648,9 @@ Public NotInheritable Class ReportForm3
                         If CallByName(drModifica, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413594229)) = StringDecoder.Decode(-413579115) Then
 
                             If CallByName(drModifica, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413575812)) = CallByName(drVoce, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413583929)) And
-                                CallByName(drModifica, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413574906)) Then
+                                CallByName(drModifica, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413574906)) And Not bContataL2 Then
+
+                                bContataL2 = True
 
                                 If CallByName(CallByName(drVoce, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413579128), CallType.Get, StringDecoder.Decode(-413579079)) Then
 
@@ -848,7 +855,7 @@ Public NotInheritable Class ReportForm3
 
                     ElseIf CallByName(drVoce(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413571882), CallType.Get, StringDecoder.Decode(-413571897)) Then
 
-                        dTotal1 = drVoce(StringDecoder.Decode(-413584025)) * drVoce(StringDecoder.Decode(-413584056)) -
+                        dTotal1 = CDbl(Trim(Replace(drVoce(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413571897), String.Empty))) * drVoce(StringDecoder.Decode(-413584056)) -
                             CDbl(Trim(Replace(drVoce(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413571897), String.Empty))) * drVoce(StringDecoder.Decode(-413584056)) * MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413577500)) / 100
 
                     Else
@@ -876,7 +883,7 @@ Public NotInheritable Class ReportForm3
                 ' Example: 180 with 2 + 3 + 5 % gives 180 - 18 = 162.
                 If MainForm2.DetailTable.Rows.Count > 0 Then
 
-                    dTotal1 = dTotal1 - dTotal1 * (MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413557178)) + MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413557134)) + MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413557140))) / 100
+                    dTotal1 = dTotal1 - dTotal1 * (ValorePercentuale(MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413557178))) + ValorePercentuale(MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413557134))) + ValorePercentuale(MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413557140)))) / 100
 
                 Else
 
@@ -937,17 +944,17 @@ Public NotInheritable Class ReportForm3
 
         End If
 
-        ' CDbl throws on non-numeric text, and the string it gives back carries no leading zeros.
+        ' The identifiers are passed as typed, so leading zeros and letters are kept.
         If My.Forms.DettaglioCantiere.txtAnagraficaPartitaIVA.Text <> String.Empty Then
 
-            Dim ds23 As New ReportParameter(StringDecoder.Decode(-413655175), CType(CDbl(My.Forms.DettaglioCantiere.txtAnagraficaPartitaIVA.Text), String))
+            Dim ds23 As New ReportParameter(StringDecoder.Decode(-413655175), My.Forms.DettaglioCantiere.txtAnagraficaPartitaIVA.Text)
             Me.ReportViewer1.LocalReport.SetParameters(ds23)
 
         End If
 
         If My.Forms.DettaglioCantiere.txtAnagraficaCodiceFiscale.Text <> String.Empty Then
 
-            Dim ds24 As New ReportParameter(StringDecoder.Decode(-413655422), CType(CDbl(My.Forms.DettaglioCantiere.txtAnagraficaCodiceFiscale.Text), String))
+            Dim ds24 As New ReportParameter(StringDecoder.Decode(-413655422), My.Forms.DettaglioCantiere.txtAnagraficaCodiceFiscale.Text)
             Me.ReportViewer1.LocalReport.SetParameters(ds24)
 
         End If
@@ -964,5 +971,17 @@ Public NotInheritable Class ReportForm3
         Me.ReportViewer1.RefreshReport()
 
     End Sub
+
+    Private Shared Function ValorePercentuale(valore As Object) As Double
+
+        If valore.ToString = String.Empty Then
+
+            Return 0
+
+        End If
+
+        Return CDbl(valore)
+
+    End Function
 
 End Class
