@@ -267,7 +267,9 @@ Public Class ReportForm4
                     ' with totale fixed at 1.
                     If riga.Item("base") = String.Empty Then
                         riga.Item("Percentuale") = Convert.ToDouble(prezzoArrotondato)
-                        riga.Item("totale") = Convert.ToDouble(riga.Item("quantita"))
+                        If riga.Item("quantita") <> String.Empty Then
+                            riga.Item("totale") = Convert.ToDouble(riga.Item("quantita"))
+                        End If
                         ' somma_riga adds the supply of every variant in all macroclasses. It is
                         ' the denominator of every share computed below.
                         somma_riga = somma_riga + riga.Item("W_Fornitura")
@@ -282,7 +284,7 @@ Public Class ReportForm4
                         riga.Item("valoreRibasso") = CDbl(riga.Item("ribasso"))
                     Else
                         riga.Item("totale") = 1
-                        riga.Item("Percentuale") = riga.Item("ribasso") * riga.Item("base") / 100
+                        riga.Item("Percentuale") = CDbl(Trim(Replace(riga.Item("ribasso"), "%", String.Empty))) * riga.Item("base") / 100
                         riga.Item("prezzo") = "-"
                         ' The percent sign is removed before conversion, so "10 %" becomes 10.
                         riga.Item("valoreRibasso") = CDbl(Trim(Replace(riga.Item("ribasso"), "%", String.Empty)))
@@ -380,14 +382,17 @@ Public Class ReportForm4
             For Each riga_AT_Variante As DataRow In AT_VariantiOrdinate1.Rows
 
                 ' Every variant outside the winning group lands in exactly one of the two lists,
-                ' chosen by variantePrincipale = "SI". Its supply is added to the total.
+                ' chosen by variantePrincipale = "SI". Its supply is added to the total here unless
+                ' it is marked varianteAggiuntiva = "SI".
                 If riga_AT_Variante.Item("numAbilitazione") <> AT_Macroclasse.Rows(0).Item("numAbilitazione") Then
                     If riga_AT_Variante.Item("variantePrincipale") = "SI" Then
                         AT_VariantiSelezionate.ImportRow(AT_VariantiOrdinate1.Rows(num_riga))
                     Else
                         AT_VariantiNonSelezionate.ImportRow(AT_VariantiOrdinate1.Rows(num_riga))
                     End If
-                    importoTotaleVarianti = importoTotaleVarianti + AT_VariantiOrdinate1.Rows(num_riga).Item("W_Fornitura")
+                    If riga_AT_Variante.Item("varianteAggiuntiva") <> "SI" Then
+                        importoTotaleVarianti = importoTotaleVarianti + AT_VariantiOrdinate1.Rows(num_riga).Item("W_Fornitura")
+                    End If
                 End If
 
                 num_riga = num_riga + 1
@@ -396,9 +401,9 @@ Public Class ReportForm4
             num_riga = 0
             For Each riga_AT_VarianteAggiuntiva As DataRow In AT_VariantiOrdinate1.Rows
 
-                ' Rows added here were already counted by the loop above, so a variant marked
-                ' varianteAggiuntiva = "SI" adds its supply to importoTotaleVarianti a second
-                ' time.
+                ' Rows added here were left out of the total by the loop above, so a variant
+                ' marked varianteAggiuntiva = "SI" adds its supply to importoTotaleVarianti
+                ' once.
                 If riga_AT_VarianteAggiuntiva.Item("numAbilitazione") <> AT_Macroclasse.Rows(0).Item("numAbilitazione") AndAlso riga_AT_VarianteAggiuntiva.Item("varianteAggiuntiva") = "SI" Then
                     AT_VariantiAggiuntive.ImportRow(AT_VariantiOrdinate1.Rows(num_riga))
                     importoTotaleVarianti = importoTotaleVarianti + AT_VariantiOrdinate1.Rows(num_riga).Item("W_Fornitura")
