@@ -85,10 +85,9 @@ Public Class ReportForm6
                             dettaglio = CallByName(CallByName(dgvr, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413594343)), StringDecoder.Decode(-413578911), CallType.Get)
                             UnitaDiMisura = CallByName(CallByName(dgvr, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413574830)), StringDecoder.Decode(-413578911), CallType.Get)
                             Quantita += 1
-                            ' A Dim without an initializer inside a loop is not reset on each
-                            ' pass. On paths that do not assign Sc1, it keeps the previous
-                            ' matching row's value.
-                            Dim [Sc1] As Double
+                            ' Sc1 is initialized to 0 on each pass. On paths that do not
+                            ' assign Sc1, it stays 0, so the row is built as a plain row.
+                            Dim [Sc1] As Double = 0
                             'se non è vuoto
                             If CallByName(CallByName(dgvr, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413579106)), StringDecoder.Decode(-413578911), CallType.Get) <> String.Empty Then
                                 [Sc1] = CDbl(CallByName(CallByName(dgvr, StringDecoder.Decode(-413578883), CallType.Get, StringDecoder.Decode(-413579106)), StringDecoder.Decode(-413578911), CallType.Get))
@@ -165,9 +164,9 @@ Public Class ReportForm6
                                 dettaglio = CType(CallByName(dgvr, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413594343)), String)
                                 UnitaDiMisura = CallByName(dgvr, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413574830))
                                 Quantita += 1
-                                Dim [Sc1] As Double
+                                Dim [Sc1] As Double = 0
                                 ' Same price and percentage rules as the price-list section,
-                                ' including Sc1 keeping its previous value on unassigned paths.
+                                ' including Sc1 staying 0 on unassigned paths.
                                 If dgvr(StringDecoder.Decode(-413579106)) <> String.Empty Then
                                     [Sc1] = CDbl(dgvr(StringDecoder.Decode(-413579106)))
                                     Prezzo = CDbl(Split(dgvr(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413579079))(0))
