@@ -83,6 +83,7 @@ Public Class ReportViewerForm
                                 _percsconto1 = _rigaArt.Cells("sconto").Value
 
                             ElseIf IsNumeric(_rigaArt.Cells("prezzo").Value) = False Then
+                                _percsconto1 = 0
                                 If _rigaArt.Cells("prezzo").Value <> " %" Then
                                     _dblsconto = Trim(Replace(_rigaArt.Cells("prezzo").Value, "%", String.Empty))
                                 End If
@@ -318,8 +319,7 @@ Public Class ReportViewerForm
             Next
             Dim _dtariprezzato As New DataTable
             ' This is the same object as GridEditorForm.MainTable, not a copy, because DataTable
-            ' is a reference type. The Num column added below and the prezzo rewrite further down
-            ' change the shared table itself.
+            ' is a reference type. The Num column added below changes the shared table itself.
             _dtariprezzato = GridEditorForm.MainTable
             Dim count1 As Integer = 1
             For Each _nomecol As Object In _dtariprezzato.Columns
@@ -621,15 +621,16 @@ Public Class ReportViewerForm
                         _costoTotNov = _dtAgg.Rows(_dtAgg.Rows.Count - 1).Item("Importo")
                     End If
 
-                    If rig("prezzo").Contains(" %") Then
-                        ' This writes into MainTable itself, so later loads of this form see the
-                        ' fraction and not the "x %" text. ToString uses the current culture, so
+                    Dim _prezzoRiga As String = rig("prezzo")
+                    If _prezzoRiga.Contains(" %") Then
+                        ' This writes into a local copy, so MainTable keeps the "x %" text.
+                        ' ToString uses the current culture, so
                         ' "5 %" becomes "0,05" under an Italian culture. After this rewrite the "
                         ' %" checks further down are never true for this row.
-                        rig("prezzo") = (CDbl(rig("prezzo").Replace(" %", String.Empty)) / 100).ToString
+                        _prezzoRiga = (CDbl(_prezzoRiga.Replace(" %", String.Empty)) / 100).ToString
                     End If
 
-                    _totComputo = rig("prezzo") * rig("CodValUnit")
+                    _totComputo = _prezzoRiga * rig("CodValUnit")
 
                     Dim _importo As Double = _totComputo + _dblsomma - _dblsomma
                     Dim _prezzoagg As Double = 0
@@ -641,21 +642,21 @@ Public Class ReportViewerForm
                         _costoTotNovSuper = _totComputo
                         _prezzoagg = 0
                     ElseIf MainForm2.DetailTable.Rows.Count > 0 Then
-                        If rig.Item("prezzo").Contains(" %") Then
-                            _costoTotNovSuper = CDbl(Split(rig.Item("prezzo"), " %")(0)) * rig("CodValUnit") - CDbl(Split(rig.Item("prezzo"), " %")(0)) * rig("CodValUnit") * MainForm2.DetailTable.Rows(0).Item("RAM") / 100
-                        ElseIf rig("prezzo").EndsWith("%") Then
-                            _costoTotNovSuper = CDbl(Trim(Replace(rig("prezzo"), "%", String.Empty))) * rig("CodValUnit") - CDbl(Trim(Replace(rig("prezzo"), "%", String.Empty))) * rig("CodValUnit") * MainForm2.DetailTable.Rows(0).Item("RAM") / 100
+                        If _prezzoRiga.Contains(" %") Then
+                            _costoTotNovSuper = CDbl(Split(_prezzoRiga, " %")(0)) * rig("CodValUnit") - CDbl(Split(_prezzoRiga, " %")(0)) * rig("CodValUnit") * MainForm2.DetailTable.Rows(0).Item("RAM") / 100
+                        ElseIf _prezzoRiga.EndsWith("%") Then
+                            _costoTotNovSuper = CDbl(Trim(Replace(_prezzoRiga, "%", String.Empty))) * rig("CodValUnit") - CDbl(Trim(Replace(_prezzoRiga, "%", String.Empty))) * rig("CodValUnit") * MainForm2.DetailTable.Rows(0).Item("RAM") / 100
                         Else
-                            _costoTotNovSuper = rig("prezzo") * rig("CodValUnit") - rig("prezzo") * rig("CodValUnit") * MainForm2.DetailTable.Rows(0).Item("RAM") / 100
+                            _costoTotNovSuper = _prezzoRiga * rig("CodValUnit") - _prezzoRiga * rig("CodValUnit") * MainForm2.DetailTable.Rows(0).Item("RAM") / 100
                         End If
                         _prezzoagg = _totComputo - _costoTotNovSuper
                     Else
-                        If rig.Item("prezzo").Contains(" %") Then
-                            _costoTotNovSuper = CDbl(Split(rig.Item("prezzo"), " %")(0)) * rig("CodValUnit") / 100
-                        ElseIf rig("prezzo").EndsWith("%") Then
-                            _costoTotNovSuper = CDbl(Trim(Replace(rig("prezzo"), "%", String.Empty))) * rig("CodValUnit")
+                        If _prezzoRiga.Contains(" %") Then
+                            _costoTotNovSuper = CDbl(Split(_prezzoRiga, " %")(0)) * rig("CodValUnit") / 100
+                        ElseIf _prezzoRiga.EndsWith("%") Then
+                            _costoTotNovSuper = CDbl(Trim(Replace(_prezzoRiga, "%", String.Empty))) * rig("CodValUnit")
                         Else
-                            _costoTotNovSuper = rig("prezzo") * rig("CodValUnit")
+                            _costoTotNovSuper = _prezzoRiga * rig("CodValUnit")
                         End If
                         _prezzoagg = 0
                     End If
@@ -743,12 +744,12 @@ Public Class ReportViewerForm
             ' The report is rendered only after every data source and parameter has been set. A
             ' parameter name that is not in the report throws and ends in the Catch.
             Me.ReportViewer.RefreshReport()
-        Catch
+        Catch ex As Exception
 
-            ' Any failure abandons the whole report. The message and log entry carry only the form
-            ' name, not the exception.
+            ' Any failure abandons the whole report. The message shows a generic text, and the log
+            ' entry carries the form name and the exception.
             MessageBox.Show("Errore report di analisi storico")
-            Dim _message As String = "Errore report di analisi storico" + vbCrLf + Me.Name
+            Dim _message As String = "Errore report di analisi storico" + vbCrLf + Me.Name + vbCrLf + ex.ToString
             ActivationState.WriteLogEntry(_message)
             ErrorLogger._write2log(_message, True)
         End Try
