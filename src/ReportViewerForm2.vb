@@ -117,6 +117,7 @@ Public Class ReportViewerForm2
                                     If row.Cells("Prezzo unit.").Value <> "%" Then
                                         ' CDbl follows the current culture. Under Italian
                                         ' settings, "1.234,50 €" becomes 1234.5.
+                                        Percentuale = 0
                                         IncidenzaSuCapitolo = CDbl(Trim(Replace(row.Cells("Prezzo unit.").Value, "€", String.Empty)))
                                     End If
 
@@ -188,6 +189,7 @@ Public Class ReportViewerForm2
                                     If Not IsNumeric(rowSuper("Prezzo unit.")) Then
 
                                         If rowSuper("Prezzo unit.") <> "%" Then
+                                            Percentuale = 0
                                             IncidenzaSuCapitolo = CDbl(Trim(Replace(rowSuper("Prezzo unit."), "€", String.Empty)))
                                         End If
 
