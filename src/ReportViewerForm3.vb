@@ -153,7 +153,7 @@ Public Class ReportViewerForm3
             For Each row In GridEditorForm.ArchiveTable.Rows
                 ' The row values are Objects, so both the comparison and the addition are resolved
                 ' at run time.
-                If row(StringDecoder.Decode(-413581489)) < CInt(AppContext.Forms.QuoteForm.TxtNr.Text) Then
+                If AppContext.Forms.QuoteForm.TxtNr.Text <> String.Empty AndAlso row(StringDecoder.Decode(-413581489)) < CInt(AppContext.Forms.QuoteForm.TxtNr.Text) Then
                     importo_Unitari = importo_Unitari + row(StringDecoder.Decode(-413581683))
                 End If
             Next
