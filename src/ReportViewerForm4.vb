@@ -95,6 +95,7 @@ Public Class ReportViewerForm4
                                 prezzoArt = rowTree.SubItems("colPercentuale").Text
                                 valoreFase = Split(rowTree.SubItems("colPrezzo").Text, "%")(0)
                             ElseIf Not IsNumeric(rowTree.SubItems("colPrezzo").Text) Then
+                                prezzoArt = 0
                                 If rowTree.SubItems("colPrezzo").Text <> "%" Then
                                     valoreFase = Trim(Replace(rowTree.SubItems("colPrezzo").Text, "€", String.Empty))
                                 End If
@@ -210,6 +211,7 @@ Public Class ReportViewerForm4
                                     prezzoArt = row2("colPercentuale")
                                     valoreFase = Split(row2("colPrezzo"), "%")(0)
                                 ElseIf Not IsNumeric(row2("colPrezzo")) Then
+                                    prezzoArt = 0
                                     If row2("colPrezzo") <> "%" Then
                                         valoreFase = Trim(Replace(row2("colPrezzo"), "€", String.Empty))
                                     End If
@@ -397,7 +399,7 @@ Public Class ReportViewerForm4
             ReportViewer1.RefreshReport()
         Catch ex As Exception
             MessageBox.Show("Report Prezzi")
-            Dim strErr = "Report Prezzi" & vbCr + "." & vbCr & Name
+            Dim strErr = "Report Prezzi" & vbCr & ex.ToString() & vbCr & Name
             ActivationState.WriteLogEntry(strErr)
             ErrorLogger.Scrivi(strErr, True)
         End Try
