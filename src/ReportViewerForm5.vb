@@ -111,8 +111,9 @@ Public Class ReportViewerForm5
                             Else
                                 ' When PrezzoEP_Passivo is exactly " €", ImportoPerc keeps the
                                 ' value from the previous match. In this non-numeric branch
-                                ' PercSic is also left unchanged.
+                                ' PercSic is reset to 0, as the item is a price.
                                 If Not IsNumeric(ASRow.Cells("PrezzoEP_Passivo").Value) Then
+                                    PercSic = 0
                                     If ASRow.Cells("PrezzoEP_Passivo").Value <> " €" Then
                                         ImportoPerc = Trim(Replace(ASRow.Cells("PrezzoEP_Passivo").Value, " €", String.Empty))
                                     End If
@@ -200,7 +201,7 @@ Public Class ReportViewerForm5
                                     ImportoCat = 0
                                     For Each CatRow1 As DataRow In GridEditorForm.MainTable.Rows
                                         If CatRow1("CodEP") = newRow.Item("CodEP") And CatRow1("PC") < newRow.Item("PC") Then
-                                            ImportoCat = ImportoCat + CatRow1("NumeroFaseTariffa")
+                                            ImportoCat = ImportoCat + (CatRow1("NumeroFaseTariffa") * PercSic) / 100
                                         End If
                                     Next
                                     newRow.Item("ImportoPerc") = ImportoCat
@@ -383,9 +384,8 @@ Public Class ReportViewerForm5
             For Each row As Object In MainForm2.DetailTable.Rows
 
                 Dim ParamPrezziario1Desc As Microsoft.Reporting.WinForms.ReportParameter
-                ' DescDescrizione must convert to Double. Non-numeric text throws and ends in the
-                ' Catch.
-                ParamPrezziario1Desc = New Microsoft.Reporting.WinForms.ReportParameter("DescDescrizione", CStr(CDbl(row("DescDescrizione"))))
+                ' DescDescrizione is passed to the report as text.
+                ParamPrezziario1Desc = New Microsoft.Reporting.WinForms.ReportParameter("DescDescrizione", CStr(row("DescDescrizione")))
                 Me.ReportViewer.LocalReport.SetParameters(ParamPrezziario1Desc)
                 If AppContext.Forms.Report_Prezziario.txtTestoDescrizione.Text <> String.Empty Then
                     Dim ParamPrezziario2Desc As Microsoft.Reporting.WinForms.ReportParameter
