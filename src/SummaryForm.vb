@@ -84,7 +84,7 @@ Public Class SummaryForm
         '---
         GridEditorForm.ArchiveTable.Rows(cursor).Item("codice_articolo") = 1
         '---
-        GridEditorForm.ArchiveTable.Rows(cursor).Item("impo_variato") = CDbl(FeeBox.Text)
+        GridEditorForm.ArchiveTable.Rows(cursor).Item("impo_variato") = CDbl(If(FeeBox.Text = String.Empty, "0", FeeBox.Text))
         '---
         GridEditorForm.ArchiveTable.Rows(cursor).Item("perc_incid_manodopera") = 0
         '---
