@@ -76,7 +76,7 @@ Public NotInheritable Class SummaryReportForm
             For Each eccomp As Object In GridEditorForm.ArchiveTable.Rows
 
                 'aggiungo il lordo
-                If eccomp("codice") <= frmRigaAnalisi.txtRigaAnalisi.Text Then
+                If frmRigaAnalisi.txtRigaAnalisi.Text <> String.Empty AndAlso eccomp("codice") <= frmRigaAnalisi.txtRigaAnalisi.Text Then
                     ' Running total: only rows whose codice is at or below the current row number
                     ' add their lordo. With codici 1, 2, 3, lordo 100, 50, 30 and row 2, the total
                     ' is 150.
