@@ -236,7 +236,7 @@ Partial Class MainForm
         Me.InputTable.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 22.00957!))
         Me.InputTable.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 77.99043!))
         Me.InputTable.Controls.Add(Me.DeiLabel, 0, 9)
-        Me.InputTable.Controls.Add(Me.DefTextBox, 0, 9)
+        Me.InputTable.Controls.Add(Me.DefTextBox, 1, 9)
         Me.InputTable.Controls.Add(Me.DemCaption, 0, 8)
         Me.InputTable.Controls.Add(Me.DejCaption, 0, 6)
         Me.InputTable.Controls.Add(Me.AndBox, 1, 0)
