@@ -120,9 +120,7 @@ Partial Public NotInheritable Class AllocationForm
                 ' Each Insert shifts the rows below it, so the insert position is worked out again
                 ' on every pass rather than once before the loop.
                 For sourceIndex = foundIndex To foundIndex + childCount - 1
-                    ' CInt throws if txtQuantity holds no whole number. The Catch then ends the
-                    ' copy, and any rows already inserted stay in the grid.
-                    ignoredNumber = CInt(txtQuantity.Text)
+                    Integer.TryParse(txtQuantity.Text, ignoredNumber)
                     groupId = CInt(dgv.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413583929)).Value)
                     newId = CInt(ActivationState.GetMaxValueForKey(StringDecoder.Decode(-413575833), dgv))
                     code = CStr(AppContext.Instance.PriceList.dgvPriceList.Rows(sourceIndex).Cells(StringDecoder.Decode(-413575916)).Value)
@@ -243,7 +241,7 @@ Partial Public NotInheritable Class AllocationForm
                 Next
 
                 For changeIndex = foundIndex To foundIndex + childCount - 1
-                    ignoredNumber = CInt(txtQuantity.Text)
+                    Integer.TryParse(txtQuantity.Text, ignoredNumber)
                     groupId = CInt(dgv.Rows(CurrentRowIndex).Cells(StringDecoder.Decode(-413583929)).Value)
                     newId = CInt(ActivationState.GetMaxValueForKey(StringDecoder.Decode(-413575833), dgv))
                     ' CStr throws on DBNull, so the code, description and quantity columns of
