@@ -95,14 +95,14 @@ Partial Public NotInheritable Class AllocationForm
                                 GridEditorForm.MainTable.Rows(NewRow).Item("PR_I") = DataGridView1.Rows(c).Cells("PR_I").Value
                             End If
                             ' Empty C1 to C4 cells default to 1, stored through String variables.
-                            If DataGridView1.Rows(c).Cells("C1").Value.ToString = String.Empty Then
+                            If Convert.ToString(DataGridView1.Rows(c).Cells("C1").Value) = String.Empty Then
                                 DesRichiamo = 1
                             Else
                                 DesRichiamo = DataGridView1.Rows(c).Cells("C1").Value
                             End If
                             GridEditorForm.MainTable.Rows(NewRow).Item("C1") = DesRichiamo
 
-                            If DataGridView1.Rows(c).Cells("C2").Value.ToString = String.Empty Then
+                            If Convert.ToString(DataGridView1.Rows(c).Cells("C2").Value) = String.Empty Then
                                 SuppliRagg = 1
                             Else
                                 SuppliRagg = DataGridView1.Rows(c).Cells("C2").Value
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class AllocationForm
 
                             GridEditorForm.MainTable.Rows(NewRow).Item("C2") = SuppliRagg
 
-                            If DataGridView1.Rows(c).Cells("C3").Value.ToString = String.Empty Then
+                            If Convert.ToString(DataGridView1.Rows(c).Cells("C3").Value) = String.Empty Then
                                 TipoUsoRagg = 1
                             Else
                                 TipoUsoRagg = DataGridView1.Rows(c).Cells("C3").Value
@@ -118,7 +118,7 @@ Partial Public NotInheritable Class AllocationForm
 
                             GridEditorForm.MainTable.Rows(NewRow).Item("C3") = TipoUsoRagg
 
-                            If DataGridView1.Rows(c).Cells("C4").Value.ToString = String.Empty Then
+                            If Convert.ToString(DataGridView1.Rows(c).Cells("C4").Value) = String.Empty Then
                                 DesMod = 1
                             Else
                                 DesMod = DataGridView1.Rows(c).Cells("C4").Value
