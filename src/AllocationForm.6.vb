@@ -225,15 +225,15 @@ Partial Public Class AllocationForm
             End Try
 
             Dim RSAsm = xmlDocrsa.OuterXml.ToString
-            ' The key document's whole XML is handed to the RSA provider as its key.
-            RSAKey.FromXmlString(RSAsm)
-
             Try
+                ' The key document's whole XML is handed to the RSA provider as its key.
+                RSAKey.FromXmlString(RSAsm)
                 ' DecryptDocument replaces the encrypted elements inside xmlDoc itself, so the
                 ' code below reads the decrypted content.
                 DecryptXmlDocument(xmlDoc, RSAKey, StringDecoder.Decode(-413580095))
             Catch e As Exception
                 Console.WriteLine(e.Message)
+                Throw
             Finally
                 ' Clear resources associated with the RSA instance.
                 RSAKey.Clear()

@@ -70,9 +70,9 @@ Partial Public NotInheritable Class DataEntryForm
         Throw
       End Try
       Dim keyXml As String = keyDoc.OuterXml.ToString()
-      ' The key file holds the RSA key as XML. If it did not load, the key cannot be imported.
-      rsaKey.FromXmlString(keyXml)
+      ' The key file holds the RSA key as XML.
       Try
+        rsaKey.FromXmlString(keyXml)
         DecryptXml(xmlDoc, rsaKey, StringDecoder.Decode(-413580095))
       Catch ex As Exception
         Console.WriteLine(ex.Message)
