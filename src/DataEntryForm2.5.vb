@@ -41,9 +41,11 @@ Partial Public NotInheritable Class DataEntryForm2
             ' An empty seventh box becomes 0 here so that it gets formatted as currency at the
             ' end.
             If GetSeventhTextBox().Text = String.Empty Then GetSeventhTextBox().Text = 0
-            ' Item totals are built only when the second box is above zero. Otherwise the
-            ' sixteenth box shows whatever FifthAmount already held.
-            If CDbl(GetSecondTextBox().Text) > 0 Then
+            ' Item totals are built only when the second box is above zero; an empty or
+            ' non-numeric box counts as not positive. Otherwise the sixteenth box shows whatever
+            ' FifthAmount already held.
+            Dim quantity As Double
+            If Double.TryParse(GetSecondTextBox().Text, quantity) AndAlso quantity > 0 Then
                 Dim row, resultRow As Object
                 For Each row In ResultsTable.Rows
                     ' This first pass covers rows whose key compares below the label text. It is a
