@@ -33,8 +33,11 @@ Public Class PageEditorForm
             End If
 
             ' A missing file leaves the picture empty instead of raising.
+            ' A copy of the image is shown, so the file is not kept open.
             If File.Exists(MainForm2.RecordLocation) Then
-                ImagePictureBox.Image = Image.FromFile(MainForm2.RecordLocation)
+                Using img As Image = Image.FromFile(MainForm2.RecordLocation)
+                    ImagePictureBox.Image = New Bitmap(img)
+                End Using
             End If
 
         Catch ex As Exception
@@ -111,8 +114,11 @@ Public Class PageEditorForm
 
         If ImageFileDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Dim path As String = ImageFileDialog.FileName
-            ' Image.FromFile keeps the file open while the image is in use.
-            Me.ImagePictureBox.Image = System.Drawing.Image.FromFile(path)
+            Dim oldImage As Image = Me.ImagePictureBox.Image
+            Using img As Image = System.Drawing.Image.FromFile(path)
+                Me.ImagePictureBox.Image = New Bitmap(img)
+            End Using
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             MainForm2.RecordLocation = path
         End If
     End Sub
