@@ -121,11 +121,11 @@ Public NotInheritable Class ReportForm13
                 ReportViewer.LocalReport.SetParameters(NoteInternaparameter)
             End If
             If MainForm2.DetailTable.Rows.Count > 0 Then
-                If MainForm2.DetailTable.Rows(0)("Inizio") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0)("Inizio").ToString <> String.Empty Then
                     Dim Vocep1 As New Microsoft.Reporting.WinForms.ReportParameter("Inizio", MainForm2.DetailTable.Rows(0)("Inizio").ToString)
                     ReportViewer.LocalReport.SetParameters(Vocep1)
                 End If
-                If MainForm2.DetailTable.Rows(0)("Descrizione") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0)("Descrizione").ToString <> String.Empty Then
                     Dim Vocep2 As New Microsoft.Reporting.WinForms.ReportParameter("Descrizione", MainForm2.DetailTable.Rows(0)("Descrizione").ToString)
                     ReportViewer.LocalReport.SetParameters(Vocep2)
                 End If
