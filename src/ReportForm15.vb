@@ -131,11 +131,11 @@ Public NotInheritable Class ReportForm15
                 ReportViewer1.LocalReport.SetParameters(Programma)
             End If
             If MainForm2.DetailTable.Rows.Count > 0 Then
-                If MainForm2.DetailTable.Rows(0).Item("Note") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("Note").ToString <> String.Empty Then
                     Dim nota As New ReportParameter("Note", MainForm2.DetailTable.Rows(0).Item("Note").ToString)
                     ReportViewer1.LocalReport.SetParameters(nota)
                 End If
-                If MainForm2.DetailTable.Rows(0).Item("Progetto") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("Progetto").ToString <> String.Empty Then
                     Dim Pr As New ReportParameter("Progetto", MainForm2.DetailTable.Rows(0).Item("Progetto").ToString)
                     ReportViewer1.LocalReport.SetParameters(Pr)
                 End If
