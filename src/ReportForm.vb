@@ -232,13 +232,13 @@ Public NotInheritable Class ReportForm
             If MainForm2.DetailTable.Rows.Count > 0 Then
 
                 ' Only the first detail row is read.
-                If MainForm2.DetailTable.Rows(0)("ImportoSicurezza") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0)("ImportoSicurezza").ToString <> String.Empty Then
                     Dim repParams = New ReportParameter("ImportoSicurezza", MainForm2.DetailTable.Rows(0)("ImportoSicurezza").ToString)
                     ReportViewer1.LocalReport.SetParameters(repParams)
 
                 End If
 
-                If MainForm2.DetailTable.Rows(0)("ImportoCosti") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0)("ImportoCosti").ToString <> String.Empty Then
                     Dim repParams = New ReportParameter("ImportoCosti", MainForm2.DetailTable.Rows(0)("ImportoCosti").ToString)
                     ReportViewer1.LocalReport.SetParameters(repParams)
 
