@@ -165,13 +165,13 @@ Public NotInheritable Class DataReportForm
             ' The count check keeps Rows(0) from throwing when the detail table is empty.
             If MainForm2.DetailTable.Rows.Count > 0 Then
                 'controllo se l'unita di misura non è vuota
-                If MainForm2.DetailTable.Rows(0).Item("UnitaMisura") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("UnitaMisura").ToString <> String.Empty Then
                     Dim NRRiga As New ReportParameter("UnitaMisura", CStr(MainForm2.DetailTable.Rows(0).Item("UnitaMisura").ToString))
                     Me.ReportViewer1.LocalReport.SetParameters(NRRiga)
                 End If
 
                 'controllo se la descrizione lavoro non è vuota
-                If MainForm2.DetailTable.Rows(0).Item("DescrizioneLavoro") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("DescrizioneLavoro").ToString <> String.Empty Then
                     Dim NRRiga As New ReportParameter("DescrizioneLavoro", CStr(MainForm2.DetailTable.Rows(0).Item("DescrizioneLavoro").ToString))
                     Me.ReportViewer1.LocalReport.SetParameters(NRRiga)
                 End If
