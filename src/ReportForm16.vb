@@ -218,12 +218,12 @@ Public NotInheritable Class ReportForm16
             'Imposto il logo da visualizzare nell'intestazione
             If MainForm2.DetailTable.Rows.Count > 0 Then
 
-                If MainForm2.DetailTable.Rows(0).Item("LogoComune") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("LogoComune").ToString <> String.Empty Then
                     Dim ReportParameterLogoComune = New ReportParameter("LogoComune", MainForm2.DetailTable.Rows(0).Item("LogoComune").ToString)
                     Me.GetReportViewer.LocalReport.SetParameters(ReportParameterLogoComune)
                 End If
 
-                If MainForm2.DetailTable.Rows(0).Item("LogoRegione") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("LogoRegione").ToString <> String.Empty Then
                     Dim ReportParameterLogoRegione = New ReportParameter("LogoRegione", MainForm2.DetailTable.Rows(0).Item("LogoRegione").ToString)
                     Me.GetReportViewer.LocalReport.SetParameters(ReportParameterLogoRegione)
                 End If
