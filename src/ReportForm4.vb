@@ -487,11 +487,11 @@ Public Class ReportForm4
             ' Notes come only from the first row of DetailTable.
             If MainForm2.DetailTable.Rows.Count > 0 Then
 
-                If MainForm2.DetailTable.Rows(0).Item("note") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("note").ToString <> String.Empty Then
                     param = New ReportParameter("note", MainForm2.DetailTable.Rows(0).Item("note").ToString)
                     ReportViewer.LocalReport.SetParameters(param)
                 End If
-                If MainForm2.DetailTable.Rows(0).Item("nota") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("nota").ToString <> String.Empty Then
                     param = New ReportParameter("nota", MainForm2.DetailTable.Rows(0).Item("nota").ToString)
                     ReportViewer.LocalReport.SetParameters(param)
                 End If
