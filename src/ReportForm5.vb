@@ -158,12 +158,12 @@ Public Class ReportForm5
 
             ' Only the first detail row is read; with no rows the body texts stay unset.
             If MainForm2.DetailTable.Rows.Count > 0 Then
-                If MainForm2.DetailTable.Rows(0).Item("Corpo1") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("Corpo1").ToString <> String.Empty Then
                     Dim Param9 As New ReportParameter("Corpo1", MainForm2.DetailTable.Rows(0).Item("Corpo1").ToString)
                     Me.ReportViewer1.LocalReport.SetParameters(Param9)
                 End If
 
-                If MainForm2.DetailTable.Rows(0).Item("Corpo24") <> String.Empty Then
+                If MainForm2.DetailTable.Rows(0).Item("Corpo24").ToString <> String.Empty Then
                     Dim ParamC1 As New ReportParameter("Corpo24", MainForm2.DetailTable.Rows(0).Item("Corpo24").ToString)
                     Me.ReportViewer1.LocalReport.SetParameters(ParamC1)
                 End If
