@@ -308,6 +308,8 @@ Public NotInheritable Class ReportForm3
 
                                     ElseIf Not IsNumeric(drModifica(StringDecoder.Decode(-413584025))) Then
 
+                                        dbCoeff_totpz = 0
+
                                         If drModifica(StringDecoder.Decode(-413584025)) <> StringDecoder.Decode(-413579079) Then
 
                                             dbCoeff_totma = Trim(Replace(drModifica(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413571897), String.Empty))
@@ -365,7 +367,7 @@ Public NotInheritable Class ReportForm3
                                             ' matches on code and earlier progressive only, not on
                                             ' item.
                                             If drDestinazione(StringDecoder.Decode(-413583877)) = strExtCodiceVoce And
-                                                drDestinazione(StringDecoder.Decode(-413593639)) < dtAnteprimaVoce(StringDecoder.Decode(-413593639)) Then
+                                                CInt(drDestinazione(StringDecoder.Decode(-413593639))) < CInt(dtAnteprimaVoce(StringDecoder.Decode(-413593639))) Then
 
                                                 If dbCoeff_totpz <> 0 Then
 
@@ -851,17 +853,17 @@ Public NotInheritable Class ReportForm3
                     If CallByName(CallByName(drVoce, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413579128), CallType.Get, StringDecoder.Decode(-413579079)) Then
 
                         dTotal1 = CDbl(Split(CallByName(drVoce, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413579079))(0)) * drVoce(StringDecoder.Decode(-413584056)) -
-                            CDbl(Split(CallByName(drVoce, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413579079))(0)) * drVoce(StringDecoder.Decode(-413584056)) * MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413577500)) / 100
+                            CDbl(Split(CallByName(drVoce, StringDecoder.Decode(-413571923), CallType.Get, StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413579079))(0)) * drVoce(StringDecoder.Decode(-413584056)) * ValorePercentuale(MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413577500))) / 100
 
                     ElseIf CallByName(drVoce(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413571882), CallType.Get, StringDecoder.Decode(-413571897)) Then
 
                         dTotal1 = CDbl(Trim(Replace(drVoce(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413571897), String.Empty))) * drVoce(StringDecoder.Decode(-413584056)) -
-                            CDbl(Trim(Replace(drVoce(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413571897), String.Empty))) * drVoce(StringDecoder.Decode(-413584056)) * MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413577500)) / 100
+                            CDbl(Trim(Replace(drVoce(StringDecoder.Decode(-413584025)), StringDecoder.Decode(-413571897), String.Empty))) * drVoce(StringDecoder.Decode(-413584056)) * ValorePercentuale(MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413577500))) / 100
 
                     Else
 
                         dTotal1 = drVoce(StringDecoder.Decode(-413584025)) * drVoce(StringDecoder.Decode(-413584056)) -
-                            drVoce(StringDecoder.Decode(-413584025)) * drVoce(StringDecoder.Decode(-413584056)) * MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413577500)) / 100
+                            drVoce(StringDecoder.Decode(-413584025)) * drVoce(StringDecoder.Decode(-413584056)) * ValorePercentuale(MainForm2.DetailTable.Rows(0)(StringDecoder.Decode(-413577500))) / 100
 
                     End If
 
