@@ -77,7 +77,7 @@ Public Class ReportViewerForm
                             ' The price source is chosen in this order. A non-empty sconto gives
                             ' the percentage. Otherwise a non-numeric prezzo other than " %" loses
                             ' its "%" and becomes the value ("5 %" gives 5). Otherwise a numeric
-                            ' prezzo is the price and the percentage is reset to 0.
+                            ' prezzo is the price. Both reset the percentage to 0.
                             If _rigaArt.Cells("sconto").Value <> String.Empty Then
 
                                 _percsconto1 = _rigaArt.Cells("sconto").Value
@@ -203,6 +203,7 @@ Public Class ReportViewerForm
                                     _dblsconto = Split(_rigaArt.Item("prezzo"), " %")(0)
 
                                 ElseIf IsNumeric(_rigaArt.Item("prezzo")) = False Then
+                                    _percsconto1 = 0
                                     If _rigaArt.Item("prezzo") <> " %" Then
                                         _dblsconto = Trim(Replace(_rigaArt.Item("prezzo"), "%", String.Empty))
                                     End If
@@ -323,7 +324,7 @@ Public Class ReportViewerForm
             _dtariprezzato = GridEditorForm.MainTable
             Dim count1 As Integer = 1
             For Each _nomecol As Object In _dtariprezzato.Columns
-                If _nomecol.ColumnName <> "Num" Then
+                If _nomecol.ColumnName = "Num" Then
                     count1 = 0
                     Exit For
                 End If
@@ -670,7 +671,7 @@ Public Class ReportViewerForm
                     If MainForm2.DetailTable.Rows.Count > 0 Then
                         ' This uses the first detail row, while the report parameters above come
                         ' from the last one.
-                        _sconto = _differenzanovita * (MainForm2.DetailTable.Rows(0).Item("CAPP") + MainForm2.DetailTable.Rows(0).Item("PUB") + MainForm2.DetailTable.Rows(0).Item("VTU")) / 100
+                        _sconto = _differenzanovita * (If(MainForm2.DetailTable.Rows(0).Item("CAPP").ToString = String.Empty, 0, CDbl(MainForm2.DetailTable.Rows(0).Item("CAPP"))) + If(MainForm2.DetailTable.Rows(0).Item("PUB").ToString = String.Empty, 0, CDbl(MainForm2.DetailTable.Rows(0).Item("PUB"))) + If(MainForm2.DetailTable.Rows(0).Item("VTU").ToString = String.Empty, 0, CDbl(MainForm2.DetailTable.Rows(0).Item("VTU")))) / 100
                     Else
                         _sconto = 0
                     End If
