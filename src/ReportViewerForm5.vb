@@ -253,6 +253,7 @@ Public Class ReportViewerForm5
                                     ImportoPerc = Split(ASRow("PrezzoEP_Passivo"), " €")(0)
                                 Else
                                     If Not IsNumeric(ASRow("PrezzoEP_Passivo")) Then
+                                        PercSic = 0
                                         If ASRow("PrezzoEP_Passivo") <> " €" Then
                                             ImportoPerc = Trim(Replace(ASRow("PrezzoEP_Passivo"), " €", String.Empty))
                                         End If
