@@ -90,6 +90,34 @@ Public Class CalculatorTests
         End Try
     End Sub
 
+    ' The increase works on the price share (price * 100 / (100 - x)), so +100 or more has no
+    ' price; the box refuses it and Apply then asks for the parameters, leaving the list as it was.
+    <Fact>
+    Public Sub OfferRefusesAnIncreaseOfAHundredOrMoreAndLeavesThePricesAlone()
+        Dim listino As ListinoCaricato = AppContext.Forms.ListinoCaricato
+        listino.ListaSoggetto.Rows.Clear()
+        listino.RigheSalvate.Clear()
+        listino.ListaSoggetto.Rows.Add({"S", "8", "80" & PriceCalculatorForm.fCf, "80"})
+        ActivationState.CodArt = 1
+        Dim f As PriceCalculatorForm = AppContext.Forms.PriceCalculatorForm
+        Try
+            f.Show()
+            Using boxes As New MessageBoxes()
+                f.AdjustmentBox.Text = "+100"
+                f.ValidateChildren()
+                f.ApplyButton.PerformClick()
+                Assert.Equal("80", listino.ListaSoggetto.Rows(0).Cells("PrzO").Value)
+                Assert.Equal("80" & PriceCalculatorForm.fCf, Prz(listino, 0))
+                Assert.Empty(listino.RigheSalvate)
+                Assert.Equal(String.Empty, f.AdjustmentBox.Text)
+                Assert.Equal({"L'aumento deve essere inferiore a 100.", "Compilare i parametri per la creazione/modifica dell'offerta.Nessun_valore"}, boxes.Texts.ToArray())
+            End Using
+        Finally
+            f.Dispose()
+            ActivationState.CodArt = 0
+        End Try
+    End Sub
+
     ' ---- SAL settings (PriceCalculatorForm2, opened as SettingsForm by GridEditorForm.14) ----
 
     ' Opens the dialog as the grid editor names it, on an empty SAL (DetailTable without rows).

@@ -182,6 +182,31 @@ Public Class CompanyAndConfigTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AnalysisEntryWithoutAVariationAmountSavesTheRowWithAmountZero()
+        Dim archive As DataTable = GridEditorForm.ArchiveTable
+        GridEditorForm.ArchiveTable = New DataTable()
+        For Each name As String In {"numero_voce", "data_creazione", "id_tipo_riga", "codice_articolo", "impo_variato", "perc_incid_manodopera", "perc_incid_attrezzatura", "costo_messa_in_opera", "costo_messa_in_opera_soa", "somma_incid_perc_pondera", "id_variazione", "perc_incid_spese_gen", "perne_spese_gene", "perc_utile_impresa", "colonna_extra_1", "colonna_extra_2", "colonna_extra_3"}
+            GridEditorForm.ArchiveTable.Columns.Add(name)
+        Next
+        ' The variation has no amount, so the fee box stays empty.
+        AppContext.Forms.Form_Varia_Como.TextNumer.Text = ""
+        Dim f As SummaryForm = AppContext.Forms.SummaryForm
+        Try
+            f.Show()
+            Assert.Equal("", f.FeeBox.Text)
+            f.ViewButton.PerformClick()
+            Dim row As DataRow = Assert.Single(GridEditorForm.ArchiveTable.Rows.Cast(Of DataRow))
+            Assert.Equal(0.0, CDbl(row("impo_variato")))
+            Assert.Equal("0", row("colonna_extra_3"))
+        Finally
+            f.Close()
+            AppContext.Forms.DetailForm.Close()
+            AppContext.Forms.Form_Varia_Como.Close()
+            GridEditorForm.ArchiveTable = archive
+        End Try
+    End Sub
+
     ' The items table as the start builds it.
     Private Shared Sub BuildOptionTable(file As String)
         MainForm2.OptionTable = New DataTable()

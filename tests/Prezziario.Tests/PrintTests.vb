@@ -390,4 +390,61 @@ Public Class PrintTests
         grid.Columns.Clear()
     End Sub
 
+    ' ReportForm10 (the price list print) puts each LINEA row under its VOCE, and the lines of a
+    ' VOCE with a unit of measure add quantity × price to the total.
+    <Fact>
+    Public Sub PriceListPrintAddsTheLinesAndTotalsThem()
+        Dim grid As DataGridView = AppContext.Forms.PriceListForm.GetItemsGrid()
+        grid.Columns.Clear()
+        grid.AllowUserToAddRows = False
+        For Each name As String In {"CYNAME_TIPO", "CYNAME_NUM_VOCE", "CYNAME_CODICE", "CYNAME_UNITAMISURA", "CYNAME_QUANTITA", "CYNAME_PREZZO", "CYNAME_NUMERO", "CYNAME_IMMAGINE", "CYNAME_TESTO", "CYNAME_DESCRIZIONE", "CYNAME_PROGRESSIVO", "COLUMN_PRICE", "Quantita_LIST"}
+            grid.Columns.Add(name, name)
+        Next
+        grid.Rows.Add("VOCE", "1", "A1", "m2", "3", "10", "", "", "", "", "", "", "")
+        grid.Rows.Add("LINEA", "", "", "", "2", "", "2", "", "", "", "", "", "2")
+        Try
+            Dim report As ReportForm10 = AppContext.Forms.ReportForm10
+            Using boxes As New MessageBoxes()
+                report.Show()
+                Assert.Empty(boxes.Texts)
+            End Using
+            Dim rows As DataRow() = Table(Assert.Single(report.ReportViewer1.LocalReport.DataSources)).Rows.Cast(Of DataRow)().ToArray()
+            Assert.Equal(2, rows.Length)
+            Assert.Equal(New Object() {"LINEA", "1", "A1", "m2"}, rows(1).ItemArray.Take(4).ToArray())
+            Assert.Equal("20", Shown(report.ReportViewer1)("Parameter CreaImage"))
+        Finally
+            grid.Columns.Clear()
+        End Try
+    End Sub
+
+    ' ReportForm13 (the element list) prints each article row once, then its code and
+    ' description, then an attachment row whose file goes as a file URI.
+    <Fact>
+    Public Sub ElementListPrintsTheArticlesWithTheirAttachments()
+        Dim grid As DataGridView = MainForm2.dgvArticoli
+        grid.Columns.Clear()
+        grid.AllowUserToAddRows = False
+        For Each name As String In {"Tipo", "Documento", "percorso", "Codice", "Des", "Pre"}
+            grid.Columns.Add(name, name)
+        Next
+        Dim attachment As String = Path.Combine(Path.GetTempPath(), "prezziario_allegato.jpg")
+        IO.File.WriteAllText(attachment, String.Empty)
+        grid.Rows.Add("0", "Doc1", "", "A1", "Vite", "5")
+        grid.Rows.Add("1", "", attachment, "", "", "")
+        Try
+            Dim report As ReportForm13 = AppContext.Forms.ReportForm13
+            Using boxes As New MessageBoxes()
+                report.Show()
+                Assert.Empty(boxes.Texts)
+            End Using
+            Dim rows As DataRow() = Table(Assert.Single(report.ReportViewer.LocalReport.DataSources)).Rows.Cast(Of DataRow)().ToArray()
+            Assert.Equal(3, rows.Length)
+            Assert.Equal("Doc1", rows(2)("Documento"))
+            Assert.Equal(New Uri(attachment).AbsoluteUri, rows(2)("Totale_"))
+        Finally
+            grid.Columns.Clear()
+            IO.File.Delete(attachment)
+        End Try
+    End Sub
+
 End Class

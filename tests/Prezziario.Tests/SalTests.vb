@@ -314,6 +314,18 @@ Public Class SalTests
     End Sub
 
     <Fact>
+    Public Sub DialogRateLineWithANonNumericAmountSaysSo()
+        Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
+        dialog.GetFifthTextBox().Text = "abc"
+        dialog.GetEighthTextBox().Text = "5"
+        Using boxes As New MessageBoxes()
+            Raise(dialog, "CalculateFirstRow")
+            Assert.Equal(D(-413565453), boxes.Texts.Single())
+        End Using
+        Assert.Equal("abc", dialog.GetFifthTextBox().Text)
+    End Sub
+
+    <Fact>
     Public Sub DialogDifferenceIsTheNetLessThePreviousAmount()
         Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
         dialog.GetSixthTextBox().Text = "100"
@@ -346,6 +358,17 @@ Public Class SalTests
         Assert.Equal(#4/2/2024#, row(D(-413581445)))
         Assert.Equal(200.0, row(D(-413576904)))
         Assert.Equal(5.0, row(D(-413565749)))
+    End Sub
+
+    <Fact>
+    Public Sub DialogSaveOverTwoTrailingRowsOfTheSameCodeReplacesTheLastOne()
+        GridEditorForm.ArchiveTable.Rows.Add(2)
+        GridEditorForm.ArchiveTable.Rows.Add(2)
+        Dim dialog As DataEntryForm2 = FillStatement(2)
+        ' The last row gives way to the new one; the save then stops at the sort, as above.
+        Assert.Throws(Of IndexOutOfRangeException)(Sub() dialog.SaveEntryRow())
+        Assert.Equal(2, GridEditorForm.ArchiveTable.Rows.Count)
+        Assert.Equal(200.0, GridEditorForm.ArchiveTable.Rows(1)(D(-413576904)))
     End Sub
 
     <Fact>
