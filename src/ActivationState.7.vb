@@ -707,9 +707,9 @@ Partial Module ActivationState
             If voci.Count = 0 Then
                 Dim novoci As String
                 Dim xdvoci As New XmlDocument
-                ' The template file is stored encrypted. mx turns it into XML text using
+                ' The template file is stored encrypted. Decrypt turns it into XML text using
                 ' ProfileValue before it is parsed.
-                novoci = Constants.XmlCipher.mx(IO.File.ReadAllText(templatePath), MainForm2.ProfileValue)
+                novoci = Constants.XmlCipher.Decrypt(IO.File.ReadAllText(templatePath), MainForm2.ProfileValue)
                 xdvoci.XmlResolver = Nothing
                 xdvoci.LoadXml(novoci)
 

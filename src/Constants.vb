@@ -34,10 +34,6 @@ Friend NotInheritable Class Constants
             End Using
         End Function
 
-        Public Shared Function mx(ByVal text As String, ByVal key As String) As String
-            Return Decrypt(text, key)
-        End Function
-
         Public Shared Function TestoCripta(ByVal text As String, ByVal key As String) As String
             Return Decrypt(text, key)
         End Function

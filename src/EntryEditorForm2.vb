@@ -379,7 +379,7 @@ Partial Public Class EntryEditorForm2
 
             Try
                 Dim txt As String = IO.File.ReadAllText(strRif)
-                Dim txtDec As String = Constants.XmlCipher.mx(txt, strKey)
+                Dim txtDec As String = Constants.XmlCipher.Decrypt(txt, strKey)
 
                 XmlComuni.LoadXml(txtDec)
 
@@ -394,7 +394,7 @@ Partial Public Class EntryEditorForm2
                     strRif = IO.Path.Combine(rtlFolder, nameFile)    'Ricavo il percorso interno da dov'è stato installato il programma
 
                     Dim txt As String = IO.File.ReadAllText(strRif)
-                    Dim txtDec As String = Constants.XmlCipher.mx(txt, strKey)
+                    Dim txtDec As String = Constants.XmlCipher.Decrypt(txt, strKey)
 
 
                     XmlComuni.LoadXml(txtDec)
