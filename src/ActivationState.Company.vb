@@ -13,13 +13,13 @@ Partial Module ActivationState
         "VT", "VV"}
 
     ''' <summary>Whether the text is an Italian province code, in either case (e.g. "mi", "RM").</summary>
-    Public Function dag(ByVal value As String) As Boolean
+    Public Function IsProvinceCode(ByVal value As String) As Boolean
         If value Is Nothing Then Return False
         Return Array.IndexOf(ProvinceCodes, value.Trim().ToUpperInvariant()) >= 0
     End Function
 
     ''' <summary>Whether the text is an Italian postcode (CAP): exactly five digits.</summary>
-    Public Function dad(ByVal value As String) As Boolean
+    Public Function IsPostcode(ByVal value As String) As Boolean
         If value Is Nothing Then Return False
         Return System.Text.RegularExpressions.Regex.IsMatch(value.Trim(), "^[0-9]{5}$")
     End Function

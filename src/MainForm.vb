@@ -239,15 +239,15 @@ Public NotInheritable Class MainForm
             Dim Provincia As Boolean = False
             Dim CAP As Boolean = False
 
-            ' The province passes if either dag or dad accepts it. riga keeps the text as typed,
-            ' while OnBox is uppercased on screen.
-            Provincia = ActivationState.dag(riga("ITIndirizzo")) Or ActivationState.dad(riga("ITIndirizzo"))
+            ' The province passes if either IsProvinceCode or IsPostcode accepts it. riga keeps the
+            ' text as typed, while OnBox is uppercased on screen.
+            Provincia = ActivationState.IsProvinceCode(riga("ITIndirizzo")) Or ActivationState.IsPostcode(riga("ITIndirizzo"))
             If Provincia = True Then
                 ' Mette automaticamente in maiuscolo
                 OnBox.Text = OnBox.Text.ToUpper
             End If
 
-            CAP = ActivationState.dad(riga("ITCap"))
+            CAP = ActivationState.IsPostcode(riga("ITCap"))
 
             ' An empty province is let through here and handled by the CAP rule below; a non-empty
             ' one must pass the check.

@@ -5,17 +5,17 @@ Public Class CompanyDataTests
 
     <Fact>
     Public Sub ProvinceMustBeAnItalianCodeInEitherCase()
-        Assert.True(ActivationState.dag("mi"))
-        Assert.True(ActivationState.dag("RM"))
-        Assert.False(ActivationState.dag("XX"))
-        Assert.False(ActivationState.dag(Nothing))
+        Assert.True(ActivationState.IsProvinceCode("mi"))
+        Assert.True(ActivationState.IsProvinceCode("RM"))
+        Assert.False(ActivationState.IsProvinceCode("XX"))
+        Assert.False(ActivationState.IsProvinceCode(Nothing))
     End Sub
 
     <Fact>
     Public Sub PostcodeMustBeFiveDigits()
-        Assert.True(ActivationState.dad("20100"))
-        Assert.False(ActivationState.dad("2010"))
-        Assert.False(ActivationState.dad("2010A"))
+        Assert.True(ActivationState.IsPostcode("20100"))
+        Assert.False(ActivationState.IsPostcode("2010"))
+        Assert.False(ActivationState.IsPostcode("2010A"))
     End Sub
 
 End Class
