@@ -1,5 +1,5 @@
 ' The shapes of AppContext that the print panel, its options dialog and the report screens use:
-' cyb().czx() (the print panel) and the views of the dialog's "Cambia ..." paths,
+' Registry().MainMenuForm() (the print panel) and the views of the dialog's "Cambia ..." paths,
 ' GetForms().GetEntryEditForm()/GetOptionsForm(), and GetIstance. Each returns a My.Forms default
 ' instance. The classes are Partial, so other areas add their own members
 ' (GetForms().GetPriceListForm(), GetIstance.FrmComputo, ...) in their own piece.
@@ -46,10 +46,10 @@ Partial Friend Module AppContext
     Partial Friend NotInheritable Class AppRegistry
 
         ''' <summary>
-        ''' The print panel: EntryEditForm's Next shows czx()._childForm, the view the panel's last
-        ''' button chose; MainMenuForm is the only class with _childForm.
+        ''' The print panel: EntryEditForm's Next shows MainMenuForm()._childForm, the view the
+        ''' panel's last button chose; MainMenuForm is the only class with _childForm.
         ''' </summary>
-        Public Function czx() As MainMenuForm
+        Public Function MainMenuForm() As MainMenuForm
             Return My.Forms.MainMenuForm
         End Function
 

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The company details from which MainForm pre-fills its first boxes: reached as
-''' AppContext.cyb().cym(), MainForm shows it hidden and copies these five boxes when there is no
-''' company file.
+''' AppContext.Registry().CompanyProfileForm(), MainForm shows it hidden and copies these five
+''' boxes when there is no company file.
 ''' </summary>
 Public Class CompanyProfileForm
     Inherits Form

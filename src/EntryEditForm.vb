@@ -60,7 +60,7 @@ Partial Public NotInheritable Class EntryEditForm
             If Me.CategoryComboBox.Text = String.Empty Then
                 MsgBox("Devi Selezionare il Listino Padre!", MsgBoxStyle.OkOnly, "Errore")
             Else
-                AppContext.cyb().czx()._childForm.Show()
+                AppContext.Registry().MainMenuForm()._childForm.Show()
                 Me.Cursor = Cursors.WaitCursor
                 ' The form is hidden, not closed, so this instance and its shared values stay
                 ' alive for the next step.
@@ -75,53 +75,53 @@ Partial Public NotInheritable Class EntryEditForm
                 ' The view names are compared literally, including the trailing space. If no name
                 ' matches, nothing opens and this form stays visible.
                 If MainMenuForm._currentView = "Cambia Unita' " Then
-                    AppContext.cyb().czx()._childForm = AppContext.cyb().czu()
-                    AppContext.cyb().czx()._childForm.Show()
+                    AppContext.Registry().MainMenuForm()._childForm = AppContext.Registry().czu()
+                    AppContext.Registry().MainMenuForm()._childForm.Show()
                     Me.Cursor = Cursors.WaitCursor
                     Me.Visible = False
                 ElseIf MainMenuForm._currentView = "Cambia Nome Articolo" Then
 
-                    AppContext.cyb().czx()._childForm = AppContext.cyb().czs()
-                    AppContext.cyb().czx()._childForm.Show()
+                    AppContext.Registry().MainMenuForm()._childForm = AppContext.Registry().czs()
+                    AppContext.Registry().MainMenuForm()._childForm.Show()
                     Me.Cursor = Cursors.WaitCursor
                     Me.Visible = False
                 ElseIf MainMenuForm._currentView = "Cambia Codice Articolo" Then
 
-                    AppContext.cyb().czx()._childForm = AppContext.cyb().czn()
-                    AppContext.cyb().czx()._childForm.Show()
+                    AppContext.Registry().MainMenuForm()._childForm = AppContext.Registry().czn()
+                    AppContext.Registry().MainMenuForm()._childForm.Show()
                     Me.Cursor = Cursors.WaitCursor
                     Me.Visible = False
                 ElseIf MainMenuForm._currentView = "Cambia Cateogria" Then
 
-                    AppContext.cyb().czx()._childForm = AppContext.cyb().czq()
-                    AppContext.cyb().czx()._childForm.Show()
+                    AppContext.Registry().MainMenuForm()._childForm = AppContext.Registry().czq()
+                    AppContext.Registry().MainMenuForm()._childForm.Show()
                     Me.Cursor = Cursors.WaitCursor
                     Me.Visible = False
                 ElseIf MainMenuForm._currentView = "Cambia i Prezzi allo 0" Then
 
-                    AppContext.cyb().czx()._childForm = AppContext.cyb().czv()
-                    AppContext.cyb().czx()._childForm.Show()
+                    AppContext.Registry().MainMenuForm()._childForm = AppContext.Registry().czv()
+                    AppContext.Registry().MainMenuForm()._childForm.Show()
                     Me.Cursor = Cursors.WaitCursor
                     Me.Visible = False
                 End If
 
             ElseIf ChildComboBox.Text <> String.Empty And Me.ParentComboBox.Text <> String.Empty Then
                 If MainMenuForm._currentView = "Cambia Unita' " Then
-                    AppContext.cyb().czx()._childForm = AppContext.cyb().czt()
-                    AppContext.cyb().czx()._childForm.Show()
+                    AppContext.Registry().MainMenuForm()._childForm = AppContext.Registry().czt()
+                    AppContext.Registry().MainMenuForm()._childForm.Show()
                     Me.Cursor = Cursors.WaitCursor
                     Me.Visible = False
 
                 ElseIf MainMenuForm._currentView = "Cambia Nome Articolo" Then
-                    AppContext.cyb().czx()._childForm = AppContext.cyb().czr()
-                    AppContext.cyb().czx()._childForm.Show()
+                    AppContext.Registry().MainMenuForm()._childForm = AppContext.Registry().czr()
+                    AppContext.Registry().MainMenuForm()._childForm.Show()
                     Me.Cursor = Cursors.WaitCursor
                     Me.Visible = False
                 End If
             End If
 
         Else
-            AppContext.cyb().czx()._childForm.Show()
+            AppContext.Registry().MainMenuForm()._childForm.Show()
             Me.Cursor = Cursors.WaitCursor
             Me.Visible = False
 

@@ -51,7 +51,7 @@ Public NotInheritable Class MainForm
             ' are swallowed, so _PrimoAccesso is True only when a file loaded, and False sends the
             ' form to prefill from the other screen.
             Try
-                xmlDoc.Load(AppContext.cyb().cyq().atm)
+                xmlDoc.Load(AppContext.Registry().Settings().CompanyFilePath)
                 _PrimoAccesso = True
             Catch
                 Try
@@ -125,37 +125,37 @@ Public NotInheritable Class MainForm
             Else
                 ' Show raises the other form's Load before its fields are read; it is hidden at
                 ' once so it does not appear.
-                AppContext.cyb().cym().Show()
-                AppContext.cyb().cym().Visible = False
+                AppContext.Registry().CompanyProfileForm().Show()
+                AppContext.Registry().CompanyProfileForm().Visible = False
 
                 ' Only these five boxes are prefilled from the other screen; the rest keep the
                 ' designer's empty text.
-                If AppContext.cyb().cym().SCaziendaRagSoc.Text <> String.Empty Then
-                    IsBox.Text = AppContext.cyb().cym().SCaziendaRagSoc.Text
+                If AppContext.Registry().CompanyProfileForm().SCaziendaRagSoc.Text <> String.Empty Then
+                    IsBox.Text = AppContext.Registry().CompanyProfileForm().SCaziendaRagSoc.Text
                 Else
                     IsBox.Text = String.Empty
                 End If
 
-                If AppContext.cyb().cym().SCIndirizzo.Text <> String.Empty Then
-                    OnBox.Text = AppContext.cyb().cym().SCIndirizzo.Text
+                If AppContext.Registry().CompanyProfileForm().SCIndirizzo.Text <> String.Empty Then
+                    OnBox.Text = AppContext.Registry().CompanyProfileForm().SCIndirizzo.Text
                 Else
                     OnBox.Text = String.Empty
                 End If
 
-                If AppContext.cyb().cym().SCTelefono.Text <> String.Empty Then
-                    OrBox.Text = AppContext.cyb().cym().SCTelefono.Text
+                If AppContext.Registry().CompanyProfileForm().SCTelefono.Text <> String.Empty Then
+                    OrBox.Text = AppContext.Registry().CompanyProfileForm().SCTelefono.Text
                 Else
                     OrBox.Text = String.Empty
                 End If
 
-                If AppContext.cyb().cym().ScCap.Text <> String.Empty Then
-                    AndBox.Text = AppContext.cyb().cym().ScCap.Text
+                If AppContext.Registry().CompanyProfileForm().ScCap.Text <> String.Empty Then
+                    AndBox.Text = AppContext.Registry().CompanyProfileForm().ScCap.Text
                 Else
                     AndBox.Text = String.Empty
                 End If
 
-                If AppContext.cyb().cym().ScBanca1.Text <> String.Empty Then
-                    DecBox.Text = AppContext.cyb().cym().ScBanca1.Text
+                If AppContext.Registry().CompanyProfileForm().ScBanca1.Text <> String.Empty Then
+                    DecBox.Text = AppContext.Registry().CompanyProfileForm().ScBanca1.Text
                 Else
                     DecBox.Text = String.Empty
                 End If
@@ -298,7 +298,7 @@ Public NotInheritable Class MainForm
             Else
                 ' This overwrites the file at the same path the load tries first.
                 ' WriteStartDocument(True) marks it standalone.
-                Dim writer As XmlTextWriter = New XmlTextWriter(AppContext.cyb().cyq().atm, System.Text.Encoding.UTF8)
+                Dim writer As XmlTextWriter = New XmlTextWriter(AppContext.Registry().Settings().CompanyFilePath, System.Text.Encoding.UTF8)
                 writer.WriteStartDocument(True)
                 writer.Formatting = Formatting.Indented
                 writer.Indentation = 2

@@ -34,8 +34,8 @@ Namespace My
             ''' The options dialog of the print panel (MainMenuForm ×228, MainForm2.7:371,
             ''' ReportForm6 GetOptionsForm). EntryEditForm plays that role: its Load reads the
             ''' panel's shared fields (_currentTitle, _spareTextC-F), its Next shows
-            ''' cyb().czx()._childForm (the owner the panel passes to Show), the views read its
-            ''' boxes and hide it, and the reports read the column ("x.N") and dates from
+            ''' Registry().MainMenuForm()._childForm (the owner the panel passes to Show), the views
+            ''' read its boxes and hide it, and the reports read the column ("x.N") and dates from
             ''' YearComboBox/ChildComboBox/ParentComboBox, which the panel fills as
             ''' ColumnCombo/FromDateCombo/ToDateCombo.
             ''' </summary>

@@ -16,7 +16,7 @@ Public Class CompanyAndConfigTests
 
     ' The company screen as the main window opens it, with its company file at the given path.
     Private Shared Function OpenCompanyData(file As String, boxes As MessageBoxes) As Prezziario.MainForm
-        AppContext.cyb().cyq().atm = file
+        AppContext.Registry().Settings().CompanyFilePath = file
         AppContext.Forms.MainForm2.ShowCompanyData(Nothing, EventArgs.Empty)
         Return AppContext.Forms.MainForm
     End Function
@@ -60,7 +60,7 @@ Public Class CompanyAndConfigTests
             End Using
         Finally
             AppContext.Forms.MainForm.Close()
-            AppContext.cyb().cyq().atm = Nothing
+            AppContext.Registry().Settings().CompanyFilePath = Nothing
         End Try
     End Sub
 
@@ -88,15 +88,15 @@ Public Class CompanyAndConfigTests
             End Using
         Finally
             AppContext.Forms.MainForm.Close()
-            AppContext.cyb().cyq().atm = Nothing
+            AppContext.Registry().Settings().CompanyFilePath = Nothing
         End Try
     End Sub
 
     <Fact>
     Public Sub CompanyLoadWithoutAFilePrefillsFromTheCompanyProfile()
         Try
-            AppContext.cyb().cym().SCaziendaRagSoc.Text = "Bianchi Srl"
-            AppContext.cyb().cym().ScBanca1.Text = "www.bianchi.it"
+            AppContext.Registry().CompanyProfileForm().SCaziendaRagSoc.Text = "Bianchi Srl"
+            AppContext.Registry().CompanyProfileForm().ScBanca1.Text = "www.bianchi.it"
             Using boxes As New MessageBoxes()
                 Dim f As Prezziario.MainForm = OpenCompanyData(TempFile("prezziario_company_none.xml"), boxes)
                 Assert.Equal("Bianchi Srl", f.IsBox.Text)
@@ -105,9 +105,9 @@ Public Class CompanyAndConfigTests
                 f.Close()
             End Using
         Finally
-            AppContext.cyb().cym().Close()
+            AppContext.Registry().CompanyProfileForm().Close()
             AppContext.Forms.MainForm.Close()
-            AppContext.cyb().cyq().atm = Nothing
+            AppContext.Registry().Settings().CompanyFilePath = Nothing
         End Try
     End Sub
 
