@@ -729,10 +729,11 @@ Partial Public NotInheritable Class AllocationForm
                             DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413576037)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413576037)), StringDecoder.Decode(-413575889), CallType.Get)
                             DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413594161)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413594161)), StringDecoder.Decode(-413575889), CallType.Get)
                             DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413594357)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413594357)), StringDecoder.Decode(-413575889), CallType.Get)
-                            If Convert.ToString(CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574583)), StringDecoder.Decode(-413575889), CallType.Get)) = String.Empty OrElse CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574583)), StringDecoder.Decode(-413575889), CallType.Get) = 0 Then
+                            Dim amountValue As Object = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574583)), StringDecoder.Decode(-413575889), CallType.Get)
+                            If Convert.ToString(amountValue) = String.Empty OrElse amountValue = 0 Then
                                 DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413574583)).Value = String.Empty
                             Else
-                                DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413574583)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574583)), StringDecoder.Decode(-413575889), CallType.Get)
+                                DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413574583)).Value = amountValue
                             End If
                             DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413574530)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413574530)), StringDecoder.Decode(-413575889), CallType.Get)
                             DgvTariffa.Rows(lastRow).Cells(StringDecoder.Decode(-413576055)).Value = CallByName(CallByName(checkRow, StringDecoder.Decode(-413575877), CallType.Get, StringDecoder.Decode(-413576055)), StringDecoder.Decode(-413575889), CallType.Get)
