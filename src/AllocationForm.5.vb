@@ -93,9 +93,9 @@ Partial Public NotInheritable Class AllocationForm
                         ' Empty cells are set to 0 before the additions below.
                         If cell.Cells("percA").Value.ToString = String.Empty Then : cell.Cells("percA").Value = 0 : End If
                         If cell.Cells("Utilizzato").Value.ToString = String.Empty Then : cell.Cells("Utilizzato").Value = 0 : End If
-                        Dim percAggiunta As String
+                        Dim percAggiunta As Double
                         ' CurrentRowIndex is now the new row, so percAggiunta is the imponibile
-                        ' text written into its percA.
+                        ' written into its percA, as a number so that the additions below add it.
                         If datPrimaNotaVoci.Rows(CurrentRowIndex).Cells("percA").Value Is Nothing Then
                             percAggiunta = 0
                         Else
