@@ -187,9 +187,10 @@ Partial Public Class AllocationForm
 
     ''' <summary>
     ''' With serial set, a fixed file in the working directory is loaded and decrypted with an RSA
-    ''' key read from a second XML file. Otherwise the file at percorso is read as plain XML. An
-    ''' error loading the main document is written to the console and thrown again; other load
-    ''' errors are only written to the console, and the method goes on with whatever it holds.
+    ''' key read from a second XML file. Otherwise the file at percorso is read as plain XML, and
+    ''' its categories are kept in Codici. An error loading the main document is written to the
+    ''' console and thrown again; other load errors are only written to the console, and the
+    ''' method goes on with whatever it holds.
     ''' </summary>
     Public Sub LoadXmlDocument(ByVal serial As Boolean, ByVal percorso As String)
 
@@ -269,7 +270,7 @@ Partial Public Class AllocationForm
             Exit Sub
         End If
         Dim a, b, c, d As String
-        Dim Codici As Dictionary(Of String, String) = New Dictionary(Of String, String)
+        Codici = New Dictionary(Of String, String)
         ' Each Categoria is read as its first four child elements in order (a, b, c, d). The key
         ' is "a - c - d" and the value is a, a carriage return, then b. A repeated key makes
         ' Dictionary.Add throw.

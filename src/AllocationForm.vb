@@ -171,6 +171,10 @@ Partial Public NotInheritable Class AllocationForm
     ''' with a key that is already present throws an ArgumentException.
     ''' </summary>
     Private _cache As New Dictionary(Of Integer, String)
+    ''' <summary>
+    ''' The categories of the last plain price file that LoadXmlDocument read.
+    ''' </summary>
+    Public Codici As Dictionary(Of String, String)
     Private _isLoading As Boolean
     ''' <summary>
     ''' The border defaults to a width of 10 and, below, the color blue until either value is

@@ -227,6 +227,15 @@ Public Class SalTests
     End Sub
 
     <Fact>
+    Public Sub LoadingAPlainPriceFileKeepsItsCategories()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "prezziario_categorie_test.xml")
+        IO.File.WriteAllText(file, "<Prezziario><Categorie><Categoria><a>A1</a><b>Scavi</b><c>C</c><d>D</d></Categoria></Categorie></Prezziario>")
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        grid.LoadXmlDocument(False, file)
+        Assert.Equal("A1" & Chr(13) & "Scavi", grid.Codici("A1 - C - D"))
+    End Sub
+
+    <Fact>
     Public Sub ConfirmReenablesTheEditorAndClosesThePicker()
         AddSalRow(1, #1/10/2024#, 7, 2)
         GridEditorForm.ErrorCount = 1
