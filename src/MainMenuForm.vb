@@ -230,9 +230,8 @@ Partial Public NotInheritable Class MainMenuForm
         AppContext.Forms.OptionsForm.FromDateCombo.Visible = False
         AppContext.Forms.OptionsForm.ToDateCombo.Visible = False
 
-        ' MainTable must hold at least one row here, because the last row supplies the column
-        ' count.
-        Dim lastColumn As Integer = CInt(GridEditorForm.MainTable.Rows(GridEditorForm.MainTable.Rows.Count - 1)(StringDecoder.Decode(-413593639)))
+        ' The last row of MainTable supplies the column count; an empty MainTable gives none.
+        Dim lastColumn As Integer = If(GridEditorForm.MainTable.Rows.Count > 0, CInt(GridEditorForm.MainTable.Rows(GridEditorForm.MainTable.Rows.Count - 1)(StringDecoder.Decode(-413593639))), 0)
 
         AppContext.Forms.OptionsForm.ColumnCombo.Items.Clear()
         Dim SemiperimetriVecchi As Date
@@ -393,9 +392,8 @@ Partial Public NotInheritable Class MainMenuForm
         AppContext.Forms.OptionsForm.ToDateCombo.Visible = False
         AppContext.Forms.OptionsForm.GroupPanel.Visible = False
 
-        ' MainTable must hold at least one row here, because the last row supplies the column
-        ' count.
-        Dim lastColumn As Integer = CInt(GridEditorForm.MainTable.Rows(GridEditorForm.MainTable.Rows.Count - 1)(StringDecoder.Decode(-413593639)))
+        ' The last row of MainTable supplies the column count; an empty MainTable gives none.
+        Dim lastColumn As Integer = If(GridEditorForm.MainTable.Rows.Count > 0, CInt(GridEditorForm.MainTable.Rows(GridEditorForm.MainTable.Rows.Count - 1)(StringDecoder.Decode(-413593639))), 0)
 
         AppContext.Forms.OptionsForm.ColumnCombo.Items.Clear()
         Dim SemiperimetriVecchi As Date

@@ -158,6 +158,24 @@ Public Class PrintTests
         Assert.Equal(3, dialog.ToDateCombo.Items.Count)
     End Sub
 
+    ' A panel opened over a table that has since been emptied (a new price list): Accounting and
+    ' AuthorizedList show the period with no columns.
+    <Fact>
+    Public Sub AccountingOnAnEmptiedTableListsNoColumns()
+        Dim panel As MainMenuForm
+        Using New MessageBoxes()
+            panel = OpenPanel()
+        End Using
+        Dim dialog As EntryEditForm = AppContext.Forms.OptionsForm
+        For Each button As Button In {panel.AccountingButton, panel.AuthorizedListButton}
+            dialog.ColumnCombo.Items.Add("previous")
+            button.Enabled = True
+            button.PerformClick()
+            Assert.True(dialog.PeriodPanel.Visible)
+            Assert.Empty(dialog.ColumnCombo.Items)
+        Next
+    End Sub
+
     ' PrintPriceList (and PrintEstimates, Linked: the same path): only the column combo, and only
     ' when the table has rows; an empty table leaves the previous entries.
     <Fact>
