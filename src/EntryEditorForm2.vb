@@ -451,8 +451,8 @@ Partial Public Class EntryEditorForm2
         For Each oNode In rowsList
             If oNode.SelectSingleNode(StringDecoder.Decode(-413559085)).InnerText = valTmp Then
 
-                ' This holds the matched subtype text and is left unchanged when no row matches.
-                HiddenValueBox.Text = oNode.SelectSingleNode(StringDecoder.Decode(-413559085)).InnerText
+                ' This holds the matched row's code and is left unchanged when no row matches.
+                HiddenValueBox.Text = oNode.SelectSingleNode(StringDecoder.Decode(-413535151)).InnerText
 
             End If
         Next
