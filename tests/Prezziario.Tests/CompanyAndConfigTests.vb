@@ -65,6 +65,24 @@ Public Class CompanyAndConfigTests
     End Sub
 
     <Fact>
+    Public Sub CompanyNameWithAnApostropheComesBackAsTyped()
+        Dim file As String = TempFile("prezziario_company_quote.xml")
+        Try
+            Using boxes As New MessageBoxes()
+                Dim f As Prezziario.MainForm = OpenCompanyData(file, boxes)
+                FillCompany(f, "MI", "20100")
+                f.IsBox.Text = "Edil D'Angelo"
+                f.SaveButton.PerformClick()
+                f.Close()
+                Assert.Equal("Edil D'Angelo", OpenCompanyData(file, boxes).IsBox.Text)
+            End Using
+        Finally
+            AppContext.Forms.MainForm.Close()
+            AppContext.Registry().Settings().CompanyFilePath = Nothing
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CompanySaveRefusesABadProvinceOrPostcodeOrAnEmptyBoxAndWritesNothing()
         Dim file As String = TempFile("prezziario_company_bad.xml")
         Try
