@@ -49,7 +49,7 @@ Partial Public NotInheritable Class ConfigurationForm
                     DescrizioneA = nodeA.Current.Value
                     DescrizioneA = CodiceA & " - " & DescrizioneA
 
-                    Riga = "/GruppoArticoli/Gruppo/Categoria[@CODICE='" & StrTv13 & "']/Sottocategoria"
+                    Riga = "/GruppoArticoli/Gruppo/Categoria[@CODICE='" & CodiceA & "']/Sottocategoria"
                     nodeB = Nav.Select(Riga)
                     Dim y As Integer
                     For y = 0 To nodeB.Count - 1

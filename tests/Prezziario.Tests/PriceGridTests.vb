@@ -228,6 +228,21 @@ Public Class PriceGridTests
     End Sub
 
     <Fact>
+    Public Sub ClickingAGroupLoadsTheSubCategoriesOfEachOfItsCategories()
+        Dim tree As ConfigurationForm = AppContext.Forms.ConfigurationForm
+        tree.Show()
+        tree.Document = New XPathDocument(New StringReader(
+            "<GruppoArticoli><Gruppo CODICE='10'>" &
+            "<Categoria CODICE='11'><c>11</c><d>Edilizia</d><Sottocategoria CODICE='20'><c>20</c><d>Murature</d></Sottocategoria></Categoria>" &
+            "<Categoria CODICE='12'><c>12</c><d>Impianti</d><Sottocategoria CODICE='30'><c>30</c><d>Tubi</d></Sottocategoria></Categoria>" &
+            "</Gruppo></GruppoArticoli>"))
+        Dim group As TreeNode = tree.TreeViewSpecie.Nodes.Add("10", "10 - Opere")
+
+        Raise(tree, "HandleNodeClick", New TreeNodeMouseClickEventArgs(group, MouseButtons.Left, 1, 0, 0), tree.TreeViewSpecie)
+        Assert.Equal({"20 - Murature", "30 - Tubi"}, group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+    End Sub
+
+    <Fact>
     Public Sub NewCommessaWritesAnEmptyPsmOnceAndNeverOverwritesIt()
         Dim folder As String = TempFolder("commesse")
         SetSetting("PercorsoCommesse", folder)
