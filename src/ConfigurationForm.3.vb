@@ -52,7 +52,7 @@ Partial Public NotInheritable Class ConfigurationForm
                     Riga = "/GruppoArticoli/Gruppo/Categoria[@CODICE='" & CodiceA & "']/Sottocategoria"
                     nodeB = Nav.Select(Riga)
                     Dim y As Integer
-                    For y = 0 To nodeB.Count - 1
+                    For y = NodoPadre.Nodes.Count To NodoPadre.Nodes.Count + nodeB.Count - 1
                         nodeB.MoveNext()
                         nodeB.Current.MoveToChild(XPath.XPathNodeType.Element)
                         CodiceB = nodeB.Current.Value
@@ -88,9 +88,9 @@ Partial Public NotInheritable Class ConfigurationForm
                             If NodeD.Count > 0 Then
                                 DescrizioneC = CodiceC & " - " & DescrizioneC
                                 ' The child nodes are reached by position: Nodes(y), Nodes(x) and
-                                ' Nodes(pippo) must equal the loop counters. This holds only while
-                                ' NodoPadre starts empty and each iteration adds exactly one node
-                                ' at each level.
+                                ' Nodes(pippo) equal the loop counters, because each iteration adds
+                                ' exactly one node at each level and y starts after the nodes that
+                                ' the earlier categories added to NodoPadre.
                                 NodoPadre.Nodes(y).Nodes.Add(CodiceC, DescrizioneC)
 
                                 Dim pippo As Integer

@@ -234,12 +234,15 @@ Public Class PriceGridTests
         tree.Document = New XPathDocument(New StringReader(
             "<GruppoArticoli><Gruppo CODICE='10'>" &
             "<Categoria CODICE='11'><c>11</c><d>Edilizia</d><Sottocategoria CODICE='20'><c>20</c><d>Murature</d></Sottocategoria></Categoria>" &
-            "<Categoria CODICE='12'><c>12</c><d>Impianti</d><Sottocategoria CODICE='30'><c>30</c><d>Tubi</d></Sottocategoria></Categoria>" &
+            "<Categoria CODICE='12'><c>12</c><d>Impianti</d><Sottocategoria CODICE='30'><c>30</c><d>Tubi</d>" &
+            "<Tipologia CODICE='40'><c>40</c><d>Rame</d><p>12</p><u>m</u></Tipologia></Sottocategoria></Categoria>" &
             "</Gruppo></GruppoArticoli>"))
         Dim group As TreeNode = tree.TreeViewSpecie.Nodes.Add("10", "10 - Opere")
 
         Raise(tree, "HandleNodeClick", New TreeNodeMouseClickEventArgs(group, MouseButtons.Left, 1, 0, 0), tree.TreeViewSpecie)
         Assert.Equal({"20 - Murature", "30 - Tubi"}, group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Assert.Empty(group.Nodes(0).Nodes)
+        Assert.Equal("40 - Rame", Assert.Single(group.Nodes(1).Nodes.Cast(Of TreeNode)).Text)
     End Sub
 
     <Fact>
