@@ -112,7 +112,7 @@ Partial Public NotInheritable Class ConfigurationForm
                 ' For example, copying selected "12.3" to new "12.4" turns child "12.3.1" into
                 ' "12.4.1".
                 codart = tmpNode.Name & Replace(nodo.Name, Me.TreeView1.SelectedNode.Name, String.Empty)
-                descrart = LTrim(Replace(nodo.Text, nodo.Name, String.Empty))
+                descrart = LTrim(Replace(nodo.Text, nodo.Name & " - ", String.Empty))
                 ' Each child's price (the key) and unit (the value) are read from the store, so
                 ' the copy saves the same figures.
                 Dim kv As KeyValuePair(Of Double, String) = ActivationState.ReadCountAndValue(nodo.Name, Me.com_ent.SelectedValue.ToString)

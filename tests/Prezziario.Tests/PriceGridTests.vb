@@ -246,6 +246,27 @@ Public Class PriceGridTests
     End Sub
 
     <Fact>
+    Public Sub AddingAGroupCopiesItsChildrenWithTheirDescriptions()
+        Dim file As String = Path.Combine(TempFolder("struttura"), "Prezziario_completo_2024.xml")
+        IO.File.WriteAllText(file, "<ARTICOLI/>")
+        Dim tree As ConfigurationForm = AppContext.Forms.ConfigurationForm
+        tree.Show()
+        tree.ComboBox1.DataSource = New BindingSource(New Dictionary(Of String, String) From {{file, "Prezziario_completo_2024"}}, Nothing)
+        tree.ComboBox1.ValueMember = "Key"
+        Dim group As TreeNode = tree.TreeViewSpecie.Nodes.Add("-", "-").Nodes.Add("12", "12 - Edilizia").Nodes.Add("12.3", "12.3 - Murature")
+        group.Nodes.Add("12.3.1", "12.3.1 - Mattoni")
+        tree.TreeViewSpecie.SelectedNode = group
+        tree.lev2.Text = "12"
+        tree.lev3.Text = "3"
+
+        Using boxes As New MessageBoxes()
+            Raise(tree, "OnAddNodeClick", sender:=tree.TextBox1)
+            Assert.Empty(boxes.Texts)
+        End Using
+        Assert.Equal("12.4.1 - Mattoni", Assert.Single(group.Parent.Nodes("12.4").Nodes.Cast(Of TreeNode)).Text)
+    End Sub
+
+    <Fact>
     Public Sub NewCommessaWritesAnEmptyPsmOnceAndNeverOverwritesIt()
         Dim folder As String = TempFolder("commesse")
         SetSetting("PercorsoCommesse", folder)
