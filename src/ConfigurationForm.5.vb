@@ -77,7 +77,7 @@ Partial Public NotInheritable Class ConfigurationForm
                     If PriceTree.Nodes(0).Nodes.Find(listino, True).Length = 0 Then
 
                         PriceTree.Nodes(0).Nodes.Add(listino, descListino)
-                        PriceTree.Nodes(0).Nodes(0).Nodes.Add(idLavorazione, descLavorazione).BackColor = Color.Yellow
+                        PriceTree.Nodes(0).LastNode.Nodes.Add(idLavorazione, descLavorazione).BackColor = Color.Yellow
                     Else
                         ' The node for the current listino is expected to be the last child of the
                         ' root, because listini are handled one at a time and their node is added
@@ -106,8 +106,8 @@ Partial Public NotInheritable Class ConfigurationForm
                     If InStr(UCase(descLavoro), UCase(GetInputBox.Text)) > 0 Then
                         If PriceTree.Nodes(0).Nodes.Find(listino, True).Length = 0 Then
                             PriceTree.Nodes(0).Nodes.Add(listino, descListino) 'listino intero livello 1
-                            PriceTree.Nodes(0).Nodes(0).Nodes.Add(idLavorazione, descLavorazione) 'lavorazione livello 2
-                            PriceTree.Nodes(0).Nodes(0).Nodes(0).Nodes.Add(idLavoro, descLavoro).BackColor = Color.Yellow
+                            PriceTree.Nodes(0).LastNode.Nodes.Add(idLavorazione, descLavorazione) 'lavorazione livello 2
+                            PriceTree.Nodes(0).LastNode.LastNode.Nodes.Add(idLavoro, descLavoro).BackColor = Color.Yellow
                         Else
                             ' Relies on the same rule, that the current listino is the last child
                             ' of the root.
@@ -144,13 +144,13 @@ Partial Public NotInheritable Class ConfigurationForm
                         If InStr(UCase(descLavoro), UCase(GetInputBox.Text)) > 0 Then
                             If PriceTree.Nodes(0).Nodes.Find(listino, True).Length = 0 Then
                                 PriceTree.Nodes(0).Nodes.Add(listino, descListino)
-                                PriceTree.Nodes(0).Nodes(0).Nodes.Add(idLavorazione, descLavorazione)
-                                PriceTree.Nodes(0).Nodes(0).Nodes(0).Nodes.Add(idLavoro, descLavoro).BackColor = Color.Yellow
+                                PriceTree.Nodes(0).LastNode.Nodes.Add(idLavorazione, descLavorazione)
+                                PriceTree.Nodes(0).LastNode.LastNode.Nodes.Add(idLavoro, descLavoro).BackColor = Color.Yellow
                             Else
                                 Dim lavoroListino As Integer = PriceTree.Nodes(0).Nodes.Count - 1
                                 If PriceTree.Nodes(0).Nodes(lavoroListino).Nodes.Find(idLavorazione, True).Length = 0 Then
                                     PriceTree.Nodes(0).Nodes(lavoroListino).Nodes.Add(idLavorazione, descLavorazione)
-                                    PriceTree.Nodes(0).Nodes(lavoroListino).Nodes(0).Nodes.Add(idLavoro, descLavoro).BackColor = Color.Yellow
+                                    PriceTree.Nodes(0).Nodes(lavoroListino).LastNode.Nodes.Add(idLavoro, descLavoro).BackColor = Color.Yellow
                                 Else
                                     Dim lavoroLavorazione As Integer = PriceTree.Nodes(0).Nodes(lavoroListino).Nodes.Count - 1
                                     PriceTree.Nodes(0).Nodes(lavoroListino).Nodes(lavoroLavorazione).Nodes.Add(idLavoro, descLavoro).BackColor = Color.Yellow
@@ -176,21 +176,21 @@ Partial Public NotInheritable Class ConfigurationForm
                                 If InStr(UCase(descMateria), UCase(GetInputBox.Text)) > 0 Then
                                     If PriceTree.Nodes(0).Nodes.Find(listino, True).Length = 0 Then
                                         PriceTree.Nodes(0).Nodes.Add(listino, descListino)
-                                        PriceTree.Nodes(0).Nodes(0).Nodes.Add(idLavorazione, descLavorazione)
-                                        PriceTree.Nodes(0).Nodes(0).Nodes(0).Nodes.Add(idLavoro, descLavoro)
-                                        PriceTree.Nodes(0).Nodes(0).Nodes(0).Nodes(0).Nodes.Add(idMateria, descMateria).BackColor = Color.Yellow
+                                        PriceTree.Nodes(0).LastNode.Nodes.Add(idLavorazione, descLavorazione)
+                                        PriceTree.Nodes(0).LastNode.LastNode.Nodes.Add(idLavoro, descLavoro)
+                                        PriceTree.Nodes(0).LastNode.LastNode.LastNode.Nodes.Add(idMateria, descMateria).BackColor = Color.Yellow
                                     Else
                                         lastListino = PriceTree.Nodes(0).Nodes.Count - 1
                                         If PriceTree.Nodes(0).Nodes(lastListino).Nodes.Find(idLavorazione, True).Length = 0 Then
                                             PriceTree.Nodes(0).Nodes(lastListino).Nodes.Add(idLavorazione, descLavorazione)
-                                            PriceTree.Nodes(0).Nodes(lastListino).Nodes(0).Nodes.Add(idLavoro, descLavoro)
-                                            PriceTree.Nodes(0).Nodes(lastListino).Nodes(0).Nodes(0).Nodes.Add(idMateria, descMateria).BackColor = Color.Yellow
+                                            PriceTree.Nodes(0).Nodes(lastListino).LastNode.Nodes.Add(idLavoro, descLavoro)
+                                            PriceTree.Nodes(0).Nodes(lastListino).LastNode.LastNode.Nodes.Add(idMateria, descMateria).BackColor = Color.Yellow
                                         Else
 
                                             Dim materiaLavorazione As Integer = PriceTree.Nodes(0).Nodes(lastListino).Nodes.Count - 1
                                             If PriceTree.Nodes(0).Nodes(lastListino).Nodes(materiaLavorazione).Nodes.Find(idLavoro, True).Length = 0 Then
                                                 PriceTree.Nodes(0).Nodes(lastListino).Nodes(materiaLavorazione).Nodes.Add(idLavoro, descLavoro)
-                                                PriceTree.Nodes(0).Nodes(lastListino).Nodes(materiaLavorazione).Nodes(0).Nodes.Add(idMateria, descMateria).BackColor = Color.Yellow
+                                                PriceTree.Nodes(0).Nodes(lastListino).Nodes(materiaLavorazione).LastNode.Nodes.Add(idMateria, descMateria).BackColor = Color.Yellow
                                             Else
                                                 Dim materiaLavoro As Integer = PriceTree.Nodes(0).Nodes(lastListino).Nodes(materiaLavorazione).Nodes.Count - 1
                                                 PriceTree.Nodes(0).Nodes(lastListino).Nodes(materiaLavorazione).Nodes(materiaLavoro).Nodes.Add(idMateria, descMateria).BackColor = Color.Yellow
@@ -221,7 +221,16 @@ Partial Public NotInheritable Class ConfigurationForm
                                         ' The tooltip carries the row and date and time, which are
                                         ' not part of the node text.
                                         itemNode.ToolTipText = "Data e ora: " + dataOra + " Riga: " + riga
-                                        PriceTree.Nodes(0).Nodes(listinoIndex).Nodes(lavorazioneIndex).Nodes(lavoroIndex).Nodes(materiaIndex).Nodes.Add(itemNode)
+                                        ' The item goes under its materia. Each node of its path is the
+                                        ' last one added at its level; one that did not match is added here.
+                                        Dim pathKeys() As String = {listino, idLavorazione, idLavoro, idMateria}
+                                        Dim pathTexts() As String = {descListino, descLavorazione, descLavoro, descMateria}
+                                        Dim parentNode As TreeNode = PriceTree.Nodes(0)
+                                        For level = 0 To 3
+                                            If parentNode.LastNode Is Nothing OrElse parentNode.LastNode.Name <> pathKeys(level) Then parentNode.Nodes.Add(pathKeys(level), pathTexts(level))
+                                            parentNode = parentNode.LastNode
+                                        Next
+                                        parentNode.Nodes.Add(itemNode)
                                     End If
                                 Next
                             End If

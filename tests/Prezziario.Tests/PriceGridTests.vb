@@ -267,6 +267,29 @@ Public Class PriceGridTests
     End Sub
 
     <Fact>
+    Public Sub TheSearchPutsEachMatchUnderItsOwnPathWhenOnlySomeEntriesMatch()
+        Dim tree As ConfigurationForm = AppContext.Forms.ConfigurationForm
+        tree.Show()
+        tree.ComboBox1.Items.Add("Prezziario_completo_2024")
+        tree.ComboBox1.SelectedIndex = 0
+        ' The price list as rows: each level's rows carry the ids of the levels above as attributes.
+        tree.Document = New XPathDocument(Xml.XmlReader.Create(New StringReader(
+            "<ARTICOLI><id>01</id><d>Laterizi pieni</d></ARTICOLI><ARTICOLI><id>02</id><d>Edilizia</d></ARTICOLI>" &
+            "<LAVORAZIONI id_listino='02'><id>A1</id><d>Muri pieni</d></LAVORAZIONI>" &
+            "<LAVORAZIONI id_listino='02' id_lavorazione='A1'><id>B1</id><d>Muri</d></LAVORAZIONI>" &
+            "<LAVORAZIONI id_listino='02' id_lavorazione='A1' id_lavoro='B1'><id>C1</id><d>Laterizi</d></LAVORAZIONI>" &
+            "<LAVORAZIONI id_listino='02' id_lavorazione='A1' id_lavoro='B1' id_materia='C1'><id>D1</id><d>Mattone pieno</d><r>7</r><t>2024</t></LAVORAZIONI>"),
+            New Xml.XmlReaderSettings With {.ConformanceLevel = Xml.ConformanceLevel.Fragment}))
+        tree.SearchTextBox.Text = "pien"
+
+        Raise(tree, "HandleEnterKey", New KeyEventArgs(Keys.Enter), tree.SearchTextBox)
+        Dim root As TreeNode = tree.TreeViewSpecie.Nodes(0)
+        Assert.Empty(root.Nodes("01").Nodes)
+        Dim item As TreeNode = root.Nodes.Find("D1", True).Single(Function(n) n.ToolTipText <> String.Empty)
+        Assert.Equal({"C1", "B1", "A1", "02"}, {item.Parent.Name, item.Parent.Parent.Name, item.Parent.Parent.Parent.Name, item.Parent.Parent.Parent.Parent.Name})
+    End Sub
+
+    <Fact>
     Public Sub NewCommessaWritesAnEmptyPsmOnceAndNeverOverwritesIt()
         Dim folder As String = TempFolder("commesse")
         SetSetting("PercorsoCommesse", folder)
