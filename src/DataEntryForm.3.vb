@@ -305,15 +305,15 @@ Partial Public NotInheritable Class DataEntryForm
             i2 = Split(i1, ".")(0)
             i3 = i1.Length - i2.Length
             ' A numeric prefix below 100 is raised by 100 and the rest is kept: "5.10" becomes
-            ' "105.10" and "7" becomes "107". This must run before dots are replaced, since it
-            ' splits on ".".
+            ' "105.10" and "7" becomes "107". Commas are then turned into the dots the code's
+            ' parts are counted by.
             If IsNumeric(i2) AndAlso CInt(i2) < 100 Then
                 res = CInt(i2) + 100
                 newCode = res.ToString & Strings.Right(i1, i3)
                 CodeTextBox.Text = newCode
             End If
-            If InStr(CodeTextBox.Text, ".") > 0 Then
-                CodeTextBox.Text = Replace(CodeTextBox.Text, ".", ",")
+            If InStr(CodeTextBox.Text, ",") > 0 Then
+                CodeTextBox.Text = Replace(CodeTextBox.Text, ",", ".")
             End If
             If Split(CodeTextBox.Text, ".").Count = 1 Then
                 CodeTextBox.Text = CodeTextBox.Text + ".00"

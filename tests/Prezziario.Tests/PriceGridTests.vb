@@ -130,6 +130,15 @@ Public Class PriceGridTests
     End Sub
 
     <Fact>
+    Public Sub AChapterCodeOfThreePartsIsWrittenToItsHeader()
+        Dim f As DataEntryForm = GridWith({"1", "100.00.0", "2", "S"}, {"2", ""})
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(0)
+        f.CodeTextBox.Text = "5.10.2"
+        Raise(f, "CommitCurrentCell", sender:=f.CodeTextBox)
+        Assert.Equal("105.10.2", f.DgElencoPrezzi.Rows(0).Cells(1).Value)
+    End Sub
+
+    <Fact>
     Public Sub DroppedTextGoesIntoTheCurrentCellAndTheTotalFollowsTheGrid()
         Dim f As DataEntryForm = GridWith({"1", "A"})
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(0).Cells(6)
