@@ -335,9 +335,9 @@ Partial Public NotInheritable Class DataEntryForm
                     End If
                 End If
             Next
-            ' answer stays "No" only when no other header carries this code. Otherwise, the box is
-            ' reset to the header's stored code.
-            If answer = "No" Then
+            ' answer stays "No" when no other header carries this code, and is OK when the user
+            ' uses it anyway. On Cancel, the box is reset to the header's stored code.
+            If answer <> CStr(MsgBoxResult.Cancel) Then
                 If Split(CodeTextBox.Text, ".").Count >= 3 Then
                     i1 = CodeTextBox.Text
                     If PriceGrid.Rows(rw).Cells(1).Value <> i1 Then

@@ -114,12 +114,12 @@ Public Class PriceGridTests
                                           {"2", ""})
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(0)
         f.CodeTextBox.Text = "5.10"
-        Using boxes As New MessageBoxes(DialogResult.OK)
+        Using boxes As New MessageBoxes(DialogResult.Cancel)
             Raise(f, "CommitCurrentCell", sender:=f.CodeTextBox)
             Assert.StartsWith("105", f.CodeTextBox.Text)
             Assert.Empty(boxes.Texts)
 
-            ' Another header already has that code: the user is asked and the box goes back.
+            ' Another header already has that code: the user is asked, and Cancel sets the box back.
             Dim taken As String = f.CodeTextBox.Text
             f.DgElencoPrezzi.Rows.Add(Nothing, taken, "S")
             f.CodeTextBox.Text = "5.10"
@@ -135,6 +135,18 @@ Public Class PriceGridTests
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(0)
         f.CodeTextBox.Text = "5.10.2"
         Raise(f, "CommitCurrentCell", sender:=f.CodeTextBox)
+        Assert.Equal("105.10.2", f.DgElencoPrezzi.Rows(0).Cells(1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub AChapterCodeTakenByAnotherHeaderIsKeptWhenTheUserConfirms()
+        Dim f As DataEntryForm = GridWith({"1", "100.00.0", "2", "S"}, {"2", ""}, {"1", "105.10.2", "2", "S"})
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(1).Cells(0)
+        f.CodeTextBox.Text = "5.10.2"
+        Using boxes As New MessageBoxes(DialogResult.OK)
+            Raise(f, "CommitCurrentCell", sender:=f.CodeTextBox)
+            Assert.Single(boxes.Texts)
+        End Using
         Assert.Equal("105.10.2", f.DgElencoPrezzi.Rows(0).Cells(1).Value)
     End Sub
 
