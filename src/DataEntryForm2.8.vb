@@ -3,9 +3,12 @@ Partial Public NotInheritable Class DataEntryForm2
 
     Private Sub RecalculateDifference(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SixthTextBox.Leave
         
-        ' Both fields must hold text CDbl can convert. Empty or non-numeric input throws here,
-        ' because this handler has no Try.
-        GetSeventeenthTextBox.Text = CStr(CDbl(GetSixthTextBox.Text) - CDbl(GetFourthTextBox.Text))
+        ' Both fields must hold text CDbl can convert. Empty or non-numeric input leaves the
+        ' difference as it was.
+        Try
+            GetSeventeenthTextBox.Text = CStr(CDbl(GetSixthTextBox.Text) - CDbl(GetFourthTextBox.Text))
+        Catch
+        End Try
         
         ' Copy before formatting so both fields are formatted from the same plain number.
         GetEighteenthTextBox.Text = GetSeventeenthTextBox.Text

@@ -344,6 +344,16 @@ Public Class SalTests
         Assert.Equal(FormatCurrency(69.5), dialog.GetEighteenthTextBox().Text)
     End Sub
 
+    <Fact>
+    Public Sub DialogLeavingAnEmptyNetAmountStillFormatsTheAmounts()
+        Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
+        dialog.GetSixthTextBox().Text = ""
+        dialog.GetFourthTextBox().Text = "30"
+        dialog.GetSixteenthTextBox().Text = "12"
+        Raise(dialog, "RecalculateDifference")
+        Assert.Equal(FormatCurrency(12), dialog.GetSixteenthTextBox().Text)
+    End Sub
+
     Private Shared Function FillStatement(number As Integer) As DataEntryForm2
         Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
         dialog.GetNameTextBox().Text = number.ToString()
