@@ -209,7 +209,7 @@ Partial Public NotInheritable Class DataEntryForm2
                 ' The rate is a percentage of the fifth box. Example: rate 5 on 6000 gives 300.
                 GetTwelfthTextBox().Text = GetEighthTextBox().Text * GetFifthTextBox().Text / 100
             Else
-                GetTwelfthTextBox().Text = "---"
+                GetTwelfthTextBox().Text = 0
             End If
 
             ActivationState.WriteLogEntry(String.Format("lblPerc_Sconto_Staffa_MF_NewSal.Text {0}", GetEighthTextBox().Text.ToString))
@@ -218,9 +218,8 @@ Partial Public NotInheritable Class DataEntryForm2
             '###########################################################################################################################################
             Dim srt As Double = GetFifthTextBox().Text - GetTwelfthTextBox().Text + mya
 
-            ' When the discount rate setting is empty, the twelfth box holds "---", and converting
-            ' it to Double in the subtraction above raises InvalidCastException. With rate 5 and
-            ' the figures below: srt = 6000 - 300 + 4000 = 9700.
+            ' When the discount rate setting is empty, the twelfth box holds 0, so srt is the fifth
+            ' box plus mya. With rate 5 and the figures below: srt = 6000 - 300 + 4000 = 9700.
             CommentTextBox().Text = srt
 
             ActivationState.WriteLogEntry(String.Format("lblImporto_Pre_Ribasso_Staffa_MF_NewSal.Text {0}", srt.ToString))
@@ -274,12 +273,12 @@ Partial Public NotInheritable Class DataEntryForm2
                 GetFourteenthTextBox().Text = 0
             End If
 
-            If GetExtraChargeBox().Text = String.Empty Then
+            If GetEleventhTextBox().Text = String.Empty Then
                 GetExtraChargeBox().Text = 0
             End If
 
-            ' Every term must convert to Double, so any amount box still holding "---" makes CDbl
-            ' fail. Example: 300 + 388 + 194 + 970 = 1852.
+            ' Every term must convert to Double; an amount whose rate is empty was zeroed above.
+            ' Example: 300 + 388 + 194 + 970 = 1852.
             GetSeventhTextBox().Text = CDbl(GetTwelfthTextBox().Text) + CDbl(GetThirteenthTextBox().Text) + CDbl(GetFourteenthTextBox().Text) + CDbl(GetExtraChargeBox().Text)
 
             If GetSeventhTextBox().Text = String.Empty Then

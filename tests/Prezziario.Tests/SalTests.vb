@@ -307,6 +307,31 @@ Public Class SalTests
     End Sub
 
     <Fact>
+    Public Sub DialogWithNoRateSettingsLoadsWithZeroCharges()
+        ' The item table under the plain names the dialog reads: one priced row of stage 1.
+        Dim items As New DataTable()
+        items.Columns.Add("Quantita_Parziale", GetType(Integer))
+        For Each name As String In {"Sconto_Relativo_a_Origin", "Codice_Articolo", "Articoli_Selezionati_Variati"}
+            items.Columns.Add(name, GetType(String))
+        Next
+        items.Columns.Add("Prezzo_Offerto", GetType(Double))
+        items.Rows.Add(1, "2", "A", "", 100)
+        GridEditorForm.MainTable = items
+        ' Of the settings only the contract amount is given, as the label it replaces shows no number.
+        Dim contract As TextBox = AppContext.GetMainForm().GetSettingsForm().GetContractListSetting()
+        contract.Text = "1000"
+        Try
+            Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
+            dialog.Show()
+            Assert.Equal(FormatCurrency(0), dialog.GetTwelfthTextBox().Text)
+            Assert.Equal(FormatCurrency(0), dialog.GetExtraChargeBox().Text)
+            Assert.Equal(FormatCurrency(200), dialog.GetSixthTextBox().Text)
+        Finally
+            contract.Text = String.Empty
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DialogRateLineIsTheRateOfTheRemainderWithinZeroToHundred()
         Dim dialog As DataEntryForm2 = AppContext.Instance.PriceListImportDialog
         dialog.GetFifthTextBox().Text = "200"
