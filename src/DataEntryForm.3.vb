@@ -187,7 +187,7 @@ Partial Public NotInheritable Class DataEntryForm
             With PriceGrid.Rows(rws).Cells(2)
                 If PriceGrid.Rows(rws).Cells(1).Value = groupCode Or .Value <> "S" Then
                     If PriceGrid.Rows(rws).Cells(7).Value = String.Empty Then
-                        PriceGrid.Rows(rws).Cells(7).Value = "S"
+                        PriceGrid.Rows(rws).Cells(7).Value = "0"
                     End If
                     If UCase(.Value) = "S" Then
                         ' Amount = quantity x price x percentage / 100; for example, 4 x 12.50 x
@@ -207,7 +207,7 @@ Partial Public NotInheritable Class DataEntryForm
                 If (.Value <> "S" Or PriceGrid.Rows(tr).Cells(1).Value = groupCode) And .Value <> "'" Then
                     If UCase(.Value) = "S" Then
                         If PriceGrid.Rows(tr).Cells(7).Value = String.Empty Then
-                            PriceGrid.Rows(tr).Cells(7).Value = "S"
+                            PriceGrid.Rows(tr).Cells(7).Value = "0"
                         End If
                         PriceGrid.Rows(tr).Cells(9).Value = PriceGrid.Rows(tr).Cells(7).Value * var_prezzo * var_sc / 100
                     End If

@@ -108,6 +108,16 @@ Public Class PriceGridTests
     End Sub
 
     <Fact>
+    Public Sub LeavingTheGridWithEmptyQuantitiesCountsThemAsZero()
+        Dim f As DataEntryForm = GridWith({"1", "A", "2", "S"}, {"2", "", "7", "2"}, {"2", ""})
+        f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(0)
+        f.CodeTextBox.Text = "A"
+        f.PriceTextBox.Text = "10"
+        Raise(f, "HandleGridLeave", sender:=f.DgElencoPrezzi)
+        Assert.Equal("2", f.DgElencoPrezzi.Rows(0).Cells(7).Value)
+    End Sub
+
+    <Fact>
     Public Sub AChapterCodeBelowHundredIsRaisedByHundredAndADuplicateIsRefused()
         Dim f As DataEntryForm = GridWith({"1", "Z", "2", "S"},
                                           {"1", "100,00", "2", "S"},
