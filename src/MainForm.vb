@@ -69,26 +69,29 @@ Public NotInheritable Class MainForm
                     ' A missing child element gives Nothing from SelectSingleNode, and reading
                     ' InnerText then throws into the outer catch, which shows the file-not-found
                     ' message. The save doubles each single quote (NormalizePath), so each pair is
-                    ' halved again here.
-                    _Azienda = xmlNode.SelectSingleNode("ITRagioneSociale").InnerText.Replace("''", "'")
-                    _IndrizzoAzienda = (xmlNode.SelectSingleNode("ITIndirizzo").InnerText.Replace("''", "'"))
-                    _CAP = (xmlNode.SelectSingleNode("ITCap").InnerText.Replace("''", "'"))
-                    _Provincia = (xmlNode.SelectSingleNode("ItCitta").InnerText.Replace("''", "'"))
-                    _Telefono = (xmlNode.SelectSingleNode("ITStato").InnerText.Replace("''", "'"))
-                    _Fax = (xmlNode.SelectSingleNode("ITTelefono").InnerText.Replace("''", "'"))
-                    _EMail = (xmlNode.SelectSingleNode("ITFax").InnerText.Replace("''", "'"))
-                    _SitoWeb = (xmlNode.SelectSingleNode("EMail").InnerText.Replace("''", "'"))
-                    _CodiceIva = (xmlNode.SelectSingleNode("ITSito").InnerText.Replace("''", "'"))
-                    _DatiBanca1 = (xmlNode.SelectSingleNode("ITPartitaIVA").InnerText.Replace("''", "'"))
-                    _DatiBanca2 = (xmlNode.SelectSingleNode("ITBancaId").InnerText.Replace("''", "'"))
-                    _Iban1 = (xmlNode.SelectSingleNode("ITBanca").InnerText.Replace("''", "'"))
-                    _Iban2 = (xmlNode.SelectSingleNode("ITAgenzia").InnerText.Replace("''", "'"))
-                    _Iban3 = (xmlNode.SelectSingleNode("ITIban").InnerText.Replace("''", "'"))
-                    _Iban4 = (xmlNode.SelectSingleNode("ITBic").InnerText.Replace("''", "'"))
-                    _Iban5 = (xmlNode.SelectSingleNode("ITIban1").InnerText.Replace("''", "'"))
-                    _Iban6 = (xmlNode.SelectSingleNode("ITIban2").InnerText.Replace("''", "'"))
-                    _DatiEnel1 = (xmlNode.SelectSingleNode("ITIban3").InnerText.Replace("''", "'"))
-                    _DatiEnel2 = (xmlNode.SelectSingleNode("ITPresenzaEnel").InnerText.Replace("''", "'"))
+                    ' halved first.
+                    For Each child As XmlNode In xmlNode.ChildNodes
+                        child.InnerText = child.InnerText.Replace("''", "'")
+                    Next
+                    _Azienda = xmlNode.SelectSingleNode("ITRagioneSociale").InnerText
+                    _IndrizzoAzienda = (xmlNode.SelectSingleNode("ITIndirizzo").InnerText)
+                    _CAP = (xmlNode.SelectSingleNode("ITCap").InnerText)
+                    _Provincia = (xmlNode.SelectSingleNode("ItCitta").InnerText)
+                    _Telefono = (xmlNode.SelectSingleNode("ITStato").InnerText)
+                    _Fax = (xmlNode.SelectSingleNode("ITTelefono").InnerText)
+                    _EMail = (xmlNode.SelectSingleNode("ITFax").InnerText)
+                    _SitoWeb = (xmlNode.SelectSingleNode("EMail").InnerText)
+                    _CodiceIva = (xmlNode.SelectSingleNode("ITSito").InnerText)
+                    _DatiBanca1 = (xmlNode.SelectSingleNode("ITPartitaIVA").InnerText)
+                    _DatiBanca2 = (xmlNode.SelectSingleNode("ITBancaId").InnerText)
+                    _Iban1 = (xmlNode.SelectSingleNode("ITBanca").InnerText)
+                    _Iban2 = (xmlNode.SelectSingleNode("ITAgenzia").InnerText)
+                    _Iban3 = (xmlNode.SelectSingleNode("ITIban").InnerText)
+                    _Iban4 = (xmlNode.SelectSingleNode("ITBic").InnerText)
+                    _Iban5 = (xmlNode.SelectSingleNode("ITIban1").InnerText)
+                    _Iban6 = (xmlNode.SelectSingleNode("ITIban2").InnerText)
+                    _DatiEnel1 = (xmlNode.SelectSingleNode("ITIban3").InnerText)
+                    _DatiEnel2 = (xmlNode.SelectSingleNode("ITPresenzaEnel").InnerText)
                     ' CInt throws on text that is not a number, with the same outcome.
                     _ChkPrezziario = CInt(xmlNode.SelectSingleNode("ChkPrezziario").InnerText)
                 Next
