@@ -243,21 +243,25 @@ Partial Public NotInheritable Class AllocationForm
 
         ElseIf PendingOperation = StringDecoder.Decode(-413561877) Then
 
-            If TxtFormula.Text <> String.Empty Then
-                ' The formula is taken as a diameter. For example, 4 gives radius 2 and area
-                ' 12.57. There is no Try here, so an evaluation error leaves the handler, unlike
-                ' the other branches.
-                Dim raggio As Double = CDbl((New NCalc.Expression(strFormula)).Evaluate() / 2)
-                ' This constant is Single-precision pi widened to Double. It differs from Math.PI
-                ' only from the eighth digit.
-                TextBoxLungh.Text = CStr(Math.Round(raggio * raggio * 3.1415927410125732, 2))
+            Try
 
-                rtbComputo.Text = rtbComputo.Text & StringDecoder.Decode(-413562093) & TxtFormula.Text & StringDecoder.Decode(-413562616)
+                If TxtFormula.Text <> String.Empty Then
+                    ' The formula is taken as a diameter. For example, 4 gives radius 2 and area
+                    ' 12.57. As in the other branches, an evaluation error commits nothing.
+                    Dim raggio As Double = CDbl((New NCalc.Expression(strFormula)).Evaluate() / 2)
+                    ' This constant is Single-precision pi widened to Double. It differs from
+                    ' Math.PI only from the eighth digit.
+                    TextBoxLungh.Text = CStr(Math.Round(raggio * raggio * 3.1415927410125732, 2))
 
-                CachedText = StringDecoder.Decode(-413561877)
+                    rtbComputo.Text = rtbComputo.Text & StringDecoder.Decode(-413562093) & TxtFormula.Text & StringDecoder.Decode(-413562616)
 
-                TextBoxLungh.Focus()
-            End If
+                    CachedText = StringDecoder.Decode(-413561877)
+
+                    TextBoxLungh.Focus()
+                End If
+
+            Catch ex As Exception
+            End Try
 
             ' Barre
         ElseIf PendingOperation = StringDecoder.Decode(-413562061) Then
@@ -383,10 +387,9 @@ Partial Public NotInheritable Class AllocationForm
                 End If
 
                 If DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value.ToString() <> String.Empty Then
-                    ' And binds tighter than Or, so this reads (numeric And not 100) Or Nothing.
-                    ' And does not short-circuit, so the comparison with 100 runs even for
-                    ' non-numeric values.
-                    If IsNumeric(DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value) And DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value <> 100 Or DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value Is Nothing Then
+                    ' AndAlso binds tighter than Or, so this reads (numeric AndAlso not 100) Or
+                    ' Nothing; a non-numeric value is never compared with 100.
+                    If IsNumeric(DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value) AndAlso DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value <> 100 Or DgvRighe.Rows(r).Cells(StringDecoder.Decode(-413579106)).Value Is Nothing Then
                         If quartoValore.Contains(StringDecoder.Decode(-413571897)) Then
                             ' The marker is stripped and the text trimmed before CDbl.
                             GridEditorForm.ColumnTable.Rows(riga)(StringDecoder.Decode(-413584124)) = CDbl(Trim(Replace(quartoValore, StringDecoder.Decode(-413571897), String.Empty, 1, -1, CompareMethod.Binary)))

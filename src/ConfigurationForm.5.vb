@@ -272,9 +272,9 @@ Partial Public NotInheritable Class ConfigurationForm
 
             ' XPath contains() is case-sensitive. The input is upper-cased, so it only matches
             ' text that is stored in upper case.
-            query = "//LAVORAZIONI[contains(concat(id_lavorazione, ' - ',desc_lavorazione),'" + UCase(GetInputBox.Text) + "')][@id_listino]"
+            query = "//LAVORAZIONI[contains(concat(id_lavorazione, ' - ',desc_lavorazione),'" + UCase(GetInputBox.Text) + "')]/@id_listino"
         Else
-            query = "//LAVORAZIONI[(concat(id_lavorazione, ' - ',desc_lavorazione)='" + GetInputBox.Text + "')][@id_listino]"
+            query = "//LAVORAZIONI[(concat(id_lavorazione, ' - ',desc_lavorazione)='" + GetInputBox.Text + "')]/@id_listino"
             query = "ARTICOLI"
         End If
 

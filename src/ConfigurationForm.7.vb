@@ -134,8 +134,9 @@ Partial Public NotInheritable Class ConfigurationForm
             ' At this level the children are added to the tree only. Nothing is saved for each
             ' child here.
             For Each nodo In Me.TreeView1.SelectedNode.Nodes
-                codart = tmpNode.Name & Replace(nodo.Name, Me.TreeView1.SelectedNode.Name, String.Empty)
-                descrart = Replace(nodo.Text, nodo.Name, tmpNode.Name & Replace(nodo.Name, Me.TreeView1.SelectedNode.Name, String.Empty))
+                ' Only the leading parent code is swapped, so child "1.1" of "1" becomes "2.1".
+                codart = tmpNode.Name & Replace(nodo.Name, Me.TreeView1.SelectedNode.Name, String.Empty, 1, 1)
+                descrart = Replace(nodo.Text, nodo.Name, tmpNode.Name & Replace(nodo.Name, Me.TreeView1.SelectedNode.Name, String.Empty, 1, 1))
                 tmpNode.Nodes.Add(codart, descrart).ToolTipText = nodo.ToolTipText
 
             Next

@@ -228,10 +228,11 @@ Partial Public NotInheritable Class DataEntryForm
         groupCode = CodeTextBox.Text
         Dim var_sma_1 As Double = 0
         Dim var_sma_2 As Double = 0
-        ' Column 7 and column 9 totals are summed from the rows after tr up to the next "S" row.
+        ' Column 7 and column 9 totals of the group's "s" lines are summed from the rows after tr
+        ' up to the next "S" header.
         For rws = tr + 1 To PriceGrid.Rows.Count - 1
             If PriceGrid.Rows(rws).Cells(2).Value = "S" Then Exit For
-            If UCase(PriceGrid.Rows(rws).Cells(2).Value) <> "S" Then
+            If UCase(PriceGrid.Rows(rws).Cells(2).Value) = "S" Then
                 If PriceGrid.Rows(rws).Cells(7).Value <> String.Empty Then
                     var_sma_1 += PriceGrid.Rows(rws).Cells(7).Value
                 End If
@@ -242,11 +243,11 @@ Partial Public NotInheritable Class DataEntryForm
         Next
         ' rw becomes the nearest "S" row at or above tr, and the totals are written there.
         For rws = tr To 0 Step -1
-            If UCase(PriceGrid.Rows(rws).Cells(2).Value) = "S" Then
+            If PriceGrid.Rows(rws).Cells(2).Value = "S" Then
                 rw = rws
                 Exit For
             End If
-            If UCase(PriceGrid.Rows(rws).Cells(2).Value) <> "S" Then
+            If UCase(PriceGrid.Rows(rws).Cells(2).Value) = "S" Then
                 If PriceGrid.Rows(rws).Cells(7).Value <> String.Empty Then
                     var_sma_1 += PriceGrid.Rows(rws).Cells(7).Value
                 End If

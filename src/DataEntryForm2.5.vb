@@ -12,10 +12,12 @@ Partial Public NotInheritable Class DataEntryForm2
             ' The fifth box is formatted here, and CDbl later reads it back from this currency
             ' text.
             GetFifthTextBox().Text = FormatCurrency(GetFifthTextBox().Text, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+            ' An empty seventh box becomes 0 here so that it gets formatted as currency at the
+            ' end, and the sixth box below is third − 0.
+            If GetSeventhTextBox().Text = String.Empty Then GetSeventhTextBox().Text = 0
             If GetSeventhTextBox().Text <> String.Empty Then
                 ' Sixth = third − seventh, for example 100 − 15 = 85. The result is left
-                ' unformatted until the end. When the seventh box is empty this pass, the sixth
-                ' box keeps its old value, because the zero default is set only further down.
+                ' unformatted until the end.
                 GetSixthTextBox().Text = CDbl(GetThirdTextBox().Text) - CDbl(GetSeventhTextBox().Text)
             End If
             If GetEighthTextBox().Text <> String.Empty Then
@@ -38,9 +40,6 @@ Partial Public NotInheritable Class DataEntryForm2
                 GetFifteenthTextBox().Text = CDbl(CommentTextBox().Text) * CDbl(GetEleventhTextBox().Text) / 100
                 GetFifteenthTextBox().Text = FormatCurrency(GetFifteenthTextBox().Text, -1, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
             End If
-            ' An empty seventh box becomes 0 here so that it gets formatted as currency at the
-            ' end.
-            If GetSeventhTextBox().Text = String.Empty Then GetSeventhTextBox().Text = 0
             ' Item totals are built only when the second box is above zero; an empty or
             ' non-numeric box counts as not positive. Otherwise the sixteenth box shows whatever
             ' FifthAmount already held.

@@ -186,8 +186,12 @@ Partial Public Class MainForm2
 
         Dim answer As Integer
 
-        ' Temporary files and tables are cleared before the prompt, so even a Cancel answer leaves
-        ' them cleared.
+        ' The question comes before temporary files and tables are cleared, so Cancel leaves them.
+        If HasUnsavedChanges = True Then
+            answer = MsgBox(StringDecoder.Decode(-413545074), MsgBoxStyle.YesNoCancel, StringDecoder.Decode(-413568006))
+            If answer = MsgBoxResult.Cancel Then Exit Sub
+        End If
+
         If System.IO.Directory.Exists(filesFolder) Then
             tempPrefix = System.IO.Path.Combine(filesFolder, "TEMP_")
             For index = 1 To PartCount + 1
@@ -222,15 +226,11 @@ Partial Public Class MainForm2
         End Try
 
         ' The header row is added here and then removed again by the clears in the Yes and No
-        ' branches. Only Cancel keeps it.
+        ' branches.
         MainTable.Rows.Add("Prezziario", Now(), String.Empty, String.Empty, String.Empty, _
                     String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
 
         If HasUnsavedChanges = True Then
-
-            answer = MsgBox(StringDecoder.Decode(-413545074), MsgBoxStyle.YesNoCancel, StringDecoder.Decode(-413568006))
-
-
 
             If (answer = MsgBoxResult.Yes) Then
 

@@ -102,7 +102,9 @@ Public NotInheritable Class ReportForm
 
                             Catch
 
-                                nRiga2("TotaleRiga") = "N.D."
+                                ' A missing or unreadable percentage counts as nothing, as the
+                                ' column holds numbers only.
+                                nRiga2("TotaleRiga") = 0
 
                             End Try
 

@@ -94,8 +94,8 @@ Public NotInheritable Class ReportForm16
                         RigaDatatable.Item("PrezzoUnitario") = Math.Round(CDbl(RigaDatatable.Item(Tabella_Prezzi_ComputoMetrico_Colonne.PrezzoUnitarioSenzaSicurezza)), 2)
 
                     ElseIf RigaDatatable.Item(Tabella_Prezzi_ComputoMetrico_Colonne.PrezzoUnitarioSenzaSicurezza) IsNot Nothing And
-                    RigaDatatable.Item(Tabella_Prezzi_ComputoMetrico_Colonne.PrezzoUnitarioSenzaSicurezza) <> "Descrizione" And
-                    RigaDatatable.Item(Tabella_Prezzi_ComputoMetrico_Colonne.PrezzoUnitarioSenzaSicurezza) <> String.Empty Then
+                    RigaDatatable.Item(Tabella_Prezzi_ComputoMetrico_Colonne.PrezzoUnitarioSenzaSicurezza).ToString <> "Descrizione" And
+                    RigaDatatable.Item(Tabella_Prezzi_ComputoMetrico_Colonne.PrezzoUnitarioSenzaSicurezza).ToString <> String.Empty Then
 
                         ' Text such as "15,75 €" keeps only the part before the euro sign, which
                         ' CDbl reads in the current culture.

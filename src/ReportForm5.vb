@@ -73,7 +73,7 @@ Public Class ReportForm5
                         ' Rounds to two decimals, e.g. 3.14159 becomes 3.14.
                         dataRow("Price") = Math.Round(CDbl(dataRow("Price")), 2)
                         PriceArt += dataRow("_Rend") * dataRow("Price")
-                    ElseIf dataRow("Price") IsNot Nothing And dataRow("Price") <> "" And dataRow("Price") <> String.Empty And dataRow("Price") <> "er" Then
+                    ElseIf dataRow("Price") IsNot Nothing And dataRow("Price").ToString <> "" And dataRow("Price").ToString <> String.Empty And dataRow("Price").ToString <> "er" Then
 
                         ' Keeps only the text before the first "er" and converts it, e.g. "15er"
                         ' becomes 15.

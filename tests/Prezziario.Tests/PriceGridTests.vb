@@ -88,8 +88,8 @@ Public Class PriceGridTests
     Public Sub LeavingTheGridPricesTheGroupAndWritesItsSumsAndTheTotal()
         Dim f As DataEntryForm = GridWith({"1", "Z", "2", "S"},
                                           {"1", "A", "2", "S", "7", "4"},
-                                          {"2", "", "7", "2", "9", "7"},
-                                          {"2", "", "7", "3", "9", "5"},
+                                          {"2", "s", "7", "2"},
+                                          {"2", "s", "7", "3"},
                                           {"1", "B", "2", "S", "7", "1", "9", "30"})
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(0)
         f.CodeTextBox.Text = "A"
@@ -102,14 +102,15 @@ Public Class PriceGridTests
         Assert.Equal(10.0, CDbl(rows(3).Cells(8).Value))        ' the group's price
         Assert.Equal("50", rows(3).Cells(14).Value)              ' and percentage
         Assert.Equal(Nothing, rows(4).Cells(8).Value)            ' the next group is left alone
-        Assert.Equal("5", rows(1).Cells(7).Value)                ' header: sum of quantities
-        Assert.Equal(12.0, CDbl(rows(1).Cells(9).Value))         ' and of amounts
-        Assert.Equal(42.0.ToString("#,##0.00"), f.txtPrezzoTotale.Text)   ' headers' amounts
+        Assert.Equal(10.0, CDbl(rows(2).Cells(9).Value))        ' a line: 2 x 10 x 50%
+        Assert.Equal("5", rows(1).Cells(7).Value)                ' header: sum of its lines' quantities
+        Assert.Equal(25.0, CDbl(rows(1).Cells(9).Value))         ' and of their amounts
+        Assert.Equal(55.0.ToString("#,##0.00"), f.txtPrezzoTotale.Text)   ' headers' amounts
     End Sub
 
     <Fact>
     Public Sub LeavingTheGridWithEmptyQuantitiesCountsThemAsZero()
-        Dim f As DataEntryForm = GridWith({"1", "A", "2", "S"}, {"2", "", "7", "2"}, {"2", ""})
+        Dim f As DataEntryForm = GridWith({"1", "A", "2", "S"}, {"2", "s", "7", "2"}, {"2", "s"})
         f.DgElencoPrezzi.CurrentCell = f.DgElencoPrezzi.Rows(2).Cells(0)
         f.CodeTextBox.Text = "A"
         f.PriceTextBox.Text = "10"
@@ -295,6 +296,14 @@ Public Class PriceGridTests
             Assert.Empty(boxes.Texts)
         End Using
         Assert.Equal("12.4.1 - Mattoni", Assert.Single(group.Parent.Nodes("12.4").Nodes.Cast(Of TreeNode)).Text)
+
+        ' A chapter's copy swaps only the leading code of each child: "1.1" under "1" becomes "2.1".
+        Dim chapter As TreeNode = tree.TreeViewSpecie.Nodes(0).Nodes.Add("1", "1 - Scavi")
+        chapter.Nodes.Add("1.1", "1.1 - Sbancamento")
+        tree.TreeViewSpecie.SelectedNode = chapter
+        tree.lev2.Text = "1"
+        Raise(tree, "OnAddNodeClick", sender:=tree.TextBox1)
+        Assert.Equal("2.1 - Sbancamento", Assert.Single(chapter.Parent.Nodes("2").Nodes.Cast(Of TreeNode)).Text)
     End Sub
 
     <Fact>
@@ -318,6 +327,14 @@ Public Class PriceGridTests
         Assert.Empty(root.Nodes("01").Nodes)
         Dim item As TreeNode = root.Nodes.Find("D1", True).Single(Function(n) n.ToolTipText <> String.Empty)
         Assert.Equal({"C1", "B1", "A1", "02"}, {item.Parent.Name, item.Parent.Parent.Name, item.Parent.Parent.Parent.Name, item.Parent.Parent.Parent.Parent.Name})
+
+        ' With "contains" ticked, each lavorazione that holds the text puts its listino in the tree.
+        tree.Document = New XPathDocument(New StringReader(
+            "<LAVORAZIONI id_listino='01'><id_lavorazione>A1</id_lavorazione><desc_lavorazione>MURI PIENI</desc_lavorazione></LAVORAZIONI>"))
+        tree.ContainsCheckBox.Checked = True
+        Raise(tree, "HandleEnterKey", New KeyEventArgs(Keys.Enter), tree.SearchTextBox)
+        tree.ContainsCheckBox.Checked = False
+        Assert.Equal("01 - A1MURI PIENI", tree.TreeViewSpecie.Nodes(0).Nodes("01").Text)
     End Sub
 
     <Fact>
@@ -371,6 +388,13 @@ Public Class PriceGridTests
                 Assert.Equal({"Aprire prezziario esistente?"}, boxes.Texts)
             End Using
             Assert.True(IO.File.Exists(icon))
+            Assert.Equal("A1", Assert.Single(table.Rows.Cast(Of DataRow)).Item(0))
+
+            ' The open of an XML price list asks first too.
+            Using boxes As New MessageBoxes(DialogResult.Cancel)
+                Raise(main, "HandleOpenClick")
+                Assert.Equal({StringDecoder.Decode(-413545074)}, boxes.Texts)
+            End Using
             Assert.Equal("A1", Assert.Single(table.Rows.Cast(Of DataRow)).Item(0))
         Finally
             SetSetting("DefaultProjectFolder", Nothing)

@@ -335,19 +335,76 @@ Public Class PrintTests
         Next
         grid.Rows.Add("Prezzo", "Scavi", "12.3456", "x", "", "", "", "")
         grid.Rows.Add("Altro", "Scavi", "1", "1", "", "", "", "")
+        ' A price row whose unit price is empty is printed without one.
+        grid.Rows.Add("Prezzo", "Scavi", Nothing, "1", "", "", "", "")
         EntryEditForm._fullTitle = "Titolo:Sotto"
 
         Dim report As ReportForm16 = AppContext.Forms.ReportForm16
-        report.Show()
+        Using boxes As New MessageBoxes()
+            report.Show()
+            Assert.Empty(boxes.Texts)
+        End Using
 
         Dim source As ReportDataSource = Assert.Single(report.GetReportViewer.LocalReport.DataSources)
         Assert.Equal("PrezziarioDataSet", source.Name)
-        Dim row As DataRow = Assert.Single(Table(source).Rows.Cast(Of DataRow)())
+        Assert.Equal(2, Table(source).Rows.Count)
+        Dim row As DataRow = Table(source).Rows(0)
         Assert.Equal(12.35D, row("PrezzoUnitario"))
         Assert.Equal("1", row("NumeroProgressivoPrecedente"))
         Assert.Equal("100", row("FormatoProgressivo"))
         Assert.Equal("Titolo:Sotto", Shown(report.GetReportViewer)("Parameter " & ReportParameter_Regione))
         grid.Columns.Clear()
+    End Sub
+
+    ' ReportForm (the element organization) prices each "##" row of a sector at the sector's price;
+    ' a percentage row with no quantity and no readable percentage adds nothing.
+    <Fact>
+    Public Sub OrganizationReportTotalsTheSectorRows()
+        Dim grid As DataGridView = AppContext.Forms.GridEditorForm.MainGrid
+        grid.Columns.Clear()
+        grid.AllowUserToAddRows = False
+        Dim names As String() = {"Categoria", "SettoreMerceologico", "Rilevante Manodopera", "UnitàMisura", "Qta", "%", "Quantità", "Posizione"}
+        For Each name As String In names
+            grid.Columns.Add(name, name)
+        Next
+        grid.Rows.Add("##SETTORE", "Opere", "False", "10", "", "", "1", "")
+        grid.Rows.Add("##", "", "False", "%", "", "n.d.", "1", "")
+        grid.Rows.Add("##", "", "False", "m", "2", "", "2", "")
+        Try
+            Dim report As ReportForm = AppContext.Forms.ReportForm
+            Using boxes As New MessageBoxes()
+                report.Show()
+                Assert.Empty(boxes.Texts)
+            End Using
+            Assert.Equal(3, Table(Assert.Single(report.ReportViewer1.LocalReport.DataSources)).Rows.Count)
+            Assert.Equal("20", Shown(report.ReportViewer1)("Parameter TotaleComputo"))
+        Finally
+            grid.Columns.Clear()
+        End Try
+    End Sub
+
+    ' ReportForm5 (the price list edit view) adds each category description's price, read from its
+    ' text when it is not a number, to the category; an empty price adds nothing.
+    <Fact>
+    Public Sub PriceListEditViewSkipsAnEmptyCategoryPrice()
+        Dim grid As DataGridView = AppContext.Forms.PriceListForm.PriceGrid
+        grid.Columns.Clear()
+        grid.AllowUserToAddRows = False
+        For Each name As String In {"cod", "cat", "_Ord", "_Code", "_Des", "Cost", "Price", "_Rend"}
+            grid.Columns.Add(name, name)
+        Next
+        grid.Rows.Add("category", "A", "", "", "", "0", "", "1")
+        grid.Rows.Add("catdesc", "", "", "", "", "5", Nothing, "1")
+        Try
+            Dim report As ReportForm5 = AppContext.Forms.EditPriceListForm
+            Using boxes As New MessageBoxes()
+                report.Show()
+                Assert.Empty(boxes.Texts)
+            End Using
+            Assert.Equal(1, Table(Assert.Single(report.ReportViewer1.LocalReport.DataSources)).Rows.Count)
+        Finally
+            grid.Columns.Clear()
+        End Try
     End Sub
 
     ' ReportViewerForm3 (the second safety view) prints the archived rows with the quote's values

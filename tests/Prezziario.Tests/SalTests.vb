@@ -213,6 +213,42 @@ Public Class SalTests
         grid.TxtFormula.Text = "2+2"
         Raise(grid, "CommitEntry")
         Assert.Equal(CStr(12.57), grid.TextBoxLungh.Text)
+        ' A diameter that is no expression commits nothing.
+        Raise(grid, "ShowNewEntryPanel")
+        grid.TxtFormula.Text = "2*("
+        Raise(grid, "CommitEntry")
+        Assert.Equal(CStr(12.57), grid.TextBoxLungh.Text)
+    End Sub
+
+    ' Saving the SAL grid copies each priced line into the SAL table; a percentage that is no
+    ' number keeps the line's own quantity.
+    <Fact>
+    Public Sub SavingTheGridKeepsALineWhosePercentageIsNoNumber()
+        Dim grid As AllocationForm = AppContext.Forms.AllocationForm
+        Dim lines As DataGridView = grid.DgvRighe
+        lines.Columns.Clear()
+        lines.AllowUserToAddRows = False
+        For Each id As Integer In {-413594229, -413584056, -413583929, -413583926, -413574715, -413594343, -413584025, -413584043, -413584075, -413584091, -413584124, -413579106}
+            lines.Columns.Add(D(id), D(id))
+        Next
+        ' Both rows in one add, as a load adds them; row 1 is the line.
+        lines.Rows.Add(2)
+        Dim values As String() = {D(-413575833), "2", "7", "1", "", "", "3", "", "", "", "", "n.d."}
+        For c As Integer = 0 To values.Length - 1
+            lines.Rows(1).Cells(c).Value = values(c)
+        Next
+        grid.Button7.Text = "1"
+        ' The picker has text only once its window exists.
+        Assert.NotEqual(IntPtr.Zero, grid.TxtData.Handle)
+        ' The editor's load makes the SAL table and ColumnTable one table.
+        Dim columnTable As DataTable = GridEditorForm.ColumnTable
+        GridEditorForm.ColumnTable = GridEditorForm.MainTable
+        Try
+            grid.SaveGridRows()
+            Assert.Equal(2.0, Assert.Single(GridEditorForm.MainTable.Rows.Cast(Of DataRow)).Item(D(-413584056)))
+        Finally
+            GridEditorForm.ColumnTable = columnTable
+        End Try
     End Sub
 
     <Fact>
