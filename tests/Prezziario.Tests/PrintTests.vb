@@ -42,6 +42,14 @@ Public Class PrintTests
         Return Nothing
     End Function
 
+    ''' <summary>Gives a report's source grid just the named columns.</summary>
+    Private Shared Sub SetColumns(ByVal grid As DataGridView, ByVal ParamArray names As String())
+        grid.Columns.Clear()
+        For Each name As String In names
+            grid.Columns.Add(name, name)
+        Next
+    End Sub
+
     Private Shared Function Table(ByVal source As ReportDataSource) As DataTable
         Return DirectCast(source.Value, DataTable)
     End Function
@@ -329,10 +337,7 @@ Public Class PrintTests
     <Fact>
     Public Sub PriceListReportCopiesThePriceRowsOfTheCheckGrid()
         Dim grid As DataGridView = AppContext.Forms.VerificaComputoMetricoEstimativo.DataGridView1
-        grid.Columns.Clear()
-        For Each name As String In {"TipoRiga", "Categoria", "PrezzoUnitarioSenzaSicurezza", "FormatoProgressivo", "ImmaginePrezzoSingolo", "DescrizionePrezzo", "CodicePrezzo", "NumeroProgressivoPrecedente"}
-            grid.Columns.Add(name, name)
-        Next
+        SetColumns(grid, "TipoRiga", "Categoria", "PrezzoUnitarioSenzaSicurezza", "FormatoProgressivo", "ImmaginePrezzoSingolo", "DescrizionePrezzo", "CodicePrezzo", "NumeroProgressivoPrecedente")
         grid.Rows.Add("Prezzo", "Scavi", "12.3456", "x", "", "", "", "")
         grid.Rows.Add("Altro", "Scavi", "1", "1", "", "", "", "")
         ' A price row whose unit price is empty is printed without one.
@@ -361,12 +366,8 @@ Public Class PrintTests
     <Fact>
     Public Sub OrganizationReportTotalsTheSectorRows()
         Dim grid As DataGridView = AppContext.Forms.GridEditorForm.MainGrid
-        grid.Columns.Clear()
+        SetColumns(grid, "Categoria", "SettoreMerceologico", "Rilevante Manodopera", "UnitàMisura", "Qta", "%", "Quantità", "Posizione")
         grid.AllowUserToAddRows = False
-        Dim names As String() = {"Categoria", "SettoreMerceologico", "Rilevante Manodopera", "UnitàMisura", "Qta", "%", "Quantità", "Posizione"}
-        For Each name As String In names
-            grid.Columns.Add(name, name)
-        Next
         grid.Rows.Add("##SETTORE", "Opere", "False", "10", "", "", "1", "")
         grid.Rows.Add("##", "", "False", "%", "", "n.d.", "1", "")
         grid.Rows.Add("##", "", "False", "m", "2", "", "2", "")
@@ -388,11 +389,8 @@ Public Class PrintTests
     <Fact>
     Public Sub PriceListEditViewSkipsAnEmptyCategoryPrice()
         Dim grid As DataGridView = AppContext.Forms.PriceListForm.PriceGrid
-        grid.Columns.Clear()
+        SetColumns(grid, "cod", "cat", "_Ord", "_Code", "_Des", "Cost", "Price", "_Rend")
         grid.AllowUserToAddRows = False
-        For Each name As String In {"cod", "cat", "_Ord", "_Code", "_Des", "Cost", "Price", "_Rend"}
-            grid.Columns.Add(name, name)
-        Next
         grid.Rows.Add("category", "A", "", "", "", "0", "", "1")
         grid.Rows.Add("catdesc", "", "", "", "", "5", Nothing, "1")
         Try
@@ -445,10 +443,7 @@ Public Class PrintTests
     <Fact>
     Public Sub AnalysisReportPrintsTheProgressRowsWithTheDialogTitle()
         Dim grid As DataGridView = AppContext.Forms.frmAnlNspLavoro.DataGridView1
-        grid.Columns.Clear()
-        For Each name As String In {"CODICE", "IMPORTO_RIGA", "DESCRIZIONE", "IMPORTO"}
-            grid.Columns.Add(name, name)
-        Next
+        SetColumns(grid, "CODICE", "IMPORTO_RIGA", "DESCRIZIONE", "IMPORTO")
         grid.Rows.Add("A1", "#AnalisiNsp", "Analisi", "10")
         grid.Rows.Add("P1", "Prev", "", "")
         EntryEditForm._fullTitle = "Ditta"
@@ -470,11 +465,8 @@ Public Class PrintTests
     <Fact>
     Public Sub PriceListPrintAddsTheLinesAndTotalsThem()
         Dim grid As DataGridView = AppContext.Forms.PriceListForm.GetItemsGrid()
-        grid.Columns.Clear()
+        SetColumns(grid, "CYNAME_TIPO", "CYNAME_NUM_VOCE", "CYNAME_CODICE", "CYNAME_UNITAMISURA", "CYNAME_QUANTITA", "CYNAME_PREZZO", "CYNAME_NUMERO", "CYNAME_IMMAGINE", "CYNAME_TESTO", "CYNAME_DESCRIZIONE", "CYNAME_PROGRESSIVO", "COLUMN_PRICE", "Quantita_LIST")
         grid.AllowUserToAddRows = False
-        For Each name As String In {"CYNAME_TIPO", "CYNAME_NUM_VOCE", "CYNAME_CODICE", "CYNAME_UNITAMISURA", "CYNAME_QUANTITA", "CYNAME_PREZZO", "CYNAME_NUMERO", "CYNAME_IMMAGINE", "CYNAME_TESTO", "CYNAME_DESCRIZIONE", "CYNAME_PROGRESSIVO", "COLUMN_PRICE", "Quantita_LIST"}
-            grid.Columns.Add(name, name)
-        Next
         grid.Rows.Add("VOCE", "1", "A1", "m2", "3", "10", "", "", "", "", "", "", "")
         grid.Rows.Add("LINEA", "", "", "", "2", "", "2", "", "", "", "", "", "2")
         Try
@@ -497,11 +489,8 @@ Public Class PrintTests
     <Fact>
     Public Sub ElementListPrintsTheArticlesWithTheirAttachments()
         Dim grid As DataGridView = MainForm2.dgvArticoli
-        grid.Columns.Clear()
+        SetColumns(grid, "Tipo", "Documento", "percorso", "Codice", "Des", "Pre")
         grid.AllowUserToAddRows = False
-        For Each name As String In {"Tipo", "Documento", "percorso", "Codice", "Des", "Pre"}
-            grid.Columns.Add(name, name)
-        Next
         Dim attachment As String = Path.Combine(Path.GetTempPath(), "prezziario_allegato.jpg")
         IO.File.WriteAllText(attachment, String.Empty)
         grid.Rows.Add("0", "Doc1", "", "A1", "Vite", "5")
