@@ -140,7 +140,6 @@ Partial Public NotInheritable Class ConfigurationForm
                     ' The materials level is entered only when the query returned at least one
                     ' node.
                     If materieIterator.Count > 0 Then
-                        descLavoro = idLavoro + " - " + descLavoro
                         If InStr(UCase(descLavoro), UCase(GetInputBox.Text)) > 0 Then
                             If PriceTree.Nodes(0).Nodes.Find(listino, True).Length = 0 Then
                                 PriceTree.Nodes(0).Nodes.Add(listino, descListino)
@@ -272,7 +271,7 @@ Partial Public NotInheritable Class ConfigurationForm
 
             ' XPath contains() is case-sensitive. The input is upper-cased, so it only matches
             ' text that is stored in upper case.
-            query = "//LAVORAZIONI[contains(concat(id_lavorazione, ' - ',desc_lavorazione),'" + UCase(GetInputBox.Text) + "')]/@id_listino"
+            query = "//LAVORAZIONI[contains(concat(id_lavorazione, ' - ',desc_lavorazione),concat('','" + Replace(UCase(GetInputBox.Text), "'", "',""'"",'") + "'))]/@id_listino"
         Else
             query = "//LAVORAZIONI[(concat(id_lavorazione, ' - ',desc_lavorazione)='" + GetInputBox.Text + "')]/@id_listino"
             query = "ARTICOLI"
@@ -301,7 +300,7 @@ Partial Public NotInheritable Class ConfigurationForm
                         If PriceTree.Nodes(0).Nodes.Find(listinoKey, True).Length = 0 Then
                             'prende tutte le lavorazioni per quel listino
 
-                            query = "LAVORAZIONI[@id_listino='" + listinoKey + "']"
+                            query = "LAVORAZIONI[@id_listino='" + listinoKey + "']/*"
                             Dim listinoIterator As XPath.XPathNodeIterator = navigator.Select(query)
                             listinoIterator.MoveNext()
                             listinoIterator.MoveNext()
@@ -320,7 +319,7 @@ Partial Public NotInheritable Class ConfigurationForm
                         ' "01" is "01|A".
                         lavorazioneKey = listinoKey + "|" + Split(resultIterator.Current.Value, "|")(1)
                         If PriceTree.Nodes(0).Nodes.Find(lavorazioneKey, True).Length = 0 Then
-                            query = "LAVORAZIONI[@id_listino='" + listinoKey + "'][@id_lavorazione='" + lavorazioneKey + "']"
+                            query = "LAVORAZIONI[@id_listino='" + listinoKey + "'][@id_lavorazione='" + lavorazioneKey + "']/*"
                             Dim lavorazioneIterator As XPath.XPathNodeIterator = navigator.Select(query)
                             lavorazioneIterator.MoveNext()
                             lavorazioneIterator.MoveNext()
@@ -340,7 +339,7 @@ Partial Public NotInheritable Class ConfigurationForm
                         ' Same rule one level deeper, for example "01|A|B".
                         lavoroKey = lavorazioneKey + "|" + Split(resultIterator.Current.Value, "|")(partIndex)
                         If PriceTree.Nodes(0).Nodes.Find(lavoroKey, True).Length = 0 Then
-                            query = "LAVORAZIONI[@id_listino='" + listinoKey + "'][@id_lavorazione='" + lavorazioneKey + "'][@id_lavoro='" + lavoroKey + "']"
+                            query = "LAVORAZIONI[@id_listino='" + listinoKey + "'][@id_lavorazione='" + lavorazioneKey + "'][@id_lavoro='" + lavoroKey + "']/*"
                             Dim lavoroIterator As XPath.XPathNodeIterator = navigator.Select(query)
                             lavoroIterator.MoveNext()
                             lavoroIterator.MoveNext()
@@ -417,7 +416,7 @@ Partial Public NotInheritable Class ConfigurationForm
                         ' The search covers the whole tree, but the cumulative key makes a match
                         ' unique to this path.
                         If PriceTree.Nodes(0).Nodes.Find(materiaKey, True).Length = 0 Then
-                            query = "LAVORAZIONI[@id_listino='" + listinoKey + "'][@id_lavorazione='" + lavorazioneKey + "'][@id_lavoro='" + lavoroKey + "'][@id_materia='" + materiaKey + "']"
+                            query = "LAVORAZIONI[@id_listino='" + listinoKey + "'][@id_lavorazione='" + lavorazioneKey + "'][@id_lavoro='" + lavoroKey + "'][@id_materia='" + materiaKey + "']/*"
                             materieIterator = navigator.Select(query)
                             materieIterator.MoveNext()
                             materieIterator.MoveNext()
@@ -480,7 +479,7 @@ Partial Public NotInheritable Class ConfigurationForm
                         lavoroKey = lavorazioneKey + "|" + Split(resultIterator.Current.Value, "|")(2)
                         materiaKey = lavoroKey + "|" + Split(resultIterator.Current.Value, "|")(3)
                         Dim dettaglioKey As String = materiaKey + "|" + Split(resultIterator.Current.Value, "|")(partIndex)
-                        query = "LAVORAZIONI[@id_listino='" + listinoKey + "'][@id_lavorazione='" + lavorazioneKey + "'][@id_lavoro='" + lavoroKey + "'][@id_materia='" + materiaKey + "' ][@ddl='" + dettaglioKey + "']"
+                        query = "LAVORAZIONI[@id_listino='" + listinoKey + "'][@id_lavorazione='" + lavorazioneKey + "'][@id_lavoro='" + lavoroKey + "'][@id_materia='" + materiaKey + "' ][@ddl='" + dettaglioKey + "']/*"
                         dettagliIterator = navigator.Select(query)
                         dettagliIterator.MoveNext()
                         dettagliIterator.MoveNext()

@@ -80,9 +80,8 @@ Public NotInheritable Class DataReportForm
 
 
                     'aggiungo la riga
-                    If importo Then
-                        ' The row is added only when importo converts to True, meaning a nonzero
-                        ' number or "True". Any other text throws and ends in the Catch.
+                    If importo <> String.Empty Then
+                        ' The row is added only under an analysis row that carries an amount.
                         newdt.Rows.Add(nuovaRiga)
                     End If
 
@@ -154,7 +153,7 @@ Public NotInheritable Class DataReportForm
 
             'set dell'unità
             If EntryEditForm.txtumisura.Text <> String.Empty Then
-                Dim NRRiga As New ReportParameter("UMAnalisi", EntryEditForm._notesText)
+                Dim NRRiga As New ReportParameter("UMAnalisi", EntryEditForm.txtumisura.Text)
                 Me.ReportViewer1.LocalReport.SetParameters(NRRiga)
             End If
 

@@ -97,12 +97,13 @@ Partial Public Class MainForm2
                             saveDialog.InitialDirectory = StringDecoder.Decode(-413575971)
                             saveDialog.Filter = StringDecoder.Decode(-413575995)
 
-                            ' If the dialog is cancelled or the grid has no rows, CurrentFilePath
-                            ' stays empty, yet HasUnsavedChanges is still cleared below.
+                            ' A cancelled dialog leaves the editor open with its unsaved work.
                             If saveDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                                 CurrentFilePath = saveDialog.FileName
                                 ActivationState.LoadGridFromXml(My.Forms.GridEditorForm.MainGrid, CurrentFilePath)
                                 My.Forms.GridEditorForm.FileNameLabel.Text = Path.GetFileName(CurrentFilePath)
+                            Else
+                                Exit Sub
                             End If
                         End If
                     End If

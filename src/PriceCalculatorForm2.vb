@@ -54,8 +54,7 @@ Public Class PriceCalculatorForm2
             Next
 
             Dim datarow As DataRow
-            ' Declared outside the loop, so a priced row whose Qta is Nothing, empty, "FERRO" or
-            ' "€" keeps the quantity of the previous priced row.
+            ' Each priced row starts from a zero quantity, which a Qta that is not a number keeps.
             Dim sconto As Boolean
             Dim qta As Double
 
@@ -78,9 +77,10 @@ Public Class PriceCalculatorForm2
                     ' Numeric quantities are rounded to two decimals, e.g. 3.456 becomes 3.46.
                     ' Text such as "12.50€ extra" keeps only what precedes the first "€", i.e.
                     ' "12.50".
+                    qta = 0
                     If IsNumeric(row.Cells("Qta").Value) Then
                         qta = Math.Round(CDbl(row.Cells("Qta").Value), 2)
-                    ElseIf row.Cells("Qta").Value IsNot Nothing And row.Cells("Qta").Value <> "FERRO" And row.Cells("Qta").Value <> String.Empty And row.Cells("Qta").Value <> "€" Then
+                    ElseIf IsNumeric(Split(Convert.ToString(row.Cells("Qta").Value), "€")(0)) Then
                         qta = Split(row.Cells("Qta").Value, "€")(0)
                     End If
 

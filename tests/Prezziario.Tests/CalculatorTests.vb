@@ -164,6 +164,35 @@ Public Class CalculatorTests
             End Sub)
     End Sub
 
+    ' Each priced row (C "P") adds its Rit_Mt times its own quantity; a quantity that is no number
+    ' counts as zero.
+    <Fact>
+    Public Sub SalSettingsTotalEachPricedRowWithItsOwnQuantity()
+        Dim grid As DataGridView = AppContext.Forms.Elenco_Prezzi.DataGridView1
+        Dim names As String() = {"C", "SC", "Qta", "Prz", "Rit_%", "Rit_Mt"}
+        Dim addRows As Boolean = grid.AllowUserToAddRows
+        grid.AllowUserToAddRows = False
+        For Each name As String In names
+            grid.Columns.Add(name, name)
+        Next
+        For Each quantity As Object In {"3", "", "a corpo", DBNull.Value}
+            Dim row As DataGridViewRow = grid.Rows(grid.Rows.Add())
+            row.Cells("C").Value = "P"
+            row.Cells("SC").Value = False
+            row.Cells("Qta").Value = quantity
+            row.Cells("Rit_Mt").Value = "10"
+        Next
+        Try
+            WithSalSettings(Sub(f) Assert.Equal(30.0, f.BaseAmount))
+        Finally
+            grid.Rows.Clear()
+            For Each name As String In names
+                grid.Columns.Remove(name)
+            Next
+            grid.AllowUserToAddRows = addRows
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SalSettingsRefuseRatesOutOfRangeOrNotNumeric()
         WithSalSettings(

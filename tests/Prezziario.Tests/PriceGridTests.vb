@@ -327,14 +327,17 @@ Public Class PriceGridTests
         Assert.Empty(root.Nodes("01").Nodes)
         Dim item As TreeNode = root.Nodes.Find("D1", True).Single(Function(n) n.ToolTipText <> String.Empty)
         Assert.Equal({"C1", "B1", "A1", "02"}, {item.Parent.Name, item.Parent.Parent.Name, item.Parent.Parent.Parent.Name, item.Parent.Parent.Parent.Parent.Name})
+        Assert.Equal("B1 - Muri", item.Parent.Parent.Text)
 
-        ' With "contains" ticked, each lavorazione that holds the text puts its listino in the tree.
+        ' With "contains" ticked, each lavorazione that holds the text puts its listino in the tree,
+        ' named by the description of its first row; the text may hold an apostrophe.
         tree.Document = New XPathDocument(New StringReader(
-            "<LAVORAZIONI id_listino='01'><id_lavorazione>A1</id_lavorazione><desc_lavorazione>MURI PIENI</desc_lavorazione></LAVORAZIONI>"))
+            "<LAVORAZIONI id_listino='01'><id_lavorazione>A1</id_lavorazione><desc_lavorazione>MURI D'ARGINE</desc_lavorazione></LAVORAZIONI>"))
         tree.ContainsCheckBox.Checked = True
+        tree.SearchTextBox.Text = "d'arg"
         Raise(tree, "HandleEnterKey", New KeyEventArgs(Keys.Enter), tree.SearchTextBox)
         tree.ContainsCheckBox.Checked = False
-        Assert.Equal("01 - A1MURI PIENI", tree.TreeViewSpecie.Nodes(0).Nodes("01").Text)
+        Assert.Equal("01 - MURI D'ARGINE", tree.TreeViewSpecie.Nodes(0).Nodes("01").Text)
     End Sub
 
     <Fact>

@@ -439,24 +439,34 @@ Public Class PrintTests
     End Sub
 
     ' DataReportForm (the price analysis view) prints the analysis grid: an analysis header row
-    ' only counts, a "Prev" row goes in by position; the dialog's title is the company.
+    ' only counts, its detail rows go in under its code when it has an amount (none goes in before
+    ' any header), a "Prev" row goes in by position; the dialog's title is the company and its unit
+    ' box the unit.
     <Fact>
     Public Sub AnalysisReportPrintsTheProgressRowsWithTheDialogTitle()
         Dim grid As DataGridView = AppContext.Forms.frmAnlNspLavoro.DataGridView1
-        SetColumns(grid, "CODICE", "IMPORTO_RIGA", "DESCRIZIONE", "IMPORTO")
-        grid.Rows.Add("A1", "#AnalisiNsp", "Analisi", "10")
-        grid.Rows.Add("P1", "Prev", "", "")
+        SetColumns(grid, "CODICE", "IMPORTO_RIGA", "DESCRIZIONE", "IMPORTO", StringDecoder.Decode(-413575011))
+        grid.Rows.Add("D0", "AnalisiNsp", "", "", "1")
+        grid.Rows.Add("A1", "#AnalisiNsp", "Analisi", "0", "1")
+        grid.Rows.Add("D1", "AnalisiNsp", "", "", "2")
+        grid.Rows.Add("P1", "Prev", "", "", "")
         EntryEditForm._fullTitle = "Ditta"
+        AppContext.Forms.EntryEditForm.txtumisura.Text = "m2"
 
         Dim report As DataReportForm = AppContext.Forms.PriceAnalysisForm
-        report.Show()
+        Using boxes As New MessageBoxes()
+            report.Show()
+            Assert.Empty(boxes.Texts)
+        End Using
 
         Dim source As ReportDataSource = Assert.Single(report.ReportViewer1.LocalReport.DataSources)
         Assert.Equal("dbpDataSet", source.Name)
-        Dim row As DataRow = Assert.Single(Table(source).Rows.Cast(Of DataRow)())
-        Assert.Equal("P1", row("CODICE"))
-        Assert.Equal("Prev", row("IMPORTO_RIGA"))
+        Dim rows As DataRow() = Table(source).Rows.Cast(Of DataRow)().ToArray()
+        Assert.Equal({"A1", "P1"}, rows.Select(Function(r) CStr(r("CODICE"))))
+        Assert.Equal("Prev", rows(1)("IMPORTO_RIGA"))
         Assert.Equal("Ditta", Shown(report.ReportViewer1)("Parameter Company"))
+        Assert.Equal("m2", Shown(report.ReportViewer1)("Parameter UMAnalisi"))
+        AppContext.Forms.EntryEditForm.txtumisura.Text = String.Empty
         grid.Columns.Clear()
     End Sub
 
