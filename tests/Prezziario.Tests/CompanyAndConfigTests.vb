@@ -42,6 +42,7 @@ Public Class CompanyAndConfigTests
                 Dim f As Prezziario.MainForm = OpenCompanyData(file, boxes)
                 ' An empty postcode takes the valid province, upper-cased.
                 FillCompany(f, "mi", "")
+                f.IsBox.Text = "Edil D'Angelo"
                 f.NoOption.Checked = True
                 f.SaveButton.PerformClick()
                 Assert.Contains("Account rifiutato", boxes.Texts)
@@ -49,7 +50,8 @@ Public Class CompanyAndConfigTests
                 f.Close()
 
                 Dim again As Prezziario.MainForm = OpenCompanyData(file, boxes)
-                Assert.Equal("Edil Rossi", again.IsBox.Text)
+                ' A single quote comes back as typed.
+                Assert.Equal("Edil D'Angelo", again.IsBox.Text)
                 Assert.Equal("MI", again.OnBox.Text)
                 Assert.Equal("MI", again.OrBox.Text)
                 Assert.Equal("www.rossi.it", again.DecBox.Text)
@@ -57,24 +59,6 @@ Public Class CompanyAndConfigTests
                 Assert.True(again.NoOption.Checked)
                 Assert.DoesNotContain("Errore: File non trovato.", boxes.Texts)
                 again.Close()
-            End Using
-        Finally
-            AppContext.Forms.MainForm.Close()
-            AppContext.Registry().Settings().CompanyFilePath = Nothing
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub CompanyNameWithAnApostropheComesBackAsTyped()
-        Dim file As String = TempFile("prezziario_company_quote.xml")
-        Try
-            Using boxes As New MessageBoxes()
-                Dim f As Prezziario.MainForm = OpenCompanyData(file, boxes)
-                FillCompany(f, "MI", "20100")
-                f.IsBox.Text = "Edil D'Angelo"
-                f.SaveButton.PerformClick()
-                f.Close()
-                Assert.Equal("Edil D'Angelo", OpenCompanyData(file, boxes).IsBox.Text)
             End Using
         Finally
             AppContext.Forms.MainForm.Close()

@@ -50,6 +50,14 @@ Public Class PrintTests
         Next
     End Sub
 
+    ''' <summary>Shows a report and checks that it shows no message on the way.</summary>
+    Private Shared Sub ShowWithoutMessages(ByVal report As Form)
+        Using boxes As New MessageBoxes()
+            report.Show()
+            Assert.Empty(boxes.Texts)
+        End Using
+    End Sub
+
     Private Shared Function Table(ByVal source As ReportDataSource) As DataTable
         Return DirectCast(source.Value, DataTable)
     End Function
@@ -345,10 +353,7 @@ Public Class PrintTests
         EntryEditForm._fullTitle = "Titolo:Sotto"
 
         Dim report As ReportForm16 = AppContext.Forms.ReportForm16
-        Using boxes As New MessageBoxes()
-            report.Show()
-            Assert.Empty(boxes.Texts)
-        End Using
+        ShowWithoutMessages(report)
 
         Dim source As ReportDataSource = Assert.Single(report.GetReportViewer.LocalReport.DataSources)
         Assert.Equal("PrezziarioDataSet", source.Name)
@@ -373,10 +378,7 @@ Public Class PrintTests
         grid.Rows.Add("##", "", "False", "m", "2", "", "2", "")
         Try
             Dim report As ReportForm = AppContext.Forms.ReportForm
-            Using boxes As New MessageBoxes()
-                report.Show()
-                Assert.Empty(boxes.Texts)
-            End Using
+            ShowWithoutMessages(report)
             Assert.Equal(3, Table(Assert.Single(report.ReportViewer1.LocalReport.DataSources)).Rows.Count)
             Assert.Equal("20", Shown(report.ReportViewer1)("Parameter TotaleComputo"))
         Finally
@@ -395,10 +397,7 @@ Public Class PrintTests
         grid.Rows.Add("catdesc", "", "", "", "", "5", Nothing, "1")
         Try
             Dim report As ReportForm5 = AppContext.Forms.EditPriceListForm
-            Using boxes As New MessageBoxes()
-                report.Show()
-                Assert.Empty(boxes.Texts)
-            End Using
+            ShowWithoutMessages(report)
             Assert.Equal(1, Table(Assert.Single(report.ReportViewer1.LocalReport.DataSources)).Rows.Count)
         Finally
             grid.Columns.Clear()
@@ -422,10 +421,7 @@ Public Class PrintTests
         AppContext.Forms.QuoteForm.TxtScadenza.Text = "15"
 
         Dim report As ReportViewerForm3 = AppContext.Forms.ReportViewerForm3
-        Using boxes As New MessageBoxes()
-            report.Show()
-            Assert.Empty(boxes.Texts)
-        End Using
+        ShowWithoutMessages(report)
 
         Dim source As ReportDataSource = Assert.Single(report.ReportViewer1.LocalReport.DataSources)
         Assert.Same(GridEditorForm.ArchiveTable, source.Value)
@@ -454,10 +450,7 @@ Public Class PrintTests
         AppContext.Forms.EntryEditForm.txtumisura.Text = "m2"
 
         Dim report As DataReportForm = AppContext.Forms.PriceAnalysisForm
-        Using boxes As New MessageBoxes()
-            report.Show()
-            Assert.Empty(boxes.Texts)
-        End Using
+        ShowWithoutMessages(report)
 
         Dim source As ReportDataSource = Assert.Single(report.ReportViewer1.LocalReport.DataSources)
         Assert.Equal("dbpDataSet", source.Name)
@@ -481,10 +474,7 @@ Public Class PrintTests
         grid.Rows.Add("LINEA", "", "", "", "2", "", "2", "", "", "", "", "", "2")
         Try
             Dim report As ReportForm10 = AppContext.Forms.ReportForm10
-            Using boxes As New MessageBoxes()
-                report.Show()
-                Assert.Empty(boxes.Texts)
-            End Using
+            ShowWithoutMessages(report)
             Dim rows As DataRow() = Table(Assert.Single(report.ReportViewer1.LocalReport.DataSources)).Rows.Cast(Of DataRow)().ToArray()
             Assert.Equal(2, rows.Length)
             Assert.Equal(New Object() {"LINEA", "1", "A1", "m2"}, rows(1).ItemArray.Take(4).ToArray())
@@ -507,10 +497,7 @@ Public Class PrintTests
         grid.Rows.Add("1", "", attachment, "", "", "")
         Try
             Dim report As ReportForm13 = AppContext.Forms.ReportForm13
-            Using boxes As New MessageBoxes()
-                report.Show()
-                Assert.Empty(boxes.Texts)
-            End Using
+            ShowWithoutMessages(report)
             Dim rows As DataRow() = Table(Assert.Single(report.ReportViewer.LocalReport.DataSources)).Rows.Cast(Of DataRow)().ToArray()
             Assert.Equal(3, rows.Length)
             Assert.Equal("Doc1", rows(2)("Documento"))
